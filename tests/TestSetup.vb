@@ -14,3 +14,31 @@ Public Module TestSetup
         Return myFolder
     End Function
 End Module
+
+''' <summary>
+''' Runs an action on this thread and answers every message box it shows, by clicking the button
+''' named Answer ("Yes", "OK") or, with none, closing it. Returns "caption: text" for each box.
+''' </summary>
+Public Module MessageBoxes
+    Public Function ShownMessages(ByVal Job As Action, Optional ByVal Answer As String = "") As List(Of String)
+        Dim Seen As New List(Of String)
+        Dim myTimer As New Timer With {.Interval = 100}
+        AddHandler myTimer.Tick,
+            Sub()
+                For Each myForm As Form In Application.OpenForms.Cast(Of Form).ToList
+                    If myForm.GetType.Name <> "MessageBoxForm" Then Continue For
+                    Dim myText = myForm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                    Seen.Add(myForm.Text & ": " & CStr(myText?.GetValue(myForm)))
+                    Dim myButton = myForm.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = Answer)
+                    If myButton Is Nothing Then myForm.Close() Else myButton.PerformClick()
+                Next
+            End Sub
+        myTimer.Start()
+        Try
+            Job()
+        Finally
+            myTimer.Stop()
+        End Try
+        Return Seen
+    End Function
+End Module
