@@ -3,7 +3,7 @@ Imports LanmeLin.AlraTro
 Partial Public Class frmSchedule
     Inherits System.Windows.Forms.Form
 
-    Private Sub RunReportNowOnDesktopToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RunReportNowOnDesktopToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RunReportNowOnDesktopToolStripMenuItem.Click
         Dim i As Integer
         If dgSchedule.RowCount = 0 Then Exit Sub 'no data to copy
         If dgSchedule.CurrentCell.RowIndex < 0 Then Exit Sub
@@ -25,32 +25,32 @@ Partial Public Class frmSchedule
         Next
         Cursor = Cursors.Default
     End Sub
-    Private Sub ViewReportLogToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ViewReportLogToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewReportLogToolStripMenuItem.Click
         Dim frmHist As New LanmeLin.frmViewHistory
         frmHist.Show()
     End Sub
 
-    Private Sub TagFileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TagFileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TagFileToolStripMenuItem.Click
         frmEditTag.Show()
     End Sub
 
-    Private Sub ReportViewerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ReportViewerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReportViewerToolStripMenuItem.Click
         frmExplorerMain.Show()
     End Sub
 
-    Private Sub ReportBurstingToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ReportBurstingToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReportBurstingToolStripMenuItem1.Click
         ShowBursting(False)
     End Sub
 
-    Private Sub ImportScheduleToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ImportScheduleToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportScheduleToolStripMenuItem.Click
         MsgBox("Not Currently available", MsgBoxStyle.OkOnly, "Import Schedule")
     End Sub
 
-    Private Sub RefreshScheduleDatabaseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RefreshScheduleDatabaseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RefreshScheduleDatabaseToolStripMenuItem.Click
         LoadGrid()
     End Sub
 
-    Private Sub RunReportNowOnServerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RunReportNowOnServerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RunReportNowOnServerToolStripMenuItem.Click
 
         If dgSchedule.RowCount = 0 Then Exit Sub 'no data to copy
         If dgSchedule.CurrentCell.RowIndex < 0 Then Exit Sub
@@ -72,18 +72,18 @@ Partial Public Class frmSchedule
         End If
     End Sub
 
-    Private Sub DatabaseConnectionToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DatabaseConnectionToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DatabaseConnectionToolStripMenuItem.Click
         frmDatabase.Show()
     End Sub
-    Private Sub EmailSettingsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub EmailSettingsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EmailSettingsToolStripMenuItem.Click
         Dim openform As New LanmeLin.frmSMTPSettings
         openform.Show()
     End Sub
-    Private Sub cmbWorkGroup_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmbWorkGroup_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbWorkGroup.SelectedIndexChanged
         LoadGrid()
     End Sub
 
-    Private Sub DorriNiaHelpToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DorriNiaHelpToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DorriNiaHelpToolStripMenuItem.Click
         Try
             System.Diagnostics.Process.Start("http:\\www.product-help.example\Help\scheduler.htm")
         Catch ex As Exception
@@ -91,26 +91,26 @@ Partial Public Class frmSchedule
         End Try
     End Sub
 
-    Private Sub PurchaseNowToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PurchaseNowToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PurchaseNowToolStripMenuItem.Click
         Dim myReseller As New clsReseller
         Call System.Diagnostics.Process.Start("http://" & myReseller.ResellerSite(AlraTroShared.ApplicationFolder & "\Reseller.xml"))
     End Sub
 
-    Private Sub ActivateProductToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ActivateProductToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ActivateProductToolStripMenuItem.Click
         ShowActivation()
     End Sub
 
-    Private Sub AboutDorriNiaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AboutDorriNiaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutDorriNiaToolStripMenuItem.Click
         frmAbout.Show()
         frmAbout.SetName("AlraTro Scheduler", "Crystal Report Automation and Scheduling. Also includes Report Viewing and Bursting")
     End Sub
 
-    Private Sub HistorySettingsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HistorySettingsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HistorySettingsToolStripMenuItem.Click
         Dim openform As New LanmeLin.frmHistorySettings
         openform.Show()
     End Sub
 
-    Private Sub RemoveToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RemoveToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RemoveToolStripMenuItem.Click
         ' The ID is taken once, so the prompt and the removal refer to the same item even if the
         ' selection changes.
         Dim myID As String = SelectID()
@@ -123,7 +123,7 @@ Partial Public Class frmSchedule
         End If
     End Sub
 
-    Private Sub MappedDriveToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MappedDriveToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MappedDriveToolStripMenuItem.Click
         frmMappedDrive.Show()
         frmMappedDrive.LoadScheduleFile(ScheduleFileName, SelectID)
     End Sub
@@ -144,12 +144,12 @@ Partial Public Class frmSchedule
     ''' <summary>
     ''' A Current.* file appearing marks its row green, and its deletion sets the row back to white.
     ''' </summary>
-    Private Sub FileSystemWatcher1_Created(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
+    Private Sub FileSystemWatcher1_Created(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs) Handles FileSystemWatcher1.Created
         Dim Ext As String = System.IO.Path.GetExtension(e.FullPath)
         SetRowColor(Ext, Color.LightGreen)
     End Sub
 
-    Private Sub CurrentActivityToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CurrentActivityToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CurrentActivityToolStripMenuItem.Click
         If CurrentActivityToolStripMenuItem.Checked = True Then
             CurrentActivityToolStripMenuItem.Checked = False
             ' The choice is stored under the user's registry key as "On" or an empty string.
@@ -161,7 +161,7 @@ Partial Public Class frmSchedule
             SetMonitor("On")
         End If
     End Sub
-    Private Sub FileSystemWatcher1_Deleted(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
+    Private Sub FileSystemWatcher1_Deleted(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs) Handles FileSystemWatcher1.Deleted
         Dim Ext As String = System.IO.Path.GetExtension(e.FullPath)
         SetRowColor(Ext, Color.White)
     End Sub
@@ -180,12 +180,12 @@ Partial Public Class frmSchedule
         Application.DoEvents()
     End Sub
 
-    Private Sub ToolStripFilter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripFilter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripFilter.Click
         frmScheduleFilter.Show()
         frmScheduleFilter.LoadScheduleItem(SelectID)
     End Sub
 
-    Private Sub SetDebugToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SetDebugToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SetDebugToolStripMenuItem.Click
         ' Cancel returns an empty string. That is in the accepted list and is passed on like the
         ' named options.
         Dim myDebug As String = InputBox("Debug Command", "Enter a Debug Option (or Help for a List of Commands)")
@@ -205,7 +205,7 @@ Partial Public Class frmSchedule
         End If
     End Sub
 
-    Private Sub DeleteTraceWebPagesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DeleteTraceWebPagesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteTraceWebPagesToolStripMenuItem.Click
         If MsgBox("Confirm You want to Delete Trace Web Pages", vbYesNo) = vbYes Then
             ' SharedFolder is joined without a separator here and elsewhere, so it must end with
             ' one.
@@ -215,7 +215,7 @@ Partial Public Class frmSchedule
         End If
     End Sub
 
-    Private Sub AllScheduleItemsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AllScheduleItemsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AllScheduleItemsToolStripMenuItem.Click
         If dgSchedule.RowCount = 0 Then Exit Sub 'no data to copy
         If dgSchedule.CurrentCell.RowIndex < 0 Then Exit Sub
 
@@ -250,7 +250,7 @@ Partial Public Class frmSchedule
         End If
     End Sub
 
-    Private Sub ThisScheduleItemToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ThisScheduleItemToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ThisScheduleItemToolStripMenuItem.Click
         If dgSchedule.RowCount = 0 Then Exit Sub 'no data to copy
         If dgSchedule.CurrentCell.RowIndex < 0 Then Exit Sub
 
@@ -273,7 +273,7 @@ Partial Public Class frmSchedule
         End If
     End Sub
 
-    Private Sub ProcessToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ProcessToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProcessToolStripMenuItem.Click
         Dim dlgFile As New OpenFileDialog
         Dim sFile, myscheduleID As String
         Dim myScheduleDoc As New clsScheduleDoc
@@ -293,7 +293,7 @@ Partial Public Class frmSchedule
 
     End Sub
 
-    Private Sub ResetFormLocationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ResetFormLocationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResetFormLocationToolStripMenuItem.Click
         Me.WindowState = FormWindowState.Normal
         ' Fixed position and size, used to bring the window back when it has been lost off screen.
         Me.Left = 162
@@ -302,13 +302,13 @@ Partial Public Class frmSchedule
         Me.Height = 446
     End Sub
 
-    Private Sub btnItemStats_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnItemStats_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnItemStats.Click
         frmItemHistory.Show()
         frmItemHistory.LoadScheduleItem(SelectID)
 
     End Sub
 
-    Private Sub OptionButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OptionButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OptionButton.Click
         EditOptions()
     End Sub
 
@@ -317,38 +317,38 @@ Partial Public Class frmSchedule
         frmOptions.LoadScheduleItem(SelectID)
     End Sub
 
-    Private Sub OptionsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OptionsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OptionsToolStripMenuItem.Click
         EditOptions()
     End Sub
 
-    Private Sub FilterToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FilterToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FilterToolStripMenuItem1.Click
         frmScheduleFilter.Show()
         frmScheduleFilter.LoadScheduleItem(SelectID)
     End Sub
 
-    Private Sub StatisticsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub StatisticsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StatisticsToolStripMenuItem.Click
         frmItemHistory.Show()
         frmItemHistory.LoadScheduleItem(SelectID)
     End Sub
 
-    Private Sub ManageListsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ManageListsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ManageListsToolStripMenuItem.Click
         frmEditList.Show()
     End Sub
 
-    Private Sub cmbFreq_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmbFreq_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbFreq.SelectedIndexChanged
         LoadGrid()
     End Sub
 
-    Private Sub cmbFilter_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmbFilter_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbFilter.SelectedIndexChanged
         LoadGrid()
     End Sub
 
-    Private Sub TestSettingsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TestSettingsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TestSettingsToolStripMenuItem.Click
         Dim myDiagnostic As New LanmeLin.frmDiagnosis
         myDiagnostic.Show()
     End Sub
 
-    Private Sub ProcessRemoteFolderToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ProcessRemoteFolderToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProcessRemoteFolderToolStripMenuItem.Click
         ' With no server messages waiting, ProcessRemote is not called.
         Dim MsgCount As Integer = ServerMsgCount()
         If MsgCount = 0 Then
@@ -360,7 +360,7 @@ Partial Public Class frmSchedule
         MsgBox("Remote Messages Processed")
     End Sub
 
-    Private Sub OpenScheduleDatabaseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OpenScheduleDatabaseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenScheduleDatabaseToolStripMenuItem.Click
         Dim dlgFile As New OpenFileDialog
         dlgFile.Filter = "Schedule Database (schedule.xml)|schedule.xml|All Files|*.*"
 
@@ -378,7 +378,7 @@ Partial Public Class frmSchedule
 
     End Sub
 
-    Private Sub UserManualMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub UserManualMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UserManualMenuItem.Click
         Try
             System.Diagnostics.Process.Start("http:\\www.product-help.example\Help\AlraTroSuite.pdf")
         Catch ex As Exception
@@ -386,7 +386,7 @@ Partial Public Class frmSchedule
         End Try
     End Sub
 
-    Private Sub LatestVersionMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub LatestVersionMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LatestVersionMenuItem.Click
         Try
             System.Diagnostics.Process.Start("http://www.product-help.example/Help/version.htm")
         Catch ex As Exception
@@ -394,7 +394,7 @@ Partial Public Class frmSchedule
         End Try
     End Sub
 
-    Private Sub MaximumAdjustmentToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MaximumAdjustmentToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MaximumAdjustmentToolStripMenuItem.Click
         Dim DateField As String = GetUserReg("Software\AlraTro\Explorer\System", "DateFieldMinAdjustment")
         ' "blank" is only for the message; nothing is written back unless a new value is accepted.
         If DateField = "" Then DateField = "blank"

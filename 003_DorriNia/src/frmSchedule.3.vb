@@ -5,7 +5,7 @@ Imports System.IO
 Partial Public Class frmSchedule
     Inherits System.Windows.Forms.Form
 
-    Private Sub RunReportInViewerFormToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RunReportInViewerFormToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RunReportInViewerFormToolStripMenuItem.Click
         ' With no rows there is no current cell to read below.
         If dgSchedule.RowCount = 0 Then Exit Sub
         'determine which report we intend to see
@@ -31,19 +31,19 @@ Partial Public Class frmSchedule
 
     End Sub
 
-    Private Sub EncryptionToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub EncryptionToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EncryptionToolStripMenuItem.Click
         Dim f As New frmEncryptionSetting
         ' Each click opens a separate non-modal settings window.
         f.Show()
     End Sub
 
-    Private Sub BackupScheduleDatabaseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BackupScheduleDatabaseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BackupScheduleDatabaseToolStripMenuItem.Click
         LanmeLin.AlraTro.AlraTroShared.ProcessBackup()
         ' The note carries only the two-digit month, e.g. "Backup Created for 07" in July.
         SaveHistory("History.xml", "AlraTro Scheduler", "Schedule", "Backup", "", Now, Now, "Backup Created for " & Now.ToString("MM"), "", "")
     End Sub
 
-    Private Sub RestoreScheduleDatabaseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RestoreScheduleDatabaseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RestoreScheduleDatabaseToolStripMenuItem.Click
         Dim Ofiledialog As New OpenFileDialog
         ' Backups are picked by their Schedule*.xml name.
         Ofiledialog.Filter = "Schedule Backup|Schedule*.xml|All Files (*.*)|*.*"
@@ -68,7 +68,7 @@ Partial Public Class frmSchedule
         End If
     End Sub
 
-    Private Sub SendTestMessageToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SendTestMessageToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SendTestMessageToolStripMenuItem.Click
         frmSendReport.Show()
     End Sub
 End Class
