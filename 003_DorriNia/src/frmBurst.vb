@@ -928,7 +928,7 @@ Public Class frmBurst
     End If
   End Sub
 
-  Private Sub cmbOutput_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub cmbOutput_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbOutput.SelectedIndexChanged
     ShowOutputOptions()
   End Sub
 

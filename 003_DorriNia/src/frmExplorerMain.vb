@@ -850,10 +850,10 @@ Public Class frmExplorerMain
         '*Appropriate Help File for this form. Checks for Local Help File. If not present opens the online
         'version of the viewer Help file. 
         '****************************************************************************************************       
-        If System.IO.Directory.Exists(LanmeLin.AlraTro.SharedFolder() & "Help") = True Then
-            System.Diagnostics.Process.Start(LanmeLin.AlraTro.SharedFolder() & "Help\Viewer.htm")
-        ElseIf System.IO.Directory.Exists(LanmeLin.AlraTro.ApplicationFolder() & "Help") = True Then
-            System.Diagnostics.Process.Start(LanmeLin.AlraTro.ApplicationFolder() & "Help\Viewer.htm")
+        If System.IO.Directory.Exists(LanmeLin.AlraTro.AlraTroShared.SharedFolder() & "Help") = True Then
+            System.Diagnostics.Process.Start(LanmeLin.AlraTro.AlraTroShared.SharedFolder() & "Help\Viewer.htm")
+        ElseIf System.IO.Directory.Exists(LanmeLin.AlraTro.AlraTroShared.ApplicationFolder() & "Help") = True Then
+            System.Diagnostics.Process.Start(LanmeLin.AlraTro.AlraTroShared.ApplicationFolder() & "Help\Viewer.htm")
         Else
             System.Diagnostics.Process.Start("http:\\www.alratro.example\Help\viewer.htm")
         End If
