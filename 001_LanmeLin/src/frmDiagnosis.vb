@@ -1,0 +1,48 @@
+Imports System.IO
+Imports LanmeLin.AlraTro
+
+''' <summary>
+''' Shows the platform page of this machine: shared folder and its source, memory, drives and
+''' printers. The page is written once a session (the program deletes it when it starts).
+''' </summary>
+Public Class frmDiagnosis
+
+    Private Sub frmDiagnosis_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        LoadFormSettings()
+        If File.Exists(WebFolder() & "Platform.html") = False Then SavePlatformWebPage("Platform.html", "AlraTro Platform Details")
+        wbDiagnosis.Navigate(WebFolder() & "Platform.html")
+    End Sub
+
+    Private Sub frmDiagnosis_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        SaveFormSettings()
+    End Sub
+
+    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
+        Me.Close()
+    End Sub
+
+    Private Sub SaveFormSettings()
+        If Me.WindowState = FormWindowState.Normal Then
+            SetUserReg("Software\AlraTro\Explorer\Forms\Diagnosis", "Top", Me.Top.ToString)
+            SetUserReg("Software\AlraTro\Explorer\Forms\Diagnosis", "Left", Me.Left.ToString)
+            SetUserReg("Software\AlraTro\Explorer\Forms\Diagnosis", "Height", Me.Height.ToString)
+            SetUserReg("Software\AlraTro\Explorer\Forms\Diagnosis", "Width", Me.Width.ToString)
+        End If
+    End Sub
+
+    Private Sub LoadFormSettings()
+        Dim Val As String
+
+        Val = GetUserReg("Software\AlraTro\Explorer\Forms\Diagnosis", "Top")
+        If Val <> "" Then Me.Top = CType(Val, Integer)
+
+        Val = GetUserReg("Software\AlraTro\Explorer\Forms\Diagnosis", "Left")
+        If Val <> "" Then Me.Left = CType(Val, Integer)
+
+        Val = GetUserReg("Software\AlraTro\Explorer\Forms\Diagnosis", "Height")
+        If Val <> "" Then Me.Height = CType(Val, Integer)
+
+        Val = GetUserReg("Software\AlraTro\Explorer\Forms\Diagnosis", "Width")
+        If Val <> "" Then Me.Width = CType(Val, Integer)
+    End Sub
+End Class
