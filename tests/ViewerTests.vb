@@ -1,0 +1,132 @@
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Threading
+Imports CrystalDecisions.CrystalReports.Engine
+Imports DorriNia
+
+Public Class ViewerTests
+    ''' <summary>
+    ''' The stand-in's sample report, found by walking up from the test assembly to the repository.
+    ''' </summary>
+    Private Function SampleReport() As String
+        Dim myFolder As String = AppDomain.CurrentDomain.BaseDirectory
+        While Not File.Exists(Path.Combine(myFolder, "stubs", "CrystalDecisions", "Sample.rpt"))
+            myFolder = Path.GetDirectoryName(myFolder.TrimEnd("/"c, "\"c))
+        End While
+        Return Path.Combine(myFolder, "stubs", "CrystalDecisions", "Sample.rpt")
+    End Function
+
+    <Fact>
+    Public Sub MainWithoutLicenceOpensOnlyTheActivationForm()
+        TestSetup.NewSharedFolder()
+        Dim Seen As New List(Of String)
+        ' Main runs its own message loop, so it gets a thread of its own; a background thread
+        ' cannot keep the test run alive if the loop never ends.
+        Dim myThread As New Thread(
+            Sub()
+                Dim myTimer As New Timer With {.Interval = 200}
+                AddHandler myTimer.Tick,
+                    Sub()
+                        Dim myForms = Application.OpenForms.Cast(Of Form).ToList
+                        If myForms.Count = 0 Then Exit Sub
+                        myTimer.Stop()
+                        Seen.AddRange(myForms.Select(Function(f) f.GetType.Name))
+                        For Each myForm In myForms
+                            myForm.Close()
+                        Next
+                    End Sub
+                myTimer.Start()
+                DorriNia.Main.Main()
+            End Sub)
+        myThread.IsBackground = True
+        myThread.SetApartmentState(ApartmentState.STA)
+        myThread.Start()
+        Assert.True(myThread.Join(60000), "Main did not end after its forms were closed")
+        Assert.Equal({"frmActivate"}, Seen)
+    End Sub
+
+    <Fact>
+    Public Sub LoadReportFileShowsTheReportInTheViewer()
+        TestSetup.NewSharedFolder()
+        Dim myViewer As New frmExplorerMain
+        myViewer.Show()
+        Assert.Empty(MessageBoxes.ShownMessages(Sub() myViewer.LoadReportFile(SampleReport())))
+        Dim myDoc = Assert.IsType(Of ReportDocument)(myViewer.CRViewer.ReportSource)
+        Assert.Equal(SampleReport(), myDoc.FileName)
+        Assert.True(myViewer.CRViewer.Visible)
+        Assert.Equal(SampleReport(), myViewer.Text)
+        myViewer.Close()
+    End Sub
+
+    <Fact>
+    Public Sub EmailedReportReachesTheSmtpServerWithTheExportAttached()
+        Dim myShared = TestSetup.NewSharedFolder()
+        Dim mySmtp As New SmtpSink
+        File.WriteAllText(myShared & "smtpsetting.xml", "<SMTPSettingDoc><SMTPServer>127.0.0.1</SMTPServer><SMTPPort>" & mySmtp.Port & "</SMTPPort><SMTPFrom>viewer@example.com</SMTPFrom></SMTPSettingDoc>")
+        Dim myViewer As New frmExplorerMain
+        myViewer.Show()
+        myViewer.LoadReportFile(SampleReport())
+        myViewer.EmailButton.PerformClick()
+        Dim mySend = Application.OpenForms.OfType(Of frmSendReport).Single
+        mySend.txtTo.Text = "boss@example.com"
+        mySend.txtSubject.Text = "Sample"
+        mySend.cmbFormat.SelectedItem = "Text File"
+        Assert.Equal({"Email message sent to boss@example.com"}, MessageBoxes.ShownMessages(Sub() mySend.btnSend.PerformClick()).Select(Function(s) s.Substring(s.IndexOf(": ") + 2)))
+        Dim myMessage As String = mySmtp.Received()
+        Assert.Contains("boss@example.com", myMessage)
+        Assert.Matches("Content-Disposition: attachment;.*Sample\.txt", myMessage.Replace(vbCrLf & " ", " "))
+        mySend.Close()
+        myViewer.Close()
+    End Sub
+
+    ''' <summary>
+    ''' A one-message SMTP server on 127.0.0.1 that keeps what it is sent.
+    ''' </summary>
+    Private Class SmtpSink
+        Private myListener As New TcpListener(IPAddress.Loopback, 0)
+        Private myMessage As String = Nothing
+        Private myDone As New ManualResetEvent(False)
+        Public ReadOnly Port As Integer
+
+        Public Sub New()
+            myListener.Start()
+            Port = CType(myListener.LocalEndpoint, IPEndPoint).Port
+            Dim myThread As New Thread(AddressOf Serve) With {.IsBackground = True}
+            myThread.Start()
+        End Sub
+
+        Private Sub Serve()
+            Using myClient = myListener.AcceptTcpClient(), myStream = myClient.GetStream(),
+                  myReader As New StreamReader(myStream), myWriter As New StreamWriter(myStream) With {.AutoFlush = True, .NewLine = vbCrLf}
+                Dim myData As New Text.StringBuilder
+                myWriter.WriteLine("220 localhost")
+                Do
+                    Dim myLine = myReader.ReadLine()
+                    If myLine Is Nothing Then Exit Do
+                    If myLine.StartsWith("DATA", StringComparison.OrdinalIgnoreCase) Then
+                        myWriter.WriteLine("354 go ahead")
+                        Do
+                            myLine = myReader.ReadLine()
+                            If myLine Is Nothing OrElse myLine = "." Then Exit Do
+                            myData.AppendLine(myLine)
+                        Loop
+                        myMessage = myData.ToString
+                        myWriter.WriteLine("250 ok")
+                    ElseIf myLine.StartsWith("QUIT", StringComparison.OrdinalIgnoreCase) Then
+                        myWriter.WriteLine("221 bye")
+                        Exit Do
+                    Else
+                        myWriter.WriteLine("250 ok")
+                    End If
+                Loop
+            End Using
+            myListener.Stop()
+            myDone.Set()
+        End Sub
+
+        Public Function Received() As String
+            myDone.WaitOne(30000)
+            Return myMessage
+        End Function
+    End Class
+End Class
