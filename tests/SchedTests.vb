@@ -1,0 +1,89 @@
+Public Class SchedTests
+    Private Shared Function Record(ByVal ID As String, ByVal Fields As String) As String
+        Return "<ScheduleRecord><ScheduleID>" & ID & "</ScheduleID>" & Fields & "</ScheduleRecord>"
+    End Function
+
+    Private Shared Function LoadSchedule(ByVal SharedDir As String) As clsScheduleDoc
+        Dim myDoc As New clsScheduleDoc
+        myDoc.LoadDoc(SharedDir & "schedule.xml", "Schedule")
+        Return myDoc
+    End Function
+
+    ''' <summary>
+    ''' A copy-file disk command, due at NextRun, that copies Source into the To folder.
+    ''' </summary>
+    Private Shared Function CopyItem(ByVal ID As String, ByVal SharedDir As String, ByVal NextRun As Date) As String
+        Directory.CreateDirectory(SharedDir & "From" & ID)
+        File.WriteAllText(SharedDir & "From" & ID & "/a.txt", "a")
+        Directory.CreateDirectory(SharedDir & "To" & ID)
+        Return Record(ID, "<Application>Disk Command</Application><ScheduleFrequency>Daily</ScheduleFrequency>" & _
+                      "<DiskAction>Copy File</DiskAction><DiskFrom>" & SharedDir & "From" & ID & "/a.txt</DiskFrom>" & _
+                      "<DiskTo>" & SharedDir & "To" & ID & "</DiskTo><NextRun>" & AlraTroShared.InternalDateTimeFormat(NextRun) & "</NextRun>")
+    End Function
+
+    <Fact>
+    Public Sub DiskItemLeavesExportHistoryAndLastRun()
+        Dim SharedDir As String = TestSetup.NewSharedFolder()
+        Dim Report As String = Path.GetFullPath(Path.Combine(AppContext.BaseDirectory, "..", "..", "..", "..", "stubs", "CrystalDecisions", "Sample.rpt"))
+        Dim OutFile As String = SharedDir & "Out/Sample.pdf"
+        File.WriteAllText(SharedDir & "schedule.xml", "<Schedule>" & Record("1", "<Application>Crystal Report</Application><ScheduleFile>" & Report & _
+                          "</ScheduleFile><Destination>Disk</Destination><OutputFormat>Acrobat File</OutputFormat><OutputFile>" & OutFile & "</OutputFile>") & "</Schedule>")
+
+        AlraTroShared.ProcessScheduleItem(Nothing, "1")
+
+        Assert.True(File.Exists(OutFile))
+        Dim myDoc As clsScheduleDoc = LoadSchedule(SharedDir)
+        Assert.StartsWith("Disk Export to", myDoc.GetField("ScheduleID", "1", "LastRunMsg"))
+        Assert.StartsWith(Today.ToString("yyyy/MM/dd"), myDoc.GetField("ScheduleID", "1", "LastRun"))
+        Assert.Contains("Disk Export to", File.ReadAllText(SharedDir & "schedulehistory.xml"))
+    End Sub
+
+    <Fact>
+    Public Sub NextRunMovesByDailyAndWeeklyFrequency()
+        Dim SharedDir As String = TestSetup.NewSharedFolder()
+        Dim Past As Date = AlraTroShared.DateTimeExtract(AlraTroShared.InternalDateTimeFormat(Now.AddMinutes(-5)))
+        Dim NextRun As String = "<NextRun>" & AlraTroShared.InternalDateTimeFormat(Past) & "</NextRun>"
+        File.WriteAllText(SharedDir & "schedule.xml", "<Schedule>" & Record("1", "<ScheduleFrequency>Daily</ScheduleFrequency>" & NextRun) & _
+                          Record("2", "<ScheduleFrequency>Weekly</ScheduleFrequency>" & NextRun) & "</Schedule>")
+        Dim myDoc As clsScheduleDoc = LoadSchedule(SharedDir)
+
+        myDoc.ProcessSetNextRunField("1")
+        myDoc.ProcessSetNextRunField("2")
+
+        myDoc = LoadSchedule(SharedDir)
+        Assert.Equal(AlraTroShared.InternalDateTimeFormat(Past.AddDays(1)), myDoc.GetField("ScheduleID", "1", "NextRun"))
+        Assert.Equal(AlraTroShared.InternalDateTimeFormat(Past.AddDays(7)), myDoc.GetField("ScheduleID", "2", "NextRun"))
+    End Sub
+
+    <Fact>
+    Public Sub EngineRunsTheDueItemOnly()
+        Dim SharedDir As String = TestSetup.NewSharedFolder()
+        File.WriteAllText(SharedDir & "schedule.xml", "<Schedule>" & CopyItem("1", SharedDir, Now.AddMinutes(-5)) & CopyItem("2", SharedDir, Now.AddDays(1)) & "</Schedule>")
+        Dim Engine As New clsScheduleEngine
+        Engine.LoadDoc(SharedDir & "schedule.xml", "Schedule")
+
+        Engine.RunDueItems()
+
+        Assert.True(File.Exists(SharedDir & "To1/a.txt"))
+        Assert.False(File.Exists(SharedDir & "To2/a.txt"))
+        Dim myDoc As clsScheduleDoc = LoadSchedule(SharedDir)
+        Assert.NotEqual("", myDoc.GetField("ScheduleID", "1", "LastRun"))
+        Assert.False(AlraTroShared.IsPastDateTime(myDoc.GetField("ScheduleID", "1", "NextRun")))
+        Assert.Equal("", myDoc.GetField("ScheduleID", "2", "LastRun"))
+        Assert.False(AlraTroShared.IsBusy())
+    End Sub
+
+    <Fact>
+    Public Sub SuspendedEngineRunsNothing()
+        Dim SharedDir As String = TestSetup.NewSharedFolder()
+        File.WriteAllText(SharedDir & "schedule.xml", "<Schedule>" & CopyItem("1", SharedDir, Now.AddMinutes(-5)) & "</Schedule>")
+        AlraTroShared.SetSuspended()
+        Dim Engine As New clsScheduleEngine
+        Engine.LoadDoc(SharedDir & "schedule.xml", "Schedule")
+
+        Engine.RunDueItems()
+
+        Assert.False(File.Exists(SharedDir & "To1/a.txt"))
+        Assert.Equal("", LoadSchedule(SharedDir).GetField("ScheduleID", "1", "LastRun"))
+    End Sub
+End Class
