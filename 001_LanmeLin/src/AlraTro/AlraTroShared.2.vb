@@ -543,7 +543,7 @@ Partial Public Class AlraTroShared
         Loop
 
     End Function
-    Public Shared Function InvalidEmail(ByVal EmailAddress As String, ByVal AllowBlanks As Boolean) As Boolean
+    Public Shared Function InvalidEmail(ByVal EmailAddress As String, Optional ByVal AllowBlanks As Boolean = False) As Boolean
 
         If EmailAddress = "" Then
             If AllowBlanks Then

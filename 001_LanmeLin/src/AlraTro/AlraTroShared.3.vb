@@ -13,7 +13,7 @@ Namespace AlraTro
 
 #Region "Registry Functions"
 
-        Public Shared Sub SetBatch(ByVal Id As String, ByVal myItem As String)
+        Public Shared Sub SetBatch(ByVal Id As String, Optional ByVal myItem As String = "")
 
             Try
 

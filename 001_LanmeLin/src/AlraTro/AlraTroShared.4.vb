@@ -130,7 +130,7 @@ Partial Public Class AlraTroShared
     ''' Sets each main-report parameter from ParameterList and returns an HTML log of what was
     ''' tried; a report with no parameters returns at once.
     ''' </summary>
-    Public Shared Function LoadParameter(ByRef CrystalDoc As ReportDocument, ByVal ScheduleID As String, ByVal ParameterList As clsReportParameters, ByVal myTagFile As String, ByVal myTimeZone As String) As String
+    Public Shared Function LoadParameter(ByRef CrystalDoc As ReportDocument, ByVal ScheduleID As String, ByVal ParameterList As clsReportParameters, Optional ByVal myTagFile As String = "", Optional ByVal myTimeZone As String = "") As String
         Dim CurrentVal As ParameterDiscreteValue
         Dim i As Integer
         Dim crParameterFieldDefinition As ParameterFieldDefinition

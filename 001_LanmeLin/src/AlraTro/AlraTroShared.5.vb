@@ -142,7 +142,7 @@ Namespace AlraTro
         End Sub
         Public Shared Sub SaveHistory(ByVal HistoryFile As String, ByVal myApp As String, ByVal myTask As String, ByVal myID As String, _
                              ByVal FileRef As String, ByVal myStart As DateTime, ByVal myEnd As DateTime, ByVal myComment As String, _
-                             ByVal StatsVal As String, ByVal StatsField As String)
+                             Optional ByVal StatsVal As String = "", Optional ByVal StatsField As String = "")
             Dim HistoryDoc As New clsHistory
             ' An empty file name skips logging. A name without a backslash is placed in the shared
             ' folder.
@@ -260,7 +260,7 @@ Namespace AlraTro
         End Sub
 #End Region
 #Region "String Replacement Functions"
-        Public Shared Function ProcessFields(ByVal s As String, ByVal Id As String, ByVal xParameter As clsReportParameters, ByVal TagFile As String, ByVal MyTimeZone As String) As String
+        Public Shared Function ProcessFields(ByVal s As String, ByVal Id As String, ByVal xParameter As clsReportParameters, ByVal TagFile As String, Optional ByVal MyTimeZone As String = "") As String
             Dim myStartPos As Integer = s.IndexOf("<")
             Dim myEndPos As Integer
             Dim myFile As String

@@ -191,7 +191,7 @@ Partial Public Class AlraTroShared
     Public Shared Function WebFolder() As String
         WebFolder = SharedFolder() & "Web\"
     End Function
-    Public Shared Sub SaveWebPage(ByVal PageFile As String, ByVal PageHeading As String, ByVal PageContents As String, ByVal WithoutLinks As Boolean)
+    Public Shared Sub SaveWebPage(ByVal PageFile As String, ByVal PageHeading As String, ByVal PageContents As String, Optional ByVal WithoutLinks As Boolean = False)
         Try
             ' Overwrites any existing page. Write errors are logged to the event log and are not
             ' raised to the caller.
