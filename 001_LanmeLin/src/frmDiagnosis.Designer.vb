@@ -23,20 +23,23 @@ Partial Class frmDiagnosis
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmDiagnosis))
-        Me.wbDiagnosis = New System.Windows.Forms.WebBrowser()
+        Me.txtDiagnosis = New System.Windows.Forms.TextBox()
         Me.btnClose = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
-        'wbDiagnosis
+        'txtDiagnosis
         '
-        Me.wbDiagnosis.Location = New System.Drawing.Point(12, 12)
-        Me.wbDiagnosis.Name = "wbDiagnosis"
-        Me.wbDiagnosis.Size = New System.Drawing.Size(660, 400)
-        Me.wbDiagnosis.TabIndex = 0
-        Me.wbDiagnosis.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.txtDiagnosis.Location = New System.Drawing.Point(12, 12)
+        Me.txtDiagnosis.Name = "txtDiagnosis"
+        Me.txtDiagnosis.Size = New System.Drawing.Size(660, 400)
+        Me.txtDiagnosis.TabIndex = 0
+        Me.txtDiagnosis.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.wbDiagnosis.MinimumSize = New System.Drawing.Size(20, 20)
+        Me.txtDiagnosis.Multiline = True
+        Me.txtDiagnosis.ReadOnly = True
+        Me.txtDiagnosis.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
+        Me.txtDiagnosis.BackColor = System.Drawing.SystemColors.Window
         '
         'btnClose
         '
@@ -54,7 +57,7 @@ Partial Class frmDiagnosis
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(684, 453)
         Me.Controls.Add(Me.btnClose)
-        Me.Controls.Add(Me.wbDiagnosis)
+        Me.Controls.Add(Me.txtDiagnosis)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Name = "frmDiagnosis"
         Me.Text = "Diagnostics"
@@ -62,6 +65,6 @@ Partial Class frmDiagnosis
         Me.PerformLayout()
 
     End Sub
-    Friend WithEvents wbDiagnosis As System.Windows.Forms.WebBrowser
+    Friend WithEvents txtDiagnosis As System.Windows.Forms.TextBox
     Friend WithEvents btnClose As System.Windows.Forms.Button
 End Class

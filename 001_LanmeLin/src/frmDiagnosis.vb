@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Text.RegularExpressions
 Imports LanmeLin.AlraTro
 
 ''' <summary>
@@ -10,8 +11,20 @@ Public Class frmDiagnosis
     Private Sub frmDiagnosis_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LoadFormSettings()
         If File.Exists(WebFolder() & "Platform.html") = False Then SavePlatformWebPage("Platform.html", "AlraTro Platform Details")
-        wbDiagnosis.Navigate(WebFolder() & "Platform.html")
+        txtDiagnosis.Text = PageText(File.ReadAllText(WebFolder() & "Platform.html"))
+        txtDiagnosis.SelectionStart = 0
     End Sub
+
+    ''' <summary>
+    ''' The page as plain lines: each line or paragraph break becomes a new line and the other
+    ''' tags, with the page's style sheet, are left out.
+    ''' </summary>
+    Private Function PageText(ByVal Html As String) As String
+        Html = Regex.Replace(Html, "<head>.*?</head>", "", RegexOptions.Singleline Or RegexOptions.IgnoreCase)
+        Html = Regex.Replace(Html, "[\r\n]", "")
+        Html = Regex.Replace(Html, "</br>|<br>|</p>|</h1>|</h2>", vbCrLf, RegexOptions.IgnoreCase)
+        Return System.Net.WebUtility.HtmlDecode(Regex.Replace(Html, "<[^>]*>", ""))
+    End Function
 
     Private Sub frmDiagnosis_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
         SaveFormSettings()

@@ -1,0 +1,97 @@
+Imports System.IO
+Imports System.Xml
+Imports LanmeLin.AlraTro
+
+''' <summary>
+''' Shows the records SaveHistory writes: the scheduler, bursting, desktop and viewer history
+''' files of the shared folder, one row a record and one column a field.
+''' </summary>
+Public Class frmViewHistory
+
+    Private Sub frmViewHistory_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        LoadFormSettings()
+        LoadFileCombo()
+    End Sub
+
+    Private Sub frmViewHistory_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        SaveFormSettings()
+    End Sub
+
+    Private Sub LoadFileCombo()
+        Dim myName As String
+        cmbHistoryFile.Items.Clear()
+        For Each myFile As String In Directory.GetFiles(SharedFolder(), "*.xml")
+            myName = Path.GetFileName(myFile)
+            ' burstdetail.xml holds the bursting run's line by line history.
+            If myName.ToLower.Contains("history") Or myName.ToLower = "burstdetail.xml" Then cmbHistoryFile.Items.Add(myName)
+        Next
+        If cmbHistoryFile.Items.Count > 0 Then cmbHistoryFile.SelectedIndex = 0
+    End Sub
+
+    Private Sub LoadGrid(ByVal HistoryFile As String)
+        Dim xHistory As New clsRecordDoc
+        Dim myRow As Integer
+        dgHistory.Rows.Clear()
+        dgHistory.Columns.Clear()
+        xHistory.LoadDoc(HistoryFile, "History")
+        ' Each element under the root is one record, and each of its elements one column, added
+        ' the first time a record holds it.
+        For Each xRecord As XmlNode In xHistory.xmlDoc.DocumentElement.ChildNodes
+            If xRecord.NodeType <> XmlNodeType.Element Then Continue For
+            For Each xField As XmlNode In xRecord.ChildNodes
+                If xField.NodeType <> XmlNodeType.Element Then Continue For
+                If Not dgHistory.Columns.Contains(xField.Name) Then dgHistory.Columns.Add(xField.Name, xField.Name)
+            Next
+            ' A grid with no columns takes no rows, so a record with no fields is skipped.
+            If dgHistory.Columns.Count = 0 Then Continue For
+            myRow = dgHistory.Rows.Add()
+            For Each xField As XmlNode In xRecord.ChildNodes
+                If xField.NodeType <> XmlNodeType.Element Then Continue For
+                dgHistory.Rows(myRow).Cells(xField.Name).Value = xField.InnerText
+            Next
+        Next
+        Me.Text = "History: " & Path.GetFileName(HistoryFile) & " (" & dgHistory.Rows.Count.ToString & " records)"
+    End Sub
+
+    Private Sub cmbHistoryFile_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbHistoryFile.SelectedIndexChanged
+        If cmbHistoryFile.Text = "" Then Exit Sub
+        LoadGrid(SharedFolder() & cmbHistoryFile.Text)
+    End Sub
+
+    Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
+        If cmbHistoryFile.Text = "" Then
+            LoadFileCombo()
+        Else
+            LoadGrid(SharedFolder() & cmbHistoryFile.Text)
+        End If
+    End Sub
+
+    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
+        Me.Close()
+    End Sub
+
+    Private Sub SaveFormSettings()
+        If Me.WindowState = FormWindowState.Normal Then
+            SetUserReg("Software\AlraTro\Explorer\Forms\ViewHistory", "Top", Me.Top.ToString)
+            SetUserReg("Software\AlraTro\Explorer\Forms\ViewHistory", "Left", Me.Left.ToString)
+            SetUserReg("Software\AlraTro\Explorer\Forms\ViewHistory", "Height", Me.Height.ToString)
+            SetUserReg("Software\AlraTro\Explorer\Forms\ViewHistory", "Width", Me.Width.ToString)
+        End If
+    End Sub
+
+    Private Sub LoadFormSettings()
+        Dim Val As String
+
+        Val = GetUserReg("Software\AlraTro\Explorer\Forms\ViewHistory", "Top")
+        If Val <> "" Then Me.Top = CType(Val, Integer)
+
+        Val = GetUserReg("Software\AlraTro\Explorer\Forms\ViewHistory", "Left")
+        If Val <> "" Then Me.Left = CType(Val, Integer)
+
+        Val = GetUserReg("Software\AlraTro\Explorer\Forms\ViewHistory", "Height")
+        If Val <> "" Then Me.Height = CType(Val, Integer)
+
+        Val = GetUserReg("Software\AlraTro\Explorer\Forms\ViewHistory", "Width")
+        If Val <> "" Then Me.Width = CType(Val, Integer)
+    End Sub
+End Class
