@@ -1,0 +1,93 @@
+Imports CrystalDecisions.CrystalReports.Engine
+Imports LanmeLin.AlraTro
+
+''' <summary>
+''' Edits the report parameter values of one schedule item, which a scheduled run of the item
+''' applies to its report. Main.ShowScheduleForm("Parameters", id) shows it, then calls
+''' LoadScheduleItem.
+''' </summary>
+Public Class frmParameters
+    Dim xParameters As clsReportParameters
+    Dim ScheduleFile As String
+    Dim ScheduleID As String = ""
+
+    Private Sub frmParameters_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        LoadFormSettings()
+    End Sub
+
+    Private Sub frmParameters_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        SaveFormSettings()
+    End Sub
+
+    Public Sub LoadScheduleItem(ByVal ItemId As String)
+        Dim xSchedule As New clsRecordDoc
+        Dim crDoc As New ReportDocument
+        Dim ReportFile As String
+        Dim i As Integer
+
+        ScheduleID = ItemId
+        ScheduleFile = SharedFolder() & "schedule.xml"
+        xSchedule.LoadDoc(ScheduleFile, "Schedule")
+        ReportFile = xSchedule.GetField("ScheduleID", ItemId, "ScheduleFile")
+        lScheduleID.Text = ItemId
+        lReportFile.Text = ReportFile
+        Me.Text = "Report Parameters for Item " & ItemId
+
+        dgParameters.Rows.Clear()
+        xParameters = New clsReportParameters
+        xParameters.LoadNamesFromReportFile(crDoc, ReportFile)
+        xParameters.LoadValuesFromXML(ScheduleFile, "Schedule", ItemId)
+        ' Only the main report's own parameters are listed, the ones a scheduled run sets.
+        For i = 0 To xParameters.ParameterCount - 1
+            If xParameters.GetParameterName(i) <> "" And xParameters.GetParameterReport(i) = "" Then
+                dgParameters.Rows.Add(xParameters.GetParameterName(i), xParameters.GetValuebyIndex(i))
+                dgParameters.Rows(dgParameters.Rows.Count - 1).Tag = i
+            End If
+        Next
+        crDoc.Close()
+    End Sub
+
+    Private Sub SaveParameters()
+        Dim xSchedule As New clsReportParameters
+        Dim myValue As String
+        If ScheduleID = "" Then Exit Sub
+        dgParameters.EndEdit()
+        xSchedule.LoadDoc(ScheduleFile, "Schedule")
+        For Each myRow As DataGridViewRow In dgParameters.Rows
+            myValue = CStr(myRow.Cells(colValue.Index).Value)
+            If myValue Is Nothing Then myValue = ""
+            xParameters.LoadValueByIndex(CInt(myRow.Tag), myValue)
+            xSchedule.SaveParameterNode(ScheduleID, CStr(myRow.Cells(colName.Index).Value), myValue, "Schedule")
+        Next
+        xSchedule.SaveDoc(ScheduleFile)
+    End Sub
+
+    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        SaveParameters()
+    End Sub
+
+    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
+        Me.Close()
+    End Sub
+
+    Private Sub SaveFormSettings()
+        If Me.WindowState = FormWindowState.Normal Then
+            SetUserReg("Software\AlraTro\Explorer\Forms\Parameters", "Top", Me.Top.ToString)
+            SetUserReg("Software\AlraTro\Explorer\Forms\Parameters", "Left", Me.Left.ToString)
+            SetUserReg("Software\AlraTro\Explorer\Forms\Parameters", "Height", Me.Height.ToString)
+        End If
+    End Sub
+
+    Private Sub LoadFormSettings()
+        Dim Val As String
+
+        Val = GetUserReg("Software\AlraTro\Explorer\Forms\Parameters", "Top")
+        If Val <> "" Then Me.Top = CType(Val, Integer)
+
+        Val = GetUserReg("Software\AlraTro\Explorer\Forms\Parameters", "Left")
+        If Val <> "" Then Me.Left = CType(Val, Integer)
+
+        Val = GetUserReg("Software\AlraTro\Explorer\Forms\Parameters", "Height")
+        If Val <> "" Then Me.Height = CType(Val, Integer)
+    End Sub
+End Class
