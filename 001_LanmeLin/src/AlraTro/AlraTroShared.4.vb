@@ -149,8 +149,8 @@ Partial Public Class AlraTroShared
             sbs.Append("No Parameters in Report</br>")
             Return sbs.ToString
         End If
-        crParameterValues = New ParameterValues
         For i = 0 To CrystalDoc.DataDefinition.ParameterFields.Count - 1
+            crParameterValues = New ParameterValues
             ParamName = CrystalDoc.DataDefinition.ParameterFields(i).Name
             sbs.Append("Processing Parameter " & i.ToString & " (" & ParamName & ") in Report</br>")
             'Only true if is a Report Level Parameter
