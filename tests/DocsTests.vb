@@ -1,0 +1,164 @@
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Threading
+Imports System.Xml
+
+''' <summary>
+''' The XML documents of the shared folder, the relative dates and the mail of LanmeLin.
+''' </summary>
+Public Class DocsTests
+
+    <Fact>
+    Public Sub SaveHistoryIsReadBackAndOldItemsAreCleanedUp()
+        Dim SharedDir As String = TestSetup.NewSharedFolder()
+        ' Called with eight arguments, as frmSchedule does.
+        AlraTroShared.SaveHistory("history.xml", "AlraTro Scheduler", "Schedule", "Old", "", Now.AddDays(-200), Now.AddDays(-200), "Old run")
+        AlraTroShared.SaveHistory("history.xml", "AlraTro Scheduler", "Schedule", "A1", "Sales.rpt", Now, Now, "Backup Created", "3", "Records")
+
+        Dim History As New clsHistory
+        History.LoadDoc(SharedDir & "history.xml", "HistoryDoc")
+        Assert.Equal(2, History.GetNodeList("HistoryItem").Count)
+        Assert.Equal("Sales.rpt", History.GetField("ItemID", "A1", "FileRef"))
+        Assert.Equal("Backup Created", History.GetField("ItemID", "A1", "Comment"))
+
+        ' Without HistorySettings.xml history is kept 90 days, so the clean-up drops the old item.
+        Dim NextRun As DateTime = AlraTroShared.CheckHistory(False)
+        Assert.True(NextRun > Now)
+        History.LoadDoc(SharedDir & "history.xml", "HistoryDoc")
+        Assert.Equal(1, History.GetNodeList("HistoryItem").Count)
+        Assert.Equal("A1", History.GetField("ItemID", "A1", "ItemID"))
+    End Sub
+
+    <Fact>
+    Public Sub ScheduleFieldSurvivesReloadAndFillsPlaceholder()
+        Dim SharedDir As String = TestSetup.NewSharedFolder()
+        Dim Schedule As New clsRecordDoc
+        Schedule.LoadDoc(SharedDir & "schedule.xml", "Schedule")
+        Schedule.SaveField("Schedule", "ScheduleRecord", "ScheduleID", "A1", "ScheduleName", "Sales")
+        Schedule.SaveField("Schedule", "ScheduleRecord", "ScheduleID", "B2", "ScheduleName", "Stock")
+        Schedule.SaveDoc(SharedDir & "schedule.xml")
+
+        Dim Reloaded As New clsRecordDoc
+        Reloaded.LoadDoc(SharedDir & "schedule.xml", "Schedule")
+        Assert.Equal("Stock", Reloaded.GetField("ScheduleID", "B2", "ScheduleName"))
+        Assert.Equal("none", Reloaded.GetField("ScheduleID", "C3", "ScheduleName", "none"))
+        ' ProcessFields, with the arguments clsBurstDoc passes, reads the field for {=...}.
+        Assert.Equal("Report Sales", AlraTroShared.ProcessFields("Report {=ScheduleName}", "A1", Nothing, ""))
+    End Sub
+
+    <Fact>
+    Public Sub TimeZoneAndEncryptionSettingSurviveSaveAndReload()
+        Dim SharedDir As String = TestSetup.NewSharedFolder()
+        Dim Zones As New clsTimeZone
+        Zones.NewTimeZone("EST")
+        Zones.FindTimeZoneValues("EST")
+        Zones.SetTimeZoneHour(-5)
+        Zones.SaveDocument()
+        Dim Settings As New clsEncryptionSetting
+        Settings.NewSetting("Payroll")
+        Settings.FindSetting("Payroll")
+        Settings.SetEncryptionKey("k3y")
+        Settings.SaveDocument()
+
+        Dim ReloadedZones As New clsTimeZone
+        ReloadedZones.LoadFile(SharedDir & "timezones.xml")
+        ReloadedZones.FindTimeZoneValues("EST")
+        Assert.Equal(-5, ReloadedZones.myTimeZoneHour())
+        Dim ReloadedSettings As New clsEncryptionSetting
+        ReloadedSettings.LoadDoc(SharedDir & "encryptionsettings.xml", "EncryptionSettingDoc")
+        ReloadedSettings.ParseEncryption()
+        Assert.Equal("k3y", ReloadedSettings.FindSettingValue("Payroll"))
+        ' A relative date in that zone is shifted by its offset.
+        Assert.Equal(Today.AddHours(-5), AlraTroShared.GetDateValueField("today", "EST"))
+    End Sub
+
+    Private Sub WriteCalendar(ByVal SharedDir As String, ByVal Fields As String)
+        File.WriteAllText(SharedDir & "businesscalendar.xml", "<BusinessCalendarDoc>" & Fields & "</BusinessCalendarDoc>")
+    End Sub
+
+    <Fact>
+    Public Sub RelativeDatesFollowTheBusinessCalendar()
+        Dim SharedDir As String = TestSetup.NewSharedFolder()
+        WriteCalendar(SharedDir, "<AccountingPeriod>Full Month</AccountingPeriod><MonthStart>0</MonthStart><WeekStart>1</WeekStart>")
+        Dim MonthEnd As Date = DateSerial(Today.Year, Today.Month, 1).AddMonths(1).AddDays(-1)
+        Assert.Equal(MonthEnd.AddYears(-1), AlraTroShared.GetDateValueField("month end lastyear", ""))
+        ' WeekStart 1 is Monday: the Monday on or before today.
+        Assert.Equal(Today.AddDays(-((Today.DayOfWeek + 6) Mod 7)), AlraTroShared.GetDateValueField("week start", ""))
+
+        ' Months that start on the 5th end on the 4th of the month after their start.
+        WriteCalendar(SharedDir, "<AccountingPeriod>Full Month</AccountingPeriod><MonthStart>5</MonthStart><MonthStartOption>Calendar Days</MonthStartOption>")
+        Dim StartMonth As Date = DateSerial(Today.Year, Today.Month, 1)
+        If Today.Day < 5 Then StartMonth = StartMonth.AddMonths(-1)
+        Assert.Equal(StartMonth.AddMonths(1).AddDays(3), AlraTroShared.GetDateValueField("month end", ""))
+    End Sub
+
+    ''' <summary>
+    ''' A one-message SMTP server on 127.0.0.1 that keeps what it receives.
+    ''' </summary>
+    Private Class SmtpSink
+        Public ReadOnly Port As Integer
+        Public Received As String = ""
+        Private ReadOnly Listener As New TcpListener(IPAddress.Loopback, 0)
+        Private ReadOnly Worker As Thread
+
+        Public Sub New()
+            Listener.Start()
+            Port = CType(Listener.LocalEndpoint, IPEndPoint).Port
+            Worker = New Thread(AddressOf Serve) With {.IsBackground = True}
+            Worker.Start()
+        End Sub
+
+        Private Sub Serve()
+            Using Client As TcpClient = Listener.AcceptTcpClient(), Stream As NetworkStream = Client.GetStream()
+                Dim Reader As New StreamReader(Stream)
+                Dim Writer As New StreamWriter(Stream) With {.AutoFlush = True, .NewLine = vbCrLf}
+                Writer.WriteLine("220 localhost")
+                Dim Line As String = Reader.ReadLine()
+                Do Until Line Is Nothing OrElse Line.StartsWith("QUIT")
+                    If Line.StartsWith("DATA") Then
+                        Writer.WriteLine("354 go on")
+                        Dim Data As New Text.StringBuilder
+                        Line = Reader.ReadLine()
+                        Do Until Line Is Nothing OrElse Line = "."
+                            Data.AppendLine(Line)
+                            Line = Reader.ReadLine()
+                        Loop
+                        Received = Data.ToString
+                    End If
+                    Writer.WriteLine("250 OK")
+                    Line = Reader.ReadLine()
+                Loop
+                Writer.WriteLine("221 bye")
+            End Using
+            Listener.Stop()
+        End Sub
+
+        Public Function WaitForMessage() As String
+            Worker.Join(20000)
+            Return Received
+        End Function
+    End Class
+
+    <Fact>
+    Public Sub SendMessageDeliversAttachmentAndInvalidAddressIsRefused()
+        Dim SharedDir As String = TestSetup.NewSharedFolder()
+        Dim Sink As New SmtpSink
+        Dim Smtp As New clsSMTPSettings
+        Smtp.SMTPServer = "127.0.0.1"
+        Smtp.SMTPPort = Sink.Port
+        Smtp.SMTPFrom = "scheduler@example.com"
+        Smtp.SaveFile(SharedDir & "smtpsetting.xml")
+        File.WriteAllText(SharedDir & "Sales.csv", "Region,Total")
+
+        AlraTroShared.SendMessage("", "manager@example.com", "", "", "Sales report", "Attached", SharedDir & "Sales.csv")
+        Dim Message As String = Sink.WaitForMessage()
+        Assert.Contains("Subject: Sales report", Message)
+        Assert.Contains("scheduler@example.com", Message)
+        Assert.Contains("Sales.csv", Message)
+
+        Assert.True(AlraTroShared.InvalidEmail("manager@example"))
+        Assert.True(AlraTroShared.InvalidEmail(""))
+        Assert.False(AlraTroShared.InvalidEmail("", True))
+        Assert.False(AlraTroShared.InvalidEmail("manager@example.com"))
+    End Sub
+End Class
