@@ -73,7 +73,7 @@ Namespace AlraTro
                 Case "Business Days"
                     Dim myCalendar As New clsBusinessCalendar
                     myCalendar.LoadDoc(SharedFolder() & "businesscalendar.xml", "BusinessCalendarDoc")
-                    Return myCalendar.GetNextBusDay(dtVal, 1).Date.Add(dtVal.TimeOfDay)
+                    Return myCalendar.GetNextBusDay(dtVal, 1)
                 Case "Weekly" : Return dtVal.AddDays(7)
                 Case "Monthly" : Return dtVal.AddMonths(1)
                 Case "Yearly" : Return dtVal.AddYears(1)
@@ -209,9 +209,6 @@ Namespace AlraTro
             LoadParameter(crDoc, ItemID, xParameters, TagFile, myTimeZone)
             If ItemField(ItemID, "ModifyRecordSelection") = "Yes" Then
                 crDoc.DataDefinition.RecordSelectionFormula = ItemField(ItemID, "NewRecordSelection")
-            End If
-            If ItemField(ItemID, "ModifyGroupSelection") = "Yes" Then
-                crDoc.DataDefinition.GroupSelectionFormula = ItemField(ItemID, "NewGroupSelection")
             End If
             LoginToDatabase(crDoc, SharedFolder() & "database.xml")
 
