@@ -7,7 +7,6 @@ Imports LanmeLin.AlraTro
 ''' LoadScheduleItem.
 ''' </summary>
 Public Class frmParameters
-    Dim xParameters As clsReportParameters
     Dim ScheduleFile As String
     Dim ScheduleID As String = ""
 
@@ -21,6 +20,7 @@ Public Class frmParameters
 
     Public Sub LoadScheduleItem(ByVal ItemId As String)
         Dim xSchedule As New clsRecordDoc
+        Dim xParameters As New clsReportParameters
         Dim crDoc As New ReportDocument
         Dim ReportFile As String
         Dim i As Integer
@@ -34,32 +34,34 @@ Public Class frmParameters
         Me.Text = "Report Parameters for Item " & ItemId
 
         dgParameters.Rows.Clear()
-        xParameters = New clsReportParameters
         xParameters.LoadNamesFromReportFile(crDoc, ReportFile)
         xParameters.LoadValuesFromXML(ScheduleFile, "Schedule", ItemId)
         ' Only the main report's own parameters are listed, the ones a scheduled run sets.
         For i = 0 To xParameters.ParameterCount - 1
             If xParameters.GetParameterName(i) <> "" And xParameters.GetParameterReport(i) = "" Then
                 dgParameters.Rows.Add(xParameters.GetParameterName(i), xParameters.GetValuebyIndex(i))
-                dgParameters.Rows(dgParameters.Rows.Count - 1).Tag = i
             End If
         Next
         crDoc.Close()
     End Sub
 
+    ''' <summary>
+    ''' The values go to the item's ParameterRecord records in parameters.xml beside the schedule
+    ''' file, where a scheduled run's LoadValuesFromXML reads them.
+    ''' </summary>
     Private Sub SaveParameters()
-        Dim xSchedule As New clsReportParameters
+        Dim xParams As New clsReportParameters
+        Dim ParameterControlFile As String = SharedFolder() & "parameters.xml"
         Dim myValue As String
         If ScheduleID = "" Then Exit Sub
         dgParameters.EndEdit()
-        xSchedule.LoadDoc(ScheduleFile, "Schedule")
+        xParams.LoadDoc(ParameterControlFile, "ScheduleParameterDoc")
         For Each myRow As DataGridViewRow In dgParameters.Rows
             myValue = CStr(myRow.Cells(colValue.Index).Value)
             If myValue Is Nothing Then myValue = ""
-            xParameters.LoadValueByIndex(CInt(myRow.Tag), myValue)
-            xSchedule.SaveParameterNode(ScheduleID, CStr(myRow.Cells(colName.Index).Value), myValue, "Schedule")
+            xParams.SaveParameterNode(ScheduleID, CStr(myRow.Cells(colName.Index).Value), myValue, "ScheduleParameterDoc")
         Next
-        xSchedule.SaveDoc(ScheduleFile)
+        xParams.SaveDoc(ParameterControlFile)
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click

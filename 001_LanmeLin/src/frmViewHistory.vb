@@ -17,32 +17,39 @@ Public Class frmViewHistory
         SaveFormSettings()
     End Sub
 
+    ''' <summary>
+    ''' Every xml file of the shared folder whose root is HistoryDoc, the files SaveHistory writes
+    ''' and ProcessHistory cleans up.
+    ''' </summary>
     Private Sub LoadFileCombo()
-        Dim myName As String
+        Dim xHistory As clsHistory
         cmbHistoryFile.Items.Clear()
         For Each myFile As String In Directory.GetFiles(SharedFolder(), "*.xml")
-            myName = Path.GetFileName(myFile)
-            ' burstdetail.xml holds the bursting run's line by line history.
-            If myName.ToLower.Contains("history") Or myName.ToLower = "burstdetail.xml" Then cmbHistoryFile.Items.Add(myName)
+            xHistory = New clsHistory
+            Try
+                xHistory.LoadDoc(myFile, "HistoryDoc")
+            Catch ex As XmlException
+                Continue For
+            End Try
+            If xHistory.RootNode = "HistoryDoc" Then cmbHistoryFile.Items.Add(Path.GetFileName(myFile))
         Next
         If cmbHistoryFile.Items.Count > 0 Then cmbHistoryFile.SelectedIndex = 0
     End Sub
 
     Private Sub LoadGrid(ByVal HistoryFile As String)
-        Dim xHistory As New clsRecordDoc
+        Dim xHistory As New clsHistory
         Dim myRow As Integer
         dgHistory.Rows.Clear()
         dgHistory.Columns.Clear()
-        xHistory.LoadDoc(HistoryFile, "History")
-        ' Each element under the root is one record, and each of its elements one column, added
-        ' the first time a record holds it.
-        For Each xRecord As XmlNode In xHistory.xmlDoc.DocumentElement.ChildNodes
-            If xRecord.NodeType <> XmlNodeType.Element Then Continue For
+        xHistory.LoadDoc(HistoryFile, "HistoryDoc")
+        ' Each HistoryItem is one row, and each of its fields one column, added the first time an
+        ' item holds it.
+        For Each xRecord As XmlNode In xHistory.GetNodeList("HistoryItem")
             For Each xField As XmlNode In xRecord.ChildNodes
                 If xField.NodeType <> XmlNodeType.Element Then Continue For
                 If Not dgHistory.Columns.Contains(xField.Name) Then dgHistory.Columns.Add(xField.Name, xField.Name)
             Next
-            ' A grid with no columns takes no rows, so a record with no fields is skipped.
+            ' A grid with no columns takes no rows, so an item with no fields is skipped.
             If dgHistory.Columns.Count = 0 Then Continue For
             myRow = dgHistory.Rows.Add()
             For Each xField As XmlNode In xRecord.ChildNodes
@@ -50,7 +57,7 @@ Public Class frmViewHistory
                 dgHistory.Rows(myRow).Cells(xField.Name).Value = xField.InnerText
             Next
         Next
-        Me.Text = "History: " & Path.GetFileName(HistoryFile) & " (" & dgHistory.Rows.Count.ToString & " records)"
+        Me.Text = "History: " & Path.GetFileName(HistoryFile) & " (" & dgHistory.Rows.Count.ToString & " items)"
     End Sub
 
     Private Sub cmbHistoryFile_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbHistoryFile.SelectedIndexChanged
