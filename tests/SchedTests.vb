@@ -25,7 +25,7 @@ Public Class SchedTests
     Public Sub DiskItemLeavesExportHistoryAndLastRun()
         Dim SharedDir As String = TestSetup.NewSharedFolder()
         Dim Report As String = Path.GetFullPath(Path.Combine(AppContext.BaseDirectory, "..", "..", "..", "..", "stubs", "CrystalDecisions", "Sample.rpt"))
-        Dim OutFile As String = SharedDir & "Out/Sample.pdf"
+        Dim OutFile As String = SharedDir & "Sample.pdf"
         File.WriteAllText(SharedDir & "schedule.xml", "<Schedule>" & Record("1", "<Application>Crystal Report</Application><ScheduleFile>" & Report & _
                           "</ScheduleFile><Destination>Disk</Destination><OutputFormat>Acrobat File</OutputFormat><OutputFile>" & OutFile & "</OutputFile>") & "</Schedule>")
 
@@ -53,6 +53,28 @@ Public Class SchedTests
         myDoc = LoadSchedule(SharedDir)
         Assert.Equal(AlraTroShared.InternalDateTimeFormat(Past.AddDays(1)), myDoc.GetField("ScheduleID", "1", "NextRun"))
         Assert.Equal(AlraTroShared.InternalDateTimeFormat(Past.AddDays(7)), myDoc.GetField("ScheduleID", "2", "NextRun"))
+    End Sub
+
+    <Fact>
+    Public Sub BusinessDaysSkipAHolidayOfTheBusinessCalendar()
+        Dim SharedDir As String = TestSetup.NewSharedFolder()
+        Dim Past As Date = AlraTroShared.DateTimeExtract(AlraTroShared.InternalDateTimeFormat(Now.AddMinutes(-5)))
+        Dim NextWeekday = Function(d As Date) As Date
+                              d = d.AddDays(1)
+                              Do While d.DayOfWeek = DayOfWeek.Saturday Or d.DayOfWeek = DayOfWeek.Sunday
+                                  d = d.AddDays(1)
+                              Loop
+                              Return d
+                          End Function
+        Dim Holiday As Date = NextWeekday(Past)
+        File.WriteAllText(SharedDir & "holidays.txt", Holiday.ToString("yyyy-MM-dd"))
+        File.WriteAllText(SharedDir & "businesscalendar.xml", "<BusinessCalendarDoc><HolidayListFile>" & SharedDir & "holidays.txt</HolidayListFile></BusinessCalendarDoc>")
+        File.WriteAllText(SharedDir & "schedule.xml", "<Schedule>" & Record("1", "<ScheduleFrequency>Business Days</ScheduleFrequency><NextRun>" & _
+                          AlraTroShared.InternalDateTimeFormat(Past) & "</NextRun>") & "</Schedule>")
+
+        LoadSchedule(SharedDir).ProcessSetNextRunField("1")
+
+        Assert.Equal(AlraTroShared.InternalDateTimeFormat(NextWeekday(Holiday)), LoadSchedule(SharedDir).GetField("ScheduleID", "1", "NextRun"))
     End Sub
 
     <Fact>
