@@ -13,8 +13,8 @@ Namespace AlraTro
     '''   ExportFile      the export's file name (a bare name goes into ExportFolder)
     '''   Parameter ParameterName="Region"   a parameter value, as clsReportParameters holds it
     '''                   ("a~b" a range, "a|b" several values, dates or keywords such as today-1)
-    '''   Formula FormulaName="Title"        a formula text
-    '''   TableMapping TableName="Orders"    the table location the report table reads instead
+    '''   Formula FormulaName="RecordSelection"  a formula text (the record selection)
+    '''   TableMapping TableName="Orders"    the database the report table reads instead
     '''   ViewerSettings  True to apply the Viewer* settings below (as in Viewer.xml) to the viewer:
     '''                   ViewerNavigator (Off), ViewerSplit, ViewerGroupTree, ViewerState
     '''                   (Maximized, Normal), ViewerTop, ViewerLeft, ViewerHeight, ViewerWidth,

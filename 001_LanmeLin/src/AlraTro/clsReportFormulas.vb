@@ -3,7 +3,8 @@ Imports CrystalDecisions.CrystalReports.Engine
 Namespace AlraTro
     ''' <summary>
     ''' Formula texts to put into a report before it is shown or exported, by formula name, such
-    ''' as a batch file's Formula FormulaName="Title" nodes.
+    ''' as a batch file's Formula FormulaName="RecordSelection" nodes. The formula a report offers
+    ''' here is its record selection, named RecordSelection.
     ''' </summary>
     Public Class clsReportFormulas
         Private myNames As New List(Of String)
@@ -20,12 +21,13 @@ Namespace AlraTro
             myTexts.Add(FormulaText)
         End Sub
 
-        ''' <summary>
-        ''' A name the report lacks raises the report's own error.
-        ''' </summary>
         Public Sub ModifyFormulas(ByRef crDoc As ReportDocument)
             For i As Integer = 0 To myNames.Count - 1
-                crDoc.DataDefinition.FormulaFields(myNames(i)).Text = myTexts(i)
+                If myNames(i) = "RecordSelection" Then
+                    crDoc.DataDefinition.RecordSelectionFormula = myTexts(i)
+                Else
+                    Throw New clsKiwiError("No formula " & myNames(i) & " in report " & crDoc.FileName)
+                End If
             Next
         End Sub
     End Class
