@@ -5,10 +5,11 @@
 Public Module TestSetup
     ''' <summary>
     ''' Makes a new empty shared folder, points AlraTro_SharedFolder at it and returns its path,
-    ''' ending with a slash as SharedFolder's callers expect.
+    ''' ending with a backslash as on Windows: SaveHistory and others tell a full path from a bare
+    ''' file name by its backslash (MONO_IOMAP=all maps it to a slash).
     ''' </summary>
     Public Function NewSharedFolder() As String
-        Dim myFolder As String = Path.Combine(Path.GetTempPath(), "AlraTroTest", Guid.NewGuid.ToString("N")) & "/"
+        Dim myFolder As String = Path.Combine(Path.GetTempPath(), "AlraTroTest", Guid.NewGuid.ToString("N")) & "\"
         Directory.CreateDirectory(myFolder)
         Environment.SetEnvironmentVariable("AlraTro_SharedFolder", myFolder)
         Return myFolder
