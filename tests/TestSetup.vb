@@ -9,8 +9,9 @@ Public Module TestSetup
     ''' file name by its backslash (MONO_IOMAP=all maps it to a slash).
     ''' </summary>
     Public Function NewSharedFolder() As String
-        Dim myFolder As String = Path.Combine(Path.GetTempPath(), "AlraTroTest", Guid.NewGuid.ToString("N")) & "\"
+        Dim myFolder As String = Path.Combine(Path.GetTempPath(), "AlraTroTest", Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(myFolder)
+        myFolder &= "\"
         Environment.SetEnvironmentVariable("AlraTro_SharedFolder", myFolder)
         Return myFolder
     End Function
