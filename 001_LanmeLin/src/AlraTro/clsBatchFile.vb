@@ -122,7 +122,7 @@ Namespace AlraTro
             Catch ex As Exception
                 Result = "ERROR:" & ex.Message & " with report " & ReportFile
             End Try
-            AlraTroShared.SaveHistory(AlraTroShared.SharedFolder() & "viewerhistory-" & Environment.UserName & ".xml", "AlraTro Explorer", "Batch", "", ReportFile, StartDate, Now(), Result, Records, "Records")
+            AlraTroShared.SaveHistory("viewerhistory-" & Environment.UserName & ".xml", "AlraTro Explorer", "Batch", "", ReportFile, StartDate, Now(), Result, Records, "Records")
             Return Result
         End Function
     End Class

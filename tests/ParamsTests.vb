@@ -1,0 +1,64 @@
+Imports CrystalDecisions.CrystalReports.Engine
+Imports CrystalDecisions.Shared
+
+''' <summary>
+''' Batch command files and report parameters, run as Main.vb and the viewer run them.
+''' </summary>
+Public Class ParamsTests
+
+    Private Function SampleReport() As String
+        Return Path.GetFullPath(Path.Combine(AppContext.BaseDirectory, "..", "..", "..", "..", "stubs", "CrystalDecisions", "Sample.rpt"))
+    End Function
+
+    Private Function RunBatch(ByVal SharedDir As String, ByVal ReportFile As String, ByVal Parameters As String) As String
+        AlraTroShared.CheckPublicFolder()
+        File.WriteAllText(SharedDir & "batch.xml", "<BatchDoc><Output>Text File</Output><ReportFile>" & ReportFile & "</ReportFile>" &
+                          "<ExportFolder>" & SharedDir & "</ExportFolder><ExportFile>Sales.txt</ExportFile>" & Parameters & "</BatchDoc>")
+        Dim xBatch As New clsBatchFile
+        xBatch.LoadFile(SharedDir & "batch.xml")
+        Return xBatch.ProcessCommand()
+    End Function
+
+    <Fact>
+    Public Sub BatchFileExportsReportWithItsParameterValues()
+        Dim SharedDir As String = TestSetup.NewSharedFolder()
+        Dim Result As String = RunBatch(SharedDir, SampleReport(),
+            "<Parameter ParameterName=""Region"">South</Parameter><Parameter ParameterName=""MinimumAmount"">500</Parameter>")
+        Assert.Equal("Disk Export to " & SharedDir & "Sales.txt", Result)
+        Dim Export As String = File.ReadAllText(SharedDir & "Sales.txt")
+        Assert.Contains("Export format: Text", Export)
+        Assert.Contains("Region = South", Export)
+        Assert.Contains("MinimumAmount = 500", Export)
+    End Sub
+
+    <Fact>
+    Public Sub BatchFileWithMissingReportEndsInReportedError()
+        Dim SharedDir As String = TestSetup.NewSharedFolder()
+        Dim Result As String = RunBatch(SharedDir, SharedDir & "Missing.rpt", "")
+        Assert.StartsWith("ERROR:", Result)
+        Assert.Contains("Missing.rpt", Result)
+        Assert.False(File.Exists(SharedDir & "Sales.txt"))
+        ' The run is logged to the viewer history with its error.
+        Dim History As New clsRecordDoc
+        History.LoadDoc(SharedDir & "viewerhistory-" & Environment.UserName & ".xml", "HistoryDoc")
+        Assert.Equal(Result, History.GetNodeList("Comment")(0).InnerText)
+    End Sub
+
+    <Fact>
+    Public Sub ParameterStringWithRangeAndSeveralValuesReachesReport()
+        Dim SharedDir As String = TestSetup.NewSharedFolder()
+        File.WriteAllText(SharedDir & "Orders.rpt", "Title: Orders" & vbLf & "Parameter: Regions|String|Discrete||Multiple" & vbLf & "Parameter: Period|Date|Range|" & vbLf)
+        Dim crDoc As New ReportDocument
+        Dim Params As New clsReportParameters
+        Params.LoadNamesFromReportFile(crDoc, SharedDir & "Orders.rpt")
+        Params.LoadValueFromString("{?Regions}North|East{?Period}2024-01-01~2024-01-31")
+        AlraTroShared.LoadParameter(crDoc, "", Params, "", "")
+
+        Dim Regions As ParameterValues = crDoc.DataDefinition.ParameterFields("Regions").CurrentValues
+        Assert.Equal({"North", "East"}, Regions.Cast(Of ParameterDiscreteValue).Select(Function(v) CStr(v.Value)))
+        Dim Period As ParameterValues = crDoc.DataDefinition.ParameterFields("Period").CurrentValues
+        Assert.Equal(1, Period.Count)
+        Assert.Equal(#1/1/2024#, CDate(CType(Period(0), ParameterRangeValue).StartValue))
+        Assert.Equal(#1/31/2024#, CDate(CType(Period(0), ParameterRangeValue).EndValue))
+    End Sub
+End Class
