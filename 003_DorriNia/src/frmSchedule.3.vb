@@ -56,7 +56,7 @@ Partial Public Class frmSchedule
                 'copy these files to their regeneration position--- schedule.xml and parameters.xml
                 File.Copy(SchedPath, SharedFolder() & "schedule.xml", True)
                 'get the corresponding parameters.xml backup for the schedule and resave it to the place---
-                Dim ParamFile As String = SharedFolder() & "Backup\" & "Parameters" & SchedPath.Substring(SchedPath.Length - 6, 2) & ".xml"
+                Dim ParamFile As String = SharedFolder() & "Backup\" & "parameters" & SchedPath.Substring(SchedPath.Length - 6, 2) & ".xml"
                 ' schedule.xml is already overwritten by this point, so a missing Parameters
                 ' backup makes this copy throw and leaves the two files unmatched.
                 File.Copy(ParamFile, SharedFolder() & "parameters.xml", True)

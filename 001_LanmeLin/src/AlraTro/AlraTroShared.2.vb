@@ -7,7 +7,7 @@ Partial Public Class AlraTroShared
     Public Shared Sub ProcessBackup()
         'Backup up Parameters and Schedule at 1 day intervals
         Dim BackupFolder As String = SharedFolder() & "Backup\"
-        Dim sSchedule As String = SharedFolder() & "Schedule.xml"
+        Dim sSchedule As String = SharedFolder() & "schedule.xml"
         Dim sParameters As String = SharedFolder() & "parameters.xml"
         Dim sScheduleCopy As String = BackupFolder & "schedule" & Today.ToString("dd") & ".xml"
         Dim sParamCopy As String = BackupFolder & "parameters" & Today.ToString("dd") & ".xml"
