@@ -66,6 +66,7 @@ Public Class ScheduleFormTests
         Dim SharedDir As String = TestSetup.NewSharedFolder()
         Dim Report As String = Path.GetFullPath(Path.Combine(AppContext.BaseDirectory, "..", "..", "..", "..", "stubs", "CrystalDecisions", "Sample.rpt"))
         Dim OutFile As String = SharedDir & "Out/Sample.pdf"
+        Directory.CreateDirectory(SharedDir & "Out")
         File.WriteAllText(SharedDir & "schedule.xml", "<Schedule>" & Record("7", "<Application>Crystal Report</Application><ScheduleFile>" & Report & _
                           "</ScheduleFile><Destination>Disk</Destination><OutputFormat>Acrobat File</OutputFormat><OutputFile>" & OutFile & "</OutputFile>") & "</Schedule>")
         Dim myForm As frmSchedule = ShowSchedule()
@@ -90,13 +91,16 @@ Public Class ScheduleFormTests
         Assert.True(File.Exists(Backup))
         File.WriteAllText(SharedDir & "schedule.xml", "<Schedule />")
 
-        ' The file dialog gets the backup's name and Open; the message boxes are answered Yes.
+        ' The file dialog gets the backup's name and Open (or Cancel, should Open not close it); the
+        ' message boxes are answered Yes.
+        Dim Tries As Integer = 0
         Dim myTimer As New Timer With {.Interval = 200}
         AddHandler myTimer.Tick,
             Sub()
                 For Each myDialog As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType.Name = "DialogForm").ToList
-                    myDialog.Controls.OfType(Of ComboBox).First().Text = Backup
-                    myDialog.Controls.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
+                    Tries += 1
+                    myDialog.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = Backup
+                    myDialog.Controls.OfType(Of Button).First(Function(b) b.Text = If(Tries > 10, "Cancel", "Open")).PerformClick()
                 Next
             End Sub
         myTimer.Start()
