@@ -259,8 +259,8 @@ Public Class ServiceMain
         End If
 
         Try
-            Process.Start("sc", sCommand)
-            If sCommand2 <> "" Then Process.Start("sc", sCommand2)
+            Process.Start("sc", sCommand).WaitForExit()
+            If sCommand2 <> "" Then Process.Start("sc", sCommand2).WaitForExit()
 
         Catch ex As Exception
             sExcep = ex
@@ -300,7 +300,7 @@ Public Class ServiceMain
         Command = "start ""AlraTro Engine"""
 
         Try
-            Process.Start("sc", Command)
+            Process.Start("sc", Command).WaitForExit()
             ServiceStart = "Scheduler Started"
         Catch ex
             ServiceStart = ex.Message
@@ -314,7 +314,7 @@ Public Class ServiceMain
         Command = "stop ""AlraTro Engine"""
 
         Try
-            Process.Start("sc", Command)
+            Process.Start("sc", Command).WaitForExit()
             ServiceStop = "Scheduler Stopped"
         Catch ex
             ServiceStop = ex.Message
