@@ -1,6 +1,3 @@
-Imports System.Collections.Generic
-Imports System.Reflection
-
 ''' <summary>
 ''' ServiceMain through its own buttons, with the service manager stand-in of stubs/ServiceProcess:
 ''' its state file lies in the test's shared folder and its sc command is put on the PATH.
@@ -15,31 +12,6 @@ Public Class ServiceManagerTests
         Dim form As New Service_Manager.ServiceMain
         form.Show()
         Return form
-    End Function
-
-    ''' <summary>
-    ''' Runs a button's work and returns the texts of the message boxes it shows, each closed by a
-    ''' timer so that no test waits on one. Mono's message box keeps its text in msgbox_text.
-    ''' </summary>
-    Private Function Messages(ByVal work As Action) As List(Of String)
-        Dim texts As New List(Of String)
-        Dim closer As New Timer With {.Interval = 100}
-        AddHandler closer.Tick, Sub()
-                                    For Each openForm As Form In Application.OpenForms.Cast(Of Form).ToList
-                                        If TypeOf openForm Is Service_Manager.ServiceMain Then Continue For
-                                        Dim textField As FieldInfo = openForm.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                                        texts.Add(If(textField Is Nothing, openForm.Text, CStr(textField.GetValue(openForm))))
-                                        openForm.Close()
-                                    Next
-                                End Sub
-        closer.Start()
-        Try
-            work()
-        Finally
-            closer.Stop()
-            closer.Dispose()
-        End Try
-        Return texts
     End Function
 
     ''' <summary>
@@ -75,18 +47,18 @@ Public Class ServiceManagerTests
             form.txtUser.Text = "scheduler"
             form.txtPassword.Text = "secret"
 
-            Dim shown = Messages(Sub() form.btnInstall.PerformClick())
-            Assert.Equal({"AlraTro Engine installed as a service"}, shown)
+            Dim shown = ShownMessages(Sub() form.btnInstall.PerformClick())
+            Assert.Equal({"Install Engine: AlraTro Engine installed as a service"}, shown)
             Assert.Equal("Stopped", form.txtStatus.Text)
             Assert.Contains("Service", form.cmbScheduler.Items.Cast(Of String))
             Assert.Equal("Remove Service", form.btnInstall.Text)
 
-            Messages(Sub() form.btnStart.PerformClick())
+            ShownMessages(Sub() form.btnStart.PerformClick())
             Assert.Equal("Running", form.txtStatus.Text)
             Assert.Equal("Stop", form.btnStart.Text)
 
-            shown = Messages(Sub() form.btnInstall.PerformClick())
-            Assert.Equal({"Cannot create or remove a service that is currently running"}, shown)
+            shown = ShownMessages(Sub() form.btnInstall.PerformClick())
+            Assert.Equal({"Remove Service: Cannot create or remove a service that is currently running"}, shown)
             Assert.Equal("Running", form.txtStatus.Text)
         Finally
             form.Close()
@@ -104,8 +76,9 @@ Public Class ServiceManagerTests
             form.txtUser.Text = "scheduler"
             form.txtPassword.Text = ""
 
-            Dim shown = Messages(Sub() form.btnInstall.PerformClick())
-            Assert.Equal({"You must specify a password for that user account"}, shown)
+            Dim shown = ShownMessages(Sub() form.btnInstall.PerformClick())
+            Assert.Single(shown)
+            Assert.EndsWith(": You must specify a password for that user account", shown(0))
             Assert.Equal("Not Installed", form.txtStatus.Text)
             Assert.False(File.Exists(sharedFolder & "services.txt"))
         Finally
