@@ -140,4 +140,25 @@ Public Class LibFormsTests
         mySettings.ParseEncryption()
         Assert.Equal("s3cret", mySettings.FindSettingValue("Payroll"))
     End Sub
+    <Fact>
+    Public Sub ParameterValueSavedOnTheFormIsTheOneAScheduledRunApplies()
+        Dim SharedDir As String = TestSetup.NewSharedFolder()
+        Dim Report As String = Path.GetFullPath(Path.Combine(AppContext.BaseDirectory, "..", "..", "..", "..", "stubs", "CrystalDecisions", "Sample.rpt"))
+        Dim OutFile As String = SharedDir & "Sample.txt"
+        File.WriteAllText(SharedDir & "schedule.xml", "<Schedule><ScheduleRecord><ScheduleID>1</ScheduleID><Application>Crystal Report</Application>" & _
+                          "<ScheduleFile>" & Report & "</ScheduleFile><Destination>Disk</Destination><OutputFormat>Text File</OutputFormat>" & _
+                          "<OutputFile>" & OutFile & "</OutputFile></ScheduleRecord></Schedule>")
+        Dim myForm As New frmParameters
+        myForm.Show()
+        myForm.LoadScheduleItem("1")
+        For Each myRow As DataGridViewRow In myForm.dgParameters.Rows
+            If CStr(myRow.Cells(0).Value) = "Region" Then myRow.Cells(1).Value = "West"
+        Next
+        myForm.btnSave.PerformClick()
+        myForm.Close()
+
+        AlraTroShared.ProcessScheduleItem(Nothing, "1")
+
+        Assert.Contains("Region = West", File.ReadAllText(OutFile))
+    End Sub
 End Class

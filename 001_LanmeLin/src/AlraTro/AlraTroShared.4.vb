@@ -32,7 +32,7 @@ Partial Public Class AlraTroShared
         Dim myScheduleDoc As New clsScheduleDoc
         ' An empty ItemID returns before the schedule file is read.
         If ItemID = "" Then Exit Sub
-        myScheduleDoc.LoadDoc(SharedFolder() & "Schedule.xml", "Schedule")
+        myScheduleDoc.LoadDoc(SharedFolder() & "schedule.xml", "Schedule")
         myScheduleDoc.ProcessItem(crDoc, ItemID, "")
 
     End Sub
