@@ -144,12 +144,12 @@ Namespace AlraTro
                              ByVal FileRef As String, ByVal myStart As DateTime, ByVal myEnd As DateTime, ByVal myComment As String, _
                              Optional ByVal StatsVal As String = "", Optional ByVal StatsField As String = "")
             Dim HistoryDoc As New clsHistory
-            ' An empty file name skips logging. A name without a backslash is placed in the shared
+            ' An empty file name skips logging. A name without a backslash or slash is placed in the shared
             ' folder.
             If HistoryFile = "" Then
                 Exit Sub
             End If
-            If HistoryFile.IndexOf("\") < 0 Then
+            If HistoryFile.IndexOfAny({"\"c, "/"c}) < 0 Then
                 HistoryFile = SharedFolder() & HistoryFile
             End If
             ' Each entry records this machine's name and the current Windows account.
