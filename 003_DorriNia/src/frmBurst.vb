@@ -724,7 +724,7 @@ Public Class frmBurst
     ' Line numbers are zero-based. Select All covers 0 to Count - 1, e.g. 0 to 9 for ten lines.
     If cmbSelect.Text = "Select All" Then
       myDoc.SelectFrom = 0
-      myDoc.SelectTo = lbBurst.Items.Count - 1
+      myDoc.SelectTo = sFileLines.Count - 1
     Else
       SettingFileName = LanmeLin.AlraTro.AlraTroShared.CheckBurstRange(txtSelectFrom.Text, txtSelectTo.Text, lbBurst.Items.Count - 1)
       Dim myStr1 As String
@@ -745,7 +745,7 @@ Public Class frmBurst
         Exit Sub
       End Try
     End If
-    mySMTP.LoadFile(LanmeLin.AlraTro.AlraTroShared.SharedFolder & "SMTPSetting.xml")
+    mySMTP.LoadFile(LanmeLin.AlraTro.AlraTroShared.SharedFolder & "smtpsetting.xml")
     myDoc.ErrorAddress = mySMTP.ErrorAddress
     ' The run is refused when the error address in the SMTP settings fails validation.
     If LanmeLin.AlraTro.AlraTroShared.InvalidEmail(myDoc.ErrorAddress, True) Then

@@ -123,11 +123,11 @@ Namespace AlraTro
                     ' value, 2 destination, 3 export type, 4 folder, address or printer, 5
                     ' subject.
                     Dim BurstFields() As String = Split(sFileLines(BurstLine), ",")
-                    CurrentMessage = BurstLine.ToString & ": " & AlraTroShared.StripQuotes(BurstFields(1)) & " - " & AlraTroShared.StripQuotes(BurstFields(4))
                     Dim BurstParameterName As String
                     Dim BurstParameterValue As String
                     Dim DestRes As String
                     If BurstFields.Count = 6 Then
+                        CurrentMessage = BurstLine.ToString & ": " & AlraTroShared.StripQuotes(BurstFields(1)) & " - " & AlraTroShared.StripQuotes(BurstFields(4))
                         BurstParameterName = AlraTroShared.StripQuotes(BurstFields(0))
                         BurstParameterValue = AlraTroShared.StripQuotes(BurstFields(1))
                         BurstTrace.AppendLine("Burst Parameter " & BurstParameterName & "=" & BurstParameterValue & "</br>")

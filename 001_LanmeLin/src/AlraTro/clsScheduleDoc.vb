@@ -278,7 +278,7 @@ Namespace AlraTro
                 myBurst.SelectFrom = CInt(ItemField(ItemID, "BurstSelectFrom"))
                 myBurst.SelectTo = CInt(ItemField(ItemID, "BurstSelectTo"))
             End If
-            mySMTP.LoadFile(SharedFolder() & "SMTPSetting.xml")
+            mySMTP.LoadFile(SharedFolder() & "smtpsetting.xml")
             myBurst.ErrorAddress = mySMTP.ErrorAddress
             myBurst.ReportName = ScheduleFile
             myBurst.BurstCount = myBurst.sFileLines.Count
