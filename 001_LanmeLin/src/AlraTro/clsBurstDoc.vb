@@ -229,17 +229,16 @@ Namespace AlraTro
                                     End Try
                                     If HasRecords Or BurstNoRecords = "Send Empty Report" Then
                                         If AlraTroShared.ApplyInBody(InBody, BurstExt) Then
-                                            ' The string returned by ExportReportToDisk is read
-                                            ' here as the exported file's path. That file's
-                                            ' content becomes the message body.
-                                            HTMLText = File.ReadAllText(ReportResMsg)
+                                            ' The exported file's content becomes the message
+                                            ' body.
+                                            HTMLText = File.ReadAllText(FileBurstSave)
                                             If BurstExt.IndexOf("HTML") >= 0 Then
                                                 ' HTML BODY
                                                 IsHTML = True
-                                                Dim HTMLFolder As String = Path.GetDirectoryName(ReportResMsg)
-                                                HTMLAttach = ReportResMsg & AlraTroShared.GetHTMLImages(HTMLText, HTMLFolder)
+                                                Dim HTMLFolder As String = Path.GetDirectoryName(FileBurstSave)
+                                                HTMLAttach = FileBurstSave & AlraTroShared.GetHTMLImages(HTMLText, HTMLFolder)
                                                 HTMLText = AlraTroShared.ModHTMLFile(HTMLText)
-                                                File.WriteAllText(ReportResMsg, HTMLText)
+                                                File.WriteAllText(FileBurstSave, HTMLText)
                                             Else
                                                 ' HTML TEXT BODY
                                                 IsHTML = False
@@ -248,7 +247,7 @@ Namespace AlraTro
                                             ' exported file plus its images. Files gathered into
                                             ' MailAttachBurst go only with the attachment path
                                             ' below.
-                                            AlraTroShared.SendMessage(MailFromBurst, MailToBurst, "", "", MailSubjectBurst, HTMLText, HTMLAttach, False)
+                                            AlraTroShared.SendMessage(MailFromBurst, MailToBurst, "", "", MailSubjectBurst, HTMLText, HTMLAttach, IsHTML)
                                             BurstTrace.AppendLine("Message sent to EMail=" & MailToBurst & "</br>")
                                             AlraTroShared.SaveHistory(DetailFile, "AlraTro Bursting", "Processing", BatchID, ReportName, ReportStartDate, Now, MailGeneric & " as message " & FileBurstSave, crdoc.Rows.Count.ToString, "Records")
                                         Else
