@@ -95,7 +95,7 @@ Public Class DocsTests
     ''' <summary>
     ''' A one-message SMTP server on 127.0.0.1 that keeps what it receives.
     ''' </summary>
-    Private Class SmtpSink
+    Friend Class SmtpSink
         Public ReadOnly Port As Integer
         Public Received As String = ""
         Private ReadOnly Listener As New TcpListener(IPAddress.Loopback, 0)
