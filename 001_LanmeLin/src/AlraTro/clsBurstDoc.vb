@@ -123,11 +123,11 @@ Namespace AlraTro
                     ' value, 2 destination, 3 export type, 4 folder, address or printer, 5
                     ' subject.
                     Dim BurstFields() As String = Split(sFileLines(BurstLine), ",")
-                    CurrentMessage = BurstLine.ToString & ": " & AlraTroShared.StripQuotes(BurstFields(1)) & " - " & AlraTroShared.StripQuotes(BurstFields(4))
                     Dim BurstParameterName As String
                     Dim BurstParameterValue As String
                     Dim DestRes As String
                     If BurstFields.Count = 6 Then
+                        CurrentMessage = BurstLine.ToString & ": " & AlraTroShared.StripQuotes(BurstFields(1)) & " - " & AlraTroShared.StripQuotes(BurstFields(4))
                         BurstParameterName = AlraTroShared.StripQuotes(BurstFields(0))
                         BurstParameterValue = AlraTroShared.StripQuotes(BurstFields(1))
                         BurstTrace.AppendLine("Burst Parameter " & BurstParameterName & "=" & BurstParameterValue & "</br>")
@@ -229,17 +229,16 @@ Namespace AlraTro
                                     End Try
                                     If HasRecords Or BurstNoRecords = "Send Empty Report" Then
                                         If AlraTroShared.ApplyInBody(InBody, BurstExt) Then
-                                            ' The string returned by ExportReportToDisk is read
-                                            ' here as the exported file's path. That file's
-                                            ' content becomes the message body.
-                                            HTMLText = File.ReadAllText(ReportResMsg)
+                                            ' The exported file's content becomes the message
+                                            ' body.
+                                            HTMLText = File.ReadAllText(FileBurstSave)
                                             If BurstExt.IndexOf("HTML") >= 0 Then
                                                 ' HTML BODY
                                                 IsHTML = True
-                                                Dim HTMLFolder As String = Path.GetDirectoryName(ReportResMsg)
-                                                HTMLAttach = ReportResMsg & AlraTroShared.GetHTMLImages(HTMLText, HTMLFolder)
+                                                Dim HTMLFolder As String = Path.GetDirectoryName(FileBurstSave)
+                                                HTMLAttach = FileBurstSave & AlraTroShared.GetHTMLImages(HTMLText, HTMLFolder)
                                                 HTMLText = AlraTroShared.ModHTMLFile(HTMLText)
-                                                File.WriteAllText(ReportResMsg, HTMLText)
+                                                File.WriteAllText(FileBurstSave, HTMLText)
                                             Else
                                                 ' HTML TEXT BODY
                                                 IsHTML = False
@@ -248,7 +247,7 @@ Namespace AlraTro
                                             ' exported file plus its images. Files gathered into
                                             ' MailAttachBurst go only with the attachment path
                                             ' below.
-                                            AlraTroShared.SendMessage(MailFromBurst, MailToBurst, "", "", MailSubjectBurst, HTMLText, HTMLAttach, False)
+                                            AlraTroShared.SendMessage(MailFromBurst, MailToBurst, "", "", MailSubjectBurst, HTMLText, HTMLAttach, IsHTML)
                                             BurstTrace.AppendLine("Message sent to EMail=" & MailToBurst & "</br>")
                                             AlraTroShared.SaveHistory(DetailFile, "AlraTro Bursting", "Processing", BatchID, ReportName, ReportStartDate, Now, MailGeneric & " as message " & FileBurstSave, crdoc.Rows.Count.ToString, "Records")
                                         Else
