@@ -219,6 +219,7 @@ Public Class frmScheduleWhere
             xLocalClipboard.WhereSubject = txtSubject.Text
             xLocalClipboard.WhereMessage = txtMessage.Text
         End If
+        xLocalClipboard.SaveNodes(LanmeLin.AlraTro.AlraTroShared.SharedFolder & "LocalClipboard.xml")
 
     End Sub
     Private Sub btnPasteClipboard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPasteClipboard.Click
