@@ -57,7 +57,7 @@ Public Class BurstTests
     Public Sub InvalidAddressGoesToTheErrorAddressOrIsLogged()
         Dim SharedDir As String = BurstItem()
         File.WriteAllText(SharedDir & "Sales.bst", """{?Region}"",""North"",""EMail"",""Text File"",""not-an-address"",""Sales for {?Region}""")
-        Dim Sink As New DocsTests.SmtpSink
+        Dim Sink As New SmtpSink
         SaveSmtp(SharedDir, Sink.Port, "errors@example.com")
 
         AlraTroShared.ProcessScheduleItem(Nothing, "1")

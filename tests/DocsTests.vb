@@ -1,6 +1,3 @@
-Imports System.Net
-Imports System.Net.Sockets
-Imports System.Threading
 Imports System.Xml
 
 ''' <summary>
@@ -92,52 +89,6 @@ Public Class DocsTests
         Assert.Equal(StartMonth.AddMonths(1).AddDays(3), AlraTroShared.GetDateValueField("month end", ""))
     End Sub
 
-    ''' <summary>
-    ''' A one-message SMTP server on 127.0.0.1 that keeps what it receives.
-    ''' </summary>
-    Friend Class SmtpSink
-        Public ReadOnly Port As Integer
-        Public Received As String = ""
-        Private ReadOnly Listener As New TcpListener(IPAddress.Loopback, 0)
-        Private ReadOnly Worker As Thread
-
-        Public Sub New()
-            Listener.Start()
-            Port = CType(Listener.LocalEndpoint, IPEndPoint).Port
-            Worker = New Thread(AddressOf Serve) With {.IsBackground = True}
-            Worker.Start()
-        End Sub
-
-        Private Sub Serve()
-            Using Client As TcpClient = Listener.AcceptTcpClient(), Stream As NetworkStream = Client.GetStream()
-                Dim Reader As New StreamReader(Stream)
-                Dim Writer As New StreamWriter(Stream) With {.AutoFlush = True, .NewLine = vbCrLf}
-                Writer.WriteLine("220 localhost")
-                Dim Line As String = Reader.ReadLine()
-                Do Until Line Is Nothing OrElse Line.StartsWith("QUIT")
-                    If Line.StartsWith("DATA") Then
-                        Writer.WriteLine("354 go on")
-                        Dim Data As New Text.StringBuilder
-                        Line = Reader.ReadLine()
-                        Do Until Line Is Nothing OrElse Line = "."
-                            Data.AppendLine(Line)
-                            Line = Reader.ReadLine()
-                        Loop
-                        Received = Data.ToString
-                    End If
-                    Writer.WriteLine("250 OK")
-                    Line = Reader.ReadLine()
-                Loop
-                Writer.WriteLine("221 bye")
-            End Using
-            Listener.Stop()
-        End Sub
-
-        Public Function WaitForMessage() As String
-            Worker.Join(20000)
-            Return Received
-        End Function
-    End Class
 
     <Fact>
     Public Sub SendMessageDeliversAttachmentAndInvalidAddressIsRefused()

@@ -1,62 +1,7 @@
-Imports System.Net
-Imports System.Net.Sockets
-Imports System.Threading
 Imports Ionic.Zip
 Imports LanmeLin
 
 Public Class LibFormsTests
-
-    ''' <summary>
-    ''' A one-connection SMTP sink on 127.0.0.1: it answers every command and keeps what the
-    ''' client sent, so a test can read the envelope and the message.
-    ''' </summary>
-    Private Class SmtpSink
-        Public ReadOnly Port As Integer
-        Public ReadOnly Received As New Text.StringBuilder
-        Private ReadOnly myListener As New TcpListener(IPAddress.Loopback, 0)
-        Private ReadOnly myThread As Thread
-
-        Public Sub New()
-            myListener.Start()
-            Port = CType(myListener.LocalEndpoint, IPEndPoint).Port
-            myThread = New Thread(AddressOf Serve) With {.IsBackground = True}
-            myThread.Start()
-        End Sub
-
-        Private Sub Serve()
-            Using myClient As TcpClient = myListener.AcceptTcpClient()
-                Dim myStream As NetworkStream = myClient.GetStream()
-                Dim myReader As New StreamReader(myStream)
-                Dim myWriter As New StreamWriter(myStream) With {.AutoFlush = True, .NewLine = vbCrLf}
-                Dim InData As Boolean = False
-                myWriter.WriteLine("220 sink")
-                Do
-                    Dim myLine As String = myReader.ReadLine()
-                    If myLine Is Nothing Then Exit Do
-                    SyncLock Received
-                        Received.AppendLine(myLine)
-                    End SyncLock
-                    If InData Then
-                        If myLine = "." Then InData = False : myWriter.WriteLine("250 queued")
-                    ElseIf myLine.StartsWith("DATA") Then
-                        InData = True : myWriter.WriteLine("354 go on")
-                    ElseIf myLine.StartsWith("QUIT") Then
-                        myWriter.WriteLine("221 bye") : Exit Do
-                    Else
-                        myWriter.WriteLine("250 OK")
-                    End If
-                Loop
-            End Using
-            myListener.Stop()
-        End Sub
-
-        Public Function Text() As String
-            myThread.Join(10000)
-            SyncLock Received
-                Return Received.ToString
-            End SyncLock
-        End Function
-    End Class
 
     <Fact>
     Public Sub SMTPSettingsSavedOnTheFormAreTheOnesSendMessageUses()
@@ -73,7 +18,7 @@ Public Class LibFormsTests
         ' No sender is given, so the From address must come from the saved settings.
         AlraTroShared.SendMessage("", "boss@alratro.example", "", "", "Monthly Sales", "See attached", "")
 
-        Dim Received As String = Sink.Text()
+        Dim Received As String = Sink.WaitForMessage()
         Assert.Contains("MAIL FROM:<reports@alratro.example>", Received)
         Assert.Contains("RCPT TO:<boss@alratro.example>", Received)
         Assert.Contains("Subject: Monthly Sales", Received)

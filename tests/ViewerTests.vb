@@ -1,5 +1,3 @@
-Imports System.Net
-Imports System.Net.Sockets
 Imports System.Threading
 Imports CrystalDecisions.CrystalReports.Engine
 Imports DorriNia
@@ -80,7 +78,7 @@ Public Class ViewerTests
         mySend.txtSubject.Text = "Sample"
         mySend.cmbFormat.SelectedItem = "Text File"
         Assert.Equal({"Email message sent to boss@example.com"}, MessageBoxes.ShownMessages(Sub() mySend.btnSend.PerformClick()).Select(Function(s) s.Substring(s.IndexOf(": ") + 2)))
-        Dim myMessage As String = mySmtp.Received()
+        Dim myMessage As String = mySmtp.WaitForMessage()
         Assert.Contains("boss@example.com", myMessage)
         Dim myAttachment = Text.RegularExpressions.Regex.Match(myMessage, "(?i)content-disposition: attachment;\s*filename=""?Sample\.txt""?\s+([A-Za-z0-9+/=\s]+)")
         Assert.True(myAttachment.Success, myMessage)
@@ -88,55 +86,4 @@ Public Class ViewerTests
         mySend.Close()
         myViewer.Close()
     End Sub
-
-    ''' <summary>
-    ''' A one-message SMTP server on 127.0.0.1 that keeps what it is sent.
-    ''' </summary>
-    Private Class SmtpSink
-        Private myListener As New TcpListener(IPAddress.Loopback, 0)
-        Private myMessage As String = Nothing
-        Private myDone As New ManualResetEvent(False)
-        Public ReadOnly Port As Integer
-
-        Public Sub New()
-            myListener.Start()
-            Port = CType(myListener.LocalEndpoint, IPEndPoint).Port
-            Dim myThread As New Thread(AddressOf Serve) With {.IsBackground = True}
-            myThread.Start()
-        End Sub
-
-        Private Sub Serve()
-            Using myClient = myListener.AcceptTcpClient(), myStream = myClient.GetStream(),
-                  myReader As New StreamReader(myStream), myWriter As New StreamWriter(myStream) With {.AutoFlush = True, .NewLine = vbCrLf}
-                Dim myData As New Text.StringBuilder
-                myWriter.WriteLine("220 localhost")
-                Do
-                    Dim myLine = myReader.ReadLine()
-                    If myLine Is Nothing Then Exit Do
-                    If myLine.StartsWith("DATA", StringComparison.OrdinalIgnoreCase) Then
-                        myWriter.WriteLine("354 go ahead")
-                        Do
-                            myLine = myReader.ReadLine()
-                            If myLine Is Nothing OrElse myLine = "." Then Exit Do
-                            myData.AppendLine(myLine)
-                        Loop
-                        myMessage = myData.ToString
-                        myWriter.WriteLine("250 ok")
-                    ElseIf myLine.StartsWith("QUIT", StringComparison.OrdinalIgnoreCase) Then
-                        myWriter.WriteLine("221 bye")
-                        Exit Do
-                    Else
-                        myWriter.WriteLine("250 ok")
-                    End If
-                Loop
-            End Using
-            myListener.Stop()
-            myDone.Set()
-        End Sub
-
-        Public Function Received() As String
-            myDone.WaitOne(30000)
-            Return myMessage
-        End Function
-    End Class
 End Class
