@@ -9,7 +9,7 @@ Imports LanmeLin.AlraTro
 Public Class frmDiagnosis
 
     Private Sub frmDiagnosis_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        LoadFormSettings()
+        LoadFormPosition(Me, "Diagnosis")
         If File.Exists(WebFolder() & "Platform.html") = False Then SavePlatformWebPage("Platform.html", "AlraTro Platform Details")
         txtDiagnosis.Text = PageText(File.ReadAllText(WebFolder() & "Platform.html"))
         txtDiagnosis.SelectionStart = 0
@@ -27,35 +27,10 @@ Public Class frmDiagnosis
     End Function
 
     Private Sub frmDiagnosis_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
-        SaveFormSettings()
+        SaveFormPosition(Me, "Diagnosis")
     End Sub
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         Me.Close()
-    End Sub
-
-    Private Sub SaveFormSettings()
-        If Me.WindowState = FormWindowState.Normal Then
-            SetUserReg("Software\AlraTro\Explorer\Forms\Diagnosis", "Top", Me.Top.ToString)
-            SetUserReg("Software\AlraTro\Explorer\Forms\Diagnosis", "Left", Me.Left.ToString)
-            SetUserReg("Software\AlraTro\Explorer\Forms\Diagnosis", "Height", Me.Height.ToString)
-            SetUserReg("Software\AlraTro\Explorer\Forms\Diagnosis", "Width", Me.Width.ToString)
-        End If
-    End Sub
-
-    Private Sub LoadFormSettings()
-        Dim Val As String
-
-        Val = GetUserReg("Software\AlraTro\Explorer\Forms\Diagnosis", "Top")
-        If Val <> "" Then Me.Top = CType(Val, Integer)
-
-        Val = GetUserReg("Software\AlraTro\Explorer\Forms\Diagnosis", "Left")
-        If Val <> "" Then Me.Left = CType(Val, Integer)
-
-        Val = GetUserReg("Software\AlraTro\Explorer\Forms\Diagnosis", "Height")
-        If Val <> "" Then Me.Height = CType(Val, Integer)
-
-        Val = GetUserReg("Software\AlraTro\Explorer\Forms\Diagnosis", "Width")
-        If Val <> "" Then Me.Width = CType(Val, Integer)
     End Sub
 End Class

@@ -8,12 +8,12 @@ Public Class frmEncryptionSetting
     Dim xEncryption As New clsEncryptionSetting
 
     Private Sub frmEncryptionSetting_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        LoadFormSettings()
+        LoadFormPosition(Me, "EncryptionSetting")
         LoadForm()
     End Sub
 
     Private Sub frmEncryptionSetting_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
-        SaveFormSettings()
+        SaveFormPosition(Me, "EncryptionSetting")
     End Sub
 
     Private Sub LoadForm()
@@ -79,22 +79,5 @@ Public Class frmEncryptionSetting
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         Me.Close()
-    End Sub
-
-    Private Sub SaveFormSettings()
-        If Me.WindowState = FormWindowState.Normal Then
-            SetUserReg("Software\AlraTro\Explorer\Forms\EncryptionSetting", "Top", Me.Top.ToString)
-            SetUserReg("Software\AlraTro\Explorer\Forms\EncryptionSetting", "Left", Me.Left.ToString)
-        End If
-    End Sub
-
-    Private Sub LoadFormSettings()
-        Dim Val As String
-
-        Val = GetUserReg("Software\AlraTro\Explorer\Forms\EncryptionSetting", "Top")
-        If Val <> "" Then Me.Top = CType(Val, Integer)
-
-        Val = GetUserReg("Software\AlraTro\Explorer\Forms\EncryptionSetting", "Left")
-        If Val <> "" Then Me.Left = CType(Val, Integer)
     End Sub
 End Class

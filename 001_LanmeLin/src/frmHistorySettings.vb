@@ -9,7 +9,7 @@ Public Class frmHistorySettings
     Dim SettingsFile As String
 
     Private Sub frmHistorySettings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        LoadFormSettings()
+        LoadFormPosition(Me, "HistorySettings")
         SettingsFile = SharedFolder() & "HistorySettings.xml"
         xHistory = New clsHistoryProcessing
         xHistory.LoadSettings(SettingsFile)
@@ -19,7 +19,7 @@ Public Class frmHistorySettings
     End Sub
 
     Private Sub frmHistorySettings_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
-        SaveFormSettings()
+        SaveFormPosition(Me, "HistorySettings")
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
@@ -31,22 +31,5 @@ Public Class frmHistorySettings
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         Me.Close()
-    End Sub
-
-    Private Sub SaveFormSettings()
-        If Me.WindowState = FormWindowState.Normal Then
-            SetUserReg("Software\AlraTro\Explorer\Forms\HistorySettings", "Top", Me.Top.ToString)
-            SetUserReg("Software\AlraTro\Explorer\Forms\HistorySettings", "Left", Me.Left.ToString)
-        End If
-    End Sub
-
-    Private Sub LoadFormSettings()
-        Dim Val As String
-
-        Val = GetUserReg("Software\AlraTro\Explorer\Forms\HistorySettings", "Top")
-        If Val <> "" Then Me.Top = CType(Val, Integer)
-
-        Val = GetUserReg("Software\AlraTro\Explorer\Forms\HistorySettings", "Left")
-        If Val <> "" Then Me.Left = CType(Val, Integer)
     End Sub
 End Class

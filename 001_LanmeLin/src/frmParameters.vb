@@ -11,11 +11,11 @@ Public Class frmParameters
     Dim ScheduleID As String = ""
 
     Private Sub frmParameters_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        LoadFormSettings()
+        LoadFormPosition(Me, "Parameters")
     End Sub
 
     Private Sub frmParameters_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
-        SaveFormSettings()
+        SaveFormPosition(Me, "Parameters")
     End Sub
 
     Public Sub LoadScheduleItem(ByVal ItemId As String)
@@ -70,26 +70,5 @@ Public Class frmParameters
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         Me.Close()
-    End Sub
-
-    Private Sub SaveFormSettings()
-        If Me.WindowState = FormWindowState.Normal Then
-            SetUserReg("Software\AlraTro\Explorer\Forms\Parameters", "Top", Me.Top.ToString)
-            SetUserReg("Software\AlraTro\Explorer\Forms\Parameters", "Left", Me.Left.ToString)
-            SetUserReg("Software\AlraTro\Explorer\Forms\Parameters", "Height", Me.Height.ToString)
-        End If
-    End Sub
-
-    Private Sub LoadFormSettings()
-        Dim Val As String
-
-        Val = GetUserReg("Software\AlraTro\Explorer\Forms\Parameters", "Top")
-        If Val <> "" Then Me.Top = CType(Val, Integer)
-
-        Val = GetUserReg("Software\AlraTro\Explorer\Forms\Parameters", "Left")
-        If Val <> "" Then Me.Left = CType(Val, Integer)
-
-        Val = GetUserReg("Software\AlraTro\Explorer\Forms\Parameters", "Height")
-        If Val <> "" Then Me.Height = CType(Val, Integer)
     End Sub
 End Class

@@ -8,13 +8,13 @@ Public Class frmSMTPSettings
     Dim SMTPFile As String
 
     Private Sub frmSMTPSettings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        LoadFormSettings()
+        LoadFormPosition(Me, "SMTPSettings")
         LoadCombos()
         LoadFields()
     End Sub
 
     Private Sub frmSMTPSettings_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
-        SaveFormSettings()
+        SaveFormPosition(Me, "SMTPSettings")
     End Sub
 
     Private Sub LoadCombos()
@@ -82,22 +82,5 @@ Public Class frmSMTPSettings
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         Me.Close()
-    End Sub
-
-    Private Sub SaveFormSettings()
-        If Me.WindowState = FormWindowState.Normal Then
-            SetUserReg("Software\AlraTro\Explorer\Forms\SMTPSettings", "Top", Me.Top.ToString)
-            SetUserReg("Software\AlraTro\Explorer\Forms\SMTPSettings", "Left", Me.Left.ToString)
-        End If
-    End Sub
-
-    Private Sub LoadFormSettings()
-        Dim Val As String
-
-        Val = GetUserReg("Software\AlraTro\Explorer\Forms\SMTPSettings", "Top")
-        If Val <> "" Then Me.Top = CType(Val, Integer)
-
-        Val = GetUserReg("Software\AlraTro\Explorer\Forms\SMTPSettings", "Left")
-        If Val <> "" Then Me.Left = CType(Val, Integer)
     End Sub
 End Class

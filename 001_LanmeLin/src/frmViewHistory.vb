@@ -9,12 +9,12 @@ Imports LanmeLin.AlraTro
 Public Class frmViewHistory
 
     Private Sub frmViewHistory_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        LoadFormSettings()
+        LoadFormPosition(Me, "ViewHistory")
         LoadFileCombo()
     End Sub
 
     Private Sub frmViewHistory_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
-        SaveFormSettings()
+        SaveFormPosition(Me, "ViewHistory")
     End Sub
 
     ''' <summary>
@@ -75,30 +75,5 @@ Public Class frmViewHistory
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         Me.Close()
-    End Sub
-
-    Private Sub SaveFormSettings()
-        If Me.WindowState = FormWindowState.Normal Then
-            SetUserReg("Software\AlraTro\Explorer\Forms\ViewHistory", "Top", Me.Top.ToString)
-            SetUserReg("Software\AlraTro\Explorer\Forms\ViewHistory", "Left", Me.Left.ToString)
-            SetUserReg("Software\AlraTro\Explorer\Forms\ViewHistory", "Height", Me.Height.ToString)
-            SetUserReg("Software\AlraTro\Explorer\Forms\ViewHistory", "Width", Me.Width.ToString)
-        End If
-    End Sub
-
-    Private Sub LoadFormSettings()
-        Dim Val As String
-
-        Val = GetUserReg("Software\AlraTro\Explorer\Forms\ViewHistory", "Top")
-        If Val <> "" Then Me.Top = CType(Val, Integer)
-
-        Val = GetUserReg("Software\AlraTro\Explorer\Forms\ViewHistory", "Left")
-        If Val <> "" Then Me.Left = CType(Val, Integer)
-
-        Val = GetUserReg("Software\AlraTro\Explorer\Forms\ViewHistory", "Height")
-        If Val <> "" Then Me.Height = CType(Val, Integer)
-
-        Val = GetUserReg("Software\AlraTro\Explorer\Forms\ViewHistory", "Width")
-        If Val <> "" Then Me.Width = CType(Val, Integer)
     End Sub
 End Class

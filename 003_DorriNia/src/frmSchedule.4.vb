@@ -48,12 +48,7 @@ Partial Public Class frmSchedule
         ' A minimized window stores nothing; a maximized one keeps its last normal bounds.
         If WindowState = FormWindowState.Minimized Then Exit Sub
         SetUserReg("Software\AlraTro\Explorer\Forms\Schedule", "State", WindowState.ToString)
-        If WindowState = FormWindowState.Normal Then
-            SetUserReg("Software\AlraTro\Explorer\Forms\Schedule", "Top", Me.Top.ToString)
-            SetUserReg("Software\AlraTro\Explorer\Forms\Schedule", "Left", Me.Left.ToString)
-            SetUserReg("Software\AlraTro\Explorer\Forms\Schedule", "Height", Me.Height.ToString)
-            SetUserReg("Software\AlraTro\Explorer\Forms\Schedule", "Width", Me.Width.ToString)
-        End If
+        SaveFormPosition(Me, "Schedule")
     End Sub
 
     Private Sub frmSchedule_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
@@ -62,19 +57,11 @@ Partial Public Class frmSchedule
     End Sub
 
     Private Sub LoadFormSettings()
-        Dim sVal As String
         If GetUserReg("Software\AlraTro\Explorer\Forms\Schedule", "State") = "Maximized" Then
             Me.WindowState = FormWindowState.Maximized
             Exit Sub
         End If
-        sVal = GetUserReg("Software\AlraTro\Explorer\Forms\Schedule", "Top")
-        If sVal <> "" Then Me.Top = CInt(sVal)
-        sVal = GetUserReg("Software\AlraTro\Explorer\Forms\Schedule", "Left")
-        If sVal <> "" Then Me.Left = CInt(sVal)
-        sVal = GetUserReg("Software\AlraTro\Explorer\Forms\Schedule", "Height")
-        If sVal <> "" Then Me.Height = CInt(sVal)
-        sVal = GetUserReg("Software\AlraTro\Explorer\Forms\Schedule", "Width")
-        If sVal <> "" Then Me.Width = CInt(sVal)
+        LoadFormPosition(Me, "Schedule")
     End Sub
 
     ''' <summary>

@@ -68,6 +68,35 @@ Namespace AlraTro
         End Function
 #End Region
 
+#Region "Form Position"
+        ''' <summary>
+        ''' Saves a form's Top, Left, Height and Width under Software\AlraTro\Explorer\Forms\FormName;
+        ''' only the Normal state is saved, so a minimized or maximized size is never restored.
+        ''' </summary>
+        Public Shared Sub SaveFormPosition(ByVal myForm As Form, ByVal FormName As String)
+            If myForm.WindowState <> FormWindowState.Normal Then Exit Sub
+            SetUserReg("Software\AlraTro\Explorer\Forms\" & FormName, "Top", myForm.Top.ToString)
+            SetUserReg("Software\AlraTro\Explorer\Forms\" & FormName, "Left", myForm.Left.ToString)
+            SetUserReg("Software\AlraTro\Explorer\Forms\" & FormName, "Height", myForm.Height.ToString)
+            SetUserReg("Software\AlraTro\Explorer\Forms\" & FormName, "Width", myForm.Width.ToString)
+        End Sub
+
+        ''' <summary>
+        ''' Restores what SaveFormPosition saved; a value never saved leaves the form as it is.
+        ''' </summary>
+        Public Shared Sub LoadFormPosition(ByVal myForm As Form, ByVal FormName As String)
+            Dim Val As String
+            Val = GetUserReg("Software\AlraTro\Explorer\Forms\" & FormName, "Top")
+            If Val <> "" Then myForm.Top = CInt(Val)
+            Val = GetUserReg("Software\AlraTro\Explorer\Forms\" & FormName, "Left")
+            If Val <> "" Then myForm.Left = CInt(Val)
+            Val = GetUserReg("Software\AlraTro\Explorer\Forms\" & FormName, "Height")
+            If Val <> "" Then myForm.Height = CInt(Val)
+            Val = GetUserReg("Software\AlraTro\Explorer\Forms\" & FormName, "Width")
+            If Val <> "" Then myForm.Width = CInt(Val)
+        End Sub
+#End Region
+
     End Class
 
 End Namespace
