@@ -17,38 +17,40 @@ Public Class ViewerTests
     <Fact>
     Public Sub MainWithoutLicenceOpensOnlyTheActivationForm()
         TestSetup.NewSharedFolder()
-        Dim Seen As New List(Of String)
-        Dim myDone As New ManualResetEvent(False)
-        ' Main runs its own message loop, so it gets a background thread of its own, which cannot
-        ' keep the test run alive. Under Mono, Application.Exit on that thread would end another
-        ' thread's loop, so the activation form is closed without its shutdown and the idle loop
-        ' is left to end with the process.
-        Dim myThread As New Thread(
-            Sub()
-                Dim myTimer As New System.Windows.Forms.Timer With {.Interval = 200}
-                AddHandler myTimer.Tick,
-                    Sub()
-                        Dim myForms = Application.OpenForms.Cast(Of Form).ToList
-                        If myForms.Count = 0 Then Exit Sub
-                        myTimer.Stop()
-                        Seen.AddRange(myForms.Select(Function(f) f.GetType.Name))
-                        For Each myForm In myForms
-                            If TypeOf myForm Is LanmeLin.frmActivate Then CType(myForm, LanmeLin.frmActivate).Shutdown = False
-                            myForm.Close()
-                        Next
-                        myDone.Set()
-                    End Sub
-                ' DoEvents gives this thread its message queue, which the timer needs to tick.
-                Application.DoEvents()
-                myTimer.Start()
-                DorriNia.Main.Main()
-            End Sub)
-        myThread.IsBackground = True
-        myThread.SetApartmentState(ApartmentState.STA)
-        myThread.Start()
-        Assert.True(myDone.WaitOne(60000), "Main opened no window")
-        Assert.Equal({"frmActivate"}, Seen)
+        Dim Before = TopWindows(WindowTitles())
+        ' The program runs as the README starts it, in a process of its own on the test's display,
+        ' and the display's top-level windows are read by their titles, before and after.
+        Dim myProgram = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DorriNia.exe") & """ """ & SampleReport() & """") With {.UseShellExecute = False})
+        Dim Windows As String = ""
+        Try
+            For i As Integer = 1 To 120
+                Thread.Sleep(500)
+                Windows = WindowTitles()
+                If Windows.Contains("""Product Activation""") Then Exit For
+            Next
+            Thread.Sleep(1000)
+            Windows = WindowTitles()
+        Finally
+            If Not myProgram.HasExited Then myProgram.Kill()
+        End Try
+        ' The windows the program opened, less the hidden ones Mono names after the process.
+        Assert.Equal({"""Product Activation"""}, TopWindows(Windows).Except(Before).Select(Function(w) w.Substring(w.IndexOf(" ") + 1)).Where(Function(t) t <> """mono"""))
     End Sub
+
+    ''' <summary>
+    ''' The top-level windows of an xwininfo tree as "id title": they stand five spaces in, their
+    ''' controls deeper.
+    ''' </summary>
+    Private Function TopWindows(ByVal Windows As String) As IEnumerable(Of String)
+        Return Text.RegularExpressions.Regex.Matches(Windows, "^     (0x\w+ ""[^""]*"")", Text.RegularExpressions.RegexOptions.Multiline).Cast(Of Text.RegularExpressions.Match).Select(Function(m) m.Groups(1).Value).ToList
+    End Function
+
+    Private Function WindowTitles() As String
+        Dim myList = Process.Start(New ProcessStartInfo("xwininfo", "-root -tree") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim myText = myList.StandardOutput.ReadToEnd()
+        myList.WaitForExit()
+        Return myText
+    End Function
 
     <Fact>
     Public Sub LoadReportFileShowsTheReportInTheViewer()
