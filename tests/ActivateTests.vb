@@ -24,6 +24,19 @@ Public Class ActivateTests
     End Sub
 
     <Fact>
+    Public Sub HandWrittenTrialDateGivesNoTrial()
+        Dim myShared = TestSetup.NewSharedFolder()
+        For Each myDate In {"2999/12/31", "2999/12/31-" & Convert.ToBase64String(New Byte(127) {})}
+            File.WriteAllText(myShared & "activate.xml", "<ActivateDoc><ActivationCode></ActivationCode><ExpiredDate>" & myDate & "</ExpiredDate></ActivateDoc>")
+            Dim xActivate As New clsActivate
+            xActivate.Load()
+            Assert.True(xActivate.ExpiredDate < Today)
+            Assert.Equal("Not activated" & vbCrLf, xActivate.StatusMessage)
+            Assert.Equal(0, xActivate.ProductUserCount("KV"))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub StoredForgedCodeAndDateGiveNoLicence()
         Dim myShared = TestSetup.NewSharedFolder()
         File.WriteAllText(myShared & "activate.xml", "<ActivateDoc><LicenseName>Test</LicenseName><ActivationCode>KS99-" & Convert.ToBase64String(New Byte(127) {}) & "</ActivationCode><ExpiredDate>2999/12/31</ExpiredDate></ActivateDoc>")

@@ -16,7 +16,8 @@ Public Class ViewerTests
 
     <Fact>
     Public Sub MainWithoutLicenceOpensOnlyTheActivationForm()
-        TestSetup.NewSharedFolder()
+        ' A trial date written by hand, with no issuer's signature, is no licence.
+        File.WriteAllText(TestSetup.NewSharedFolder() & "activate.xml", "<ActivateDoc><ActivationCode></ActivationCode><ExpiredDate>2999/12/31</ExpiredDate></ActivateDoc>")
         Dim Before = TopWindows(WindowTitles())
         ' The program runs as the README starts it, in a process of its own on the test's display,
         ' and the display's top-level windows are read by their titles, before and after.

@@ -6,8 +6,10 @@ Namespace AlraTro
     ''' The licence held in activate.xml in the shared folder: the licence name, the activation code
     ''' and, for a trial, the date it expires. A code is the products it grants, each a two-letter
     ''' product (KV viewer, KB bursting, KS scheduler) and a two-digit user count, then "-" and the
-    ''' issuer's signature of those products in Base64. Only the issuer's public key is held here, so
-    ''' a code is checked but never made. A stored code that fails the check is read as no code.
+    ''' issuer's signature of those products in Base64. A trial date is stored the same way: the date,
+    ''' "-" and the issuer's signature of the date. Only the issuer's public key is held here, so a
+    ''' code or date is checked but never made. A stored code or date that fails the check is read as
+    ''' none.
     ''' </summary>
     Public Class clsActivate
         Private Const PublicModulus As String = "0IyxPTBY7MJX6TWpD1R9aRLImlTnYfNTwbfI8YJktz+uQ4lUkyC0qqo5hTDnBP7PuWzPFAzA4bKnevJrYS8dNtEBhS4/twQ530NA3xXG+5kn6OzD2Nlunj4/GmipduEESngtEuK3LroZ+1lPIDwbGXDsKmdQ/PJi1czWBgc6AQ8="
@@ -27,7 +29,9 @@ Namespace AlraTro
             LicenseName = xDoc.GetSettingNode("LicenseName", "")
             ActivationCode = xDoc.GetSettingNode("ActivationCode", "")
             ExpiredDate = Date.MinValue
-            If IsInternalDateFormat(xDoc.GetSettingNode("ExpiredDate", "")) Then ExpiredDate = DateExtract(xDoc.GetSettingNode("ExpiredDate", ""))
+            Dim myDate As String = xDoc.GetSettingNode("ExpiredDate", "")
+            Dim myPos As Integer = myDate.LastIndexOf("-")
+            If myPos > 0 AndAlso IsInternalDateFormat(myDate) AndAlso Signed(myDate.Substring(0, myPos), myDate.Substring(myPos + 1)) Then ExpiredDate = DateExtract(myDate)
             If ActivationCode <> "" And FailCheckDigits(ActivationCode) Then
                 ActivationCode = ""
                 ExpiredDate = Date.MinValue
@@ -65,13 +69,20 @@ Namespace AlraTro
             For i As Integer = 0 To myProducts.Length - 4 Step 4
                 If "KV KB KS".IndexOf(myProducts.Substring(i, 2)) < 0 Or Not IsNumeric(myProducts.Substring(i + 2, 2)) Then Return True
             Next
+            Return Not Signed(myProducts, Code.Substring(myPos + 1))
+        End Function
+
+        ''' <summary>
+        ''' True when Signature is the issuer's signature of Text in Base64, as the public key verifies it.
+        ''' </summary>
+        Private Function Signed(ByVal Text As String, ByVal Signature As String) As Boolean
             Try
                 Using myKey As New RSACryptoServiceProvider
                     myKey.ImportParameters(New RSAParameters With {.Modulus = Convert.FromBase64String(PublicModulus), .Exponent = Convert.FromBase64String(PublicExponent)})
-                    Return Not myKey.VerifyData(Encoding.ASCII.GetBytes(myProducts), "SHA256", Convert.FromBase64String(Code.Substring(myPos + 1)))
+                    Return myKey.VerifyData(Encoding.ASCII.GetBytes(Text), "SHA256", Convert.FromBase64String(Signature))
                 End Using
             Catch ex As Exception
-                Return True
+                Return False
             End Try
         End Function
 
