@@ -53,6 +53,47 @@ Public Class BurstTests
         myForm.Close()
     End Sub
 
+    ''' <summary>
+    ''' The bursting window as Main.ShowBursting opens it for a new user, with no work file in the
+    ''' registry; opening shows no message.
+    ''' </summary>
+    Private Shared Function NewUsersBurstWindow() As frmBurst
+        Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\AlraTro\Explorer\Forms\Burst", False)
+        Dim myForm As New frmBurst
+        Assert.Empty(MessageBoxes.ShownMessages(Sub()
+                                                    myForm.Show()
+                                                    myForm.LoadRegFormSettings()
+                                                End Sub))
+        Return myForm
+    End Function
+
+    <Fact>
+    Public Sub FirstStartWithNoWorkFileOpensOnSelectAll()
+        TestSetup.NewSharedFolder()
+        Dim myForm As frmBurst = NewUsersBurstWindow()
+        Assert.Equal("Select All", myForm.cmbSelect.Text)
+        myForm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub RunNowCarriesTheOtherParameterTypedOnTheForm()
+        Dim SharedDir As String = BurstItem()
+        File.Copy(Report, SharedDir & "Sales.rpt")
+        File.WriteAllLines(SharedDir & "Sales.bst", {DiskLine("North", SharedDir), DiskLine("South", SharedDir)})
+        Dim myForm As frmBurst = NewUsersBurstWindow()
+        FileDialogs.Answered(Sub() myForm.btnBrowse.PerformClick(), SharedDir & "Sales.rpt")
+        FileDialogs.Answered(Sub() myForm.btnBrowseBurstFile.PerformClick(), SharedDir & "Sales.bst")
+        myForm.cmbOtherParameters.SelectedItem = "MinimumAmount"
+        myForm.txtOtherParamVal.Text = "500"
+
+        Assert.Empty(MessageBoxes.ShownMessages(Sub() myForm.btnProcess.PerformClick()))
+
+        For Each Region As String In {"North", "South"}
+            Assert.Contains("  MinimumAmount = 500" & vbLf, File.ReadAllText(SharedDir & "Out\Sales_" & Region & ".txt"))
+        Next
+        myForm.Close()
+    End Sub
+
     <Fact>
     Public Sub InvalidAddressGoesToTheErrorAddressOrIsLogged()
         Dim SharedDir As String = BurstItem()

@@ -91,25 +91,8 @@ Public Class ScheduleFormTests
         Assert.True(File.Exists(Backup))
         File.WriteAllText(SharedDir & "schedule.xml", "<Schedule />")
 
-        ' The file dialog gets the backup's name and Open (or Cancel, should Open not close it); the
-        ' message boxes are answered Yes.
-        Dim Tries As Integer = 0
-        Dim myTimer As New Timer With {.Interval = 200}
-        AddHandler myTimer.Tick,
-            Sub()
-                For Each myDialog As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType.Name = "DialogForm").ToList
-                    Tries += 1
-                    myDialog.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = Backup
-                    myDialog.Controls.OfType(Of Button).First(Function(b) b.Text = If(Tries > 10, "Cancel", "Open")).PerformClick()
-                Next
-            End Sub
-        myTimer.Start()
-        Dim Shown As List(Of String)
-        Try
-            Shown = MessageBoxes.ShownMessages(Sub() myForm.RestoreScheduleDatabaseToolStripMenuItem.PerformClick(), "Yes")
-        Finally
-            myTimer.Stop()
-        End Try
+        ' The file dialog gets the backup's name; the message boxes are answered Yes.
+        Dim Shown As List(Of String) = MessageBoxes.ShownMessages(Sub() FileDialogs.Answered(Sub() myForm.RestoreScheduleDatabaseToolStripMenuItem.PerformClick(), Backup), "Yes")
 
         Assert.Contains("Files Restored", Shown.Last)
         Assert.Equal(Original, File.ReadAllText(SharedDir & "schedule.xml"))

@@ -46,6 +46,31 @@ Public Module MessageBoxes
 End Module
 
 ''' <summary>
+''' Runs an action on this thread and answers every file dialog it opens with FileName and Open (or
+''' Cancel, should Open not close it after ten tries).
+''' </summary>
+Public Module FileDialogs
+    Public Sub Answered(ByVal Job As Action, ByVal FileName As String)
+        Dim Tries As Integer = 0
+        Dim myTimer As New Timer With {.Interval = 200}
+        AddHandler myTimer.Tick,
+            Sub()
+                For Each myDialog As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType.Name = "DialogForm").ToList
+                    Tries += 1
+                    myDialog.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
+                    myDialog.Controls.OfType(Of Button).First(Function(b) b.Text = If(Tries > 10, "Cancel", "Open")).PerformClick()
+                Next
+            End Sub
+        myTimer.Start()
+        Try
+            Job()
+        Finally
+            myTimer.Stop()
+        End Try
+    End Sub
+End Module
+
+''' <summary>
 ''' A one-session SMTP server on 127.0.0.1, on a port the system picks, that answers every command
 ''' and keeps all the client sent: the envelope and the message.
 ''' </summary>

@@ -62,8 +62,6 @@ Public Class frmBurst
     Dim myKey As String
     Dim myValue As String
     Dim i As Integer
-    ' With no work file chosen, one is placed beside the report, e.g. Sales.rpt gives Sales.bwf.
-    If BurstWorkFile = "" Then BurstWorkFile = System.IO.Path.ChangeExtension(txtReportName.Text, "bwf")
     xBurstFile = New LanmeLin.AlraTro.clsSettingDoc
     xBurstFile.LoadDoc(BurstWorkFile, "BurstingDoc")
     ' The document is cleared and rebuilt in full, so settings and parameters no longer on the
@@ -536,6 +534,8 @@ Public Class frmBurst
     SaveCurrentLine()
     If txtBurstFile.Text <> "" Then System.IO.File.WriteAllLines(txtBurstFile.Text, sFileLines)
     ShowOtherParameterValue()
+    ' With no work file chosen, one is placed beside the report, e.g. Sales.rpt gives Sales.bwf.
+    If BurstWorkFile = "" Then BurstWorkFile = System.IO.Path.ChangeExtension(txtReportName.Text, "bwf")
     SaveParameterstoFile()
     If ScheduleId = "" Then
       SaveBurstControlFile()

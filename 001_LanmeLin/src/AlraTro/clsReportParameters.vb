@@ -70,9 +70,12 @@ Namespace AlraTro
         End Function
 
         ''' <summary>
-        ''' Names, subreports and current values of the parameters of a loaded report.
+        ''' Names, subreports and current values of the parameters of a loaded report. A value
+        ''' already held for a name, such as one typed on the bursting form, is kept.
         ''' </summary>
         Public Sub LoadNamesFromDoc(ByVal crDoc As ReportDocument)
+            Dim myHeld As New List(Of String)(myNames)
+            Dim myHeldValues As New List(Of String)(myValues)
             myNames.Clear()
             myValues.Clear()
             myReports.Clear()
@@ -80,7 +83,7 @@ Namespace AlraTro
             For Each crField As ParameterFieldDefinition In crDoc.DataDefinition.ParameterFields
                 myNames.Add(crField.Name)
                 myReports.Add(crField.ReportName)
-                myValues.Add("")
+                myValues.Add(If(myHeld.Contains(crField.Name), myHeldValues(myHeld.IndexOf(crField.Name)), ""))
                 TraceString.Append("Parameter=" & crField.Name & " Report=" & crField.ReportName & "</br>")
             Next
             LoadValuesFromDoc(crDoc)

@@ -35,7 +35,11 @@ Namespace AlraTro
             SetNodeValue(RootNode, NodeName, NodeValue)
         End Sub
 
+        ''' <summary>
+        ''' The default when the document has no such node, or no root at all (New with no LoadDoc).
+        ''' </summary>
         Public Function GetNodeValue(ByVal Root As String, ByVal NodeName As String, ByVal DefaultValue As String) As String
+            If Root = "" Then Return DefaultValue
             Dim xRoot As XmlNode = xmlDoc.SelectSingleNode(Root)
             If xRoot Is Nothing Then Return DefaultValue
             Dim xNode As XmlNode = SearchForNode(xRoot, NodeName)
