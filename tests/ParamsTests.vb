@@ -61,4 +61,24 @@ Public Class ParamsTests
         Assert.Equal(#1/1/2024#, CDate(CType(Period(0), ParameterRangeValue).StartValue))
         Assert.Equal(#1/31/2024#, CDate(CType(Period(0), ParameterRangeValue).EndValue))
     End Sub
+
+    <Fact>
+    Public Sub BatchRunRecordsEachConnectionAndTheLogonSavedOnItIsApplied()
+        Dim SharedDir As String = TestSetup.NewSharedFolder()
+        RunBatch(SharedDir, SampleReport(), "")
+        Dim Records As New clsDatabaseDoc
+        Records.LoadDoc(SharedDir & "database.xml", "DatabaseDoc")
+        Records.GetIndex("RecID")
+        Assert.Equal({"0", "1"}, Records.CurrentIndex)
+        Assert.Equal({"SalesDb", "CrmDb"}, Records.CurrentIndex.Select(Function(r) Records.GetField("RecID", r, "Database")))
+        Dim myForm As New DorriNia.frmDatabase
+        myForm.Show()
+        myForm.txtUser.Text = "clerk"
+        myForm.txtPassword.Text = "secret"
+        myForm.txtConfirm.Text = "secret"
+        Assert.Empty(MessageBoxes.ShownMessages(Sub() myForm.btnSave.PerformClick()))
+        myForm.Close()
+        RunBatch(SharedDir, SampleReport(), "")
+        Assert.Contains("Orders: Server=localhost; Database=SalesDb; User=clerk", File.ReadAllText(SharedDir & "Sales.txt"))
+    End Sub
 End Class

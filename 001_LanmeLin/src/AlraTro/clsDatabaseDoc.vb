@@ -21,7 +21,9 @@ Namespace AlraTro
         ''' <summary>
         ''' Fills the logon fields above from the first record whose Server is the connection's
         ''' server and whose Database is empty or the connection's database, ignoring case. With no
-        ''' such record they are cleared, so the report keeps its own logon.
+        ''' such record they are cleared, so the report keeps its own logon, and a record of the
+        ''' connection (the first free RecID from 0, UseTrusted and SetLocation No) is added and
+        ''' saved, for the user to fill in on frmDatabase.
         ''' </summary>
         Public Sub FindPassword(ByVal DatabaseFile As String, ByVal myConnection As ConnectionInfo)
             If DatabaseFile <> xmlFile Then LoadDoc(DatabaseFile, "DatabaseDoc")
@@ -46,9 +48,18 @@ Namespace AlraTro
                     SetLocation = SearchForTag(xRecord, "SetLocation") = "Yes"
                     NewServer = SearchForTag(xRecord, "NewServer")
                     NewDatabase = SearchForTag(xRecord, "NewDatabase")
-                    Exit For
+                    Exit Sub
                 End If
             Next
+            Dim myRecID As Integer = 0
+            While FindRecord("RecID", myRecID.ToString) IsNot Nothing
+                myRecID += 1
+            End While
+            SaveField("DatabaseDoc", "DatabaseRecord", "RecID", myRecID.ToString, "Server", myConnection.ServerName)
+            SaveField("DatabaseDoc", "DatabaseRecord", "RecID", myRecID.ToString, "Database", myConnection.DatabaseName)
+            SaveField("DatabaseDoc", "DatabaseRecord", "RecID", myRecID.ToString, "UseTrusted", "No")
+            SaveField("DatabaseDoc", "DatabaseRecord", "RecID", myRecID.ToString, "SetLocation", "No")
+            SaveDoc(DatabaseFile)
         End Sub
 
         Public Overloads Sub RemoveItem(ByVal RecID As String)
