@@ -62,6 +62,28 @@ Public Class ScheduleFormTests
     End Sub
 
     <Fact>
+    Public Sub InsertCrystalReportAddsAReportItem()
+        Dim SharedDir As String = TestSetup.NewSharedFolder()
+        Dim Report As String = Path.GetFullPath(Path.Combine(AppContext.BaseDirectory, "..", "..", "..", "..", "stubs", "CrystalDecisions", "Sample.rpt"))
+        Dim myForm As frmSchedule = ShowSchedule()
+
+        FileDialogs.Answered(Sub() myForm.CrystalReportToolStripMenuItem.PerformClick(), Report)
+
+        Assert.Equal({"1"}, GridIDs(myForm))
+        Dim myDoc As New clsRecordDoc
+        myDoc.LoadDoc(SharedDir & "schedule.xml", "Schedule")
+        Assert.Equal("Crystal Report", myDoc.GetField("ScheduleID", "1", "Application"))
+        Assert.Equal(Report, myDoc.GetField("ScheduleID", "1", "ScheduleFile"))
+        SelectRow(myForm, "1")
+        myForm.PropertiesToolStripMenuItem.PerformClick()
+        Dim myProperties As frmScheduleProperties = Application.OpenForms.OfType(Of frmScheduleProperties).Single
+        Assert.Equal("Crystal Report", myProperties.lApplication.Text)
+        Assert.Equal(Report, myProperties.txtFileName.Text)
+        myProperties.Close()
+        myForm.Close()
+    End Sub
+
+    <Fact>
     Public Sub RunNowOnDesktopExportsADiskItemAndWritesItsHistory()
         Dim SharedDir As String = TestSetup.NewSharedFolder()
         Dim Report As String = Path.GetFullPath(Path.Combine(AppContext.BaseDirectory, "..", "..", "..", "..", "stubs", "CrystalDecisions", "Sample.rpt"))

@@ -293,6 +293,20 @@ Partial Public Class frmSchedule
 
     End Sub
 
+    Private Sub CrystalReportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CrystalReportToolStripMenuItem.Click
+        Dim dlgFile As New OpenFileDialog
+        Dim myScheduleDoc As New clsScheduleDoc
+
+        dlgFile.Filter = "Crystal Report (*.rpt)|*.rpt|All Files (*.*)|*.*"
+        If dlgFile.ShowDialog = Windows.Forms.DialogResult.OK Then
+            Cursor = Cursors.WaitCursor
+            myScheduleDoc.LoadDoc(ScheduleFileName, "ScheduleDoc")
+            myScheduleDoc.AddItem(dlgFile.FileName, "Crystal Report")
+            Cursor = Cursors.Default
+        End If
+        LoadGrid()
+    End Sub
+
     Private Sub ResetFormLocationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResetFormLocationToolStripMenuItem.Click
         Me.WindowState = FormWindowState.Normal
         ' Fixed position and size, used to bring the window back when it has been lost off screen.
