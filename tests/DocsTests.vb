@@ -41,6 +41,10 @@ Public Class DocsTests
         Assert.Equal("none", Reloaded.GetField("ScheduleID", "C3", "ScheduleName", "none"))
         ' ProcessFields, with the arguments clsBurstDoc passes, reads the field for {=...}.
         Assert.Equal("Report Sales", AlraTroShared.ProcessFields("Report {=ScheduleName}", "A1", Nothing, ""))
+        ' {$...} reads the tag file, here given as a full path with "/" as "..." returns it.
+        Dim TagFile As String = SharedDir.TrimEnd("\"c) & "/tags.xml"
+        File.WriteAllText(TagFile, "<TagDoc><Region>North</Region><Office>Leeds</Office></TagDoc>")
+        Assert.Equal("North-Leeds.txt", AlraTroShared.ProcessFields("{$Region}-{$Office}.txt", "A1", Nothing, TagFile))
     End Sub
 
     <Fact>
@@ -89,6 +93,20 @@ Public Class DocsTests
         Assert.Equal(StartMonth.AddMonths(1).AddDays(3), AlraTroShared.GetDateValueField("month end", ""))
     End Sub
 
+
+    <Fact>
+    Public Sub BusinessCalendarFormKeepsItsWeekStart()
+        TestSetup.NewSharedFolder()
+        Dim myForm As New DorriNia.frmBusinessCalendar
+        myForm.Show()
+        myForm.cmbWeekStart.SelectedItem = "Monday"
+        myForm.btnSave.PerformClick()
+        myForm.Close()
+        myForm = New DorriNia.frmBusinessCalendar
+        myForm.Show()
+        Assert.Equal("Monday", myForm.cmbWeekStart.Text)
+        myForm.Close()
+    End Sub
 
     <Fact>
     Public Sub SendMessageDeliversAttachmentAndInvalidAddressIsRefused()

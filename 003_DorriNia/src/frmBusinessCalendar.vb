@@ -86,7 +86,6 @@ Public Class frmBusinessCalendar
         cmbWeekStart.SelectedIndex = myCal.WeekStart
 
         cmbBusinessWeek.SelectedItem = myCal.BusinessWeek
-        cmbWeekStart.SelectedItem = myCal.WeekStart
         cmbAccountingPeriod.SelectedItem = myCal.AccountingPeriod
         cmbHrStart.SelectedItem = myCal.BusinessHourStart
         cmbMinStart.SelectedItem = myCal.BusinessMinStart

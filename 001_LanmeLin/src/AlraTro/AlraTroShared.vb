@@ -79,8 +79,8 @@ Partial Public Class AlraTroShared
     ' Return the supplied SourceFile with a folder 
     Public Shared Function ApplyFolder(ByVal SourceFile As String, ByVal FolderName As String) As String
         ApplyFolder = SourceFile
-        ' Only a bare name with no "\" gets the folder. FolderName must end with "\".
-        If SourceFile.IndexOf("\") < 0 Then _
+        ' Only a bare name with no "\" or "/" gets the folder. FolderName must end with "\".
+        If SourceFile.IndexOfAny({"\"c, "/"c}) < 0 Then _
         ApplyFolder = FolderName & SourceFile
     End Function
     Public Shared Function DataFolder() As String
