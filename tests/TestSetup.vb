@@ -20,14 +20,22 @@ End Module
 ''' <summary>
 ''' Runs an action on this thread and answers every message box it shows, by clicking the button
 ''' named Answer ("Yes", "OK") or, with none, closing it. Returns "caption: text" for each box.
+''' Every input box gets the next of Typed and OK, or, with none left, is closed (Cancel).
 ''' </summary>
 Public Module MessageBoxes
-    Public Function ShownMessages(ByVal Job As Action, Optional ByVal Answer As String = "") As List(Of String)
+    Public Function ShownMessages(ByVal Job As Action, Optional ByVal Answer As String = "", Optional ByVal Typed As String() = Nothing) As List(Of String)
         Dim Seen As New List(Of String)
+        Dim myTyped As New Queue(Of String)(If(Typed, {}))
         Dim myTimer As New Timer With {.Interval = 100}
         AddHandler myTimer.Tick,
             Sub()
                 For Each myForm As Form In Application.OpenForms.Cast(Of Form).ToList
+                    ' Under Mono, InputBox shows a plain Form with a text box and OK as its AcceptButton.
+                    If myForm.GetType Is GetType(Form) Then
+                        If myTyped.Count = 0 Then myForm.Close() : Continue For
+                        myForm.Controls.OfType(Of TextBox).Single.Text = myTyped.Dequeue
+                        myForm.AcceptButton.PerformClick()
+                    End If
                     If myForm.GetType.Name <> "MessageBoxForm" Then Continue For
                     Dim myText = myForm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                     Seen.Add(myForm.Text & ": " & CStr(myText?.GetValue(myForm)))

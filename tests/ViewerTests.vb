@@ -53,17 +53,37 @@ Public Class ViewerTests
         Return myText
     End Function
 
+    ''' <summary>
+    ''' The text the viewer control shows: the rendering of its report.
+    ''' </summary>
+    Private Function ViewerText(ByVal myViewer As frmExplorerMain) As String
+        Return myViewer.Controls.Find("CRViewer", True).Single.Controls.OfType(Of TextBox).Single.Text
+    End Function
+
     <Fact>
     Public Sub LoadReportFileShowsTheReportInTheViewer()
         TestSetup.NewSharedFolder()
         Dim myViewer As New frmExplorerMain
         myViewer.Show()
-        Assert.Empty(MessageBoxes.ShownMessages(Sub() myViewer.LoadReportFile(SampleReport())))
+        ' The viewer asks for Region, the start of Period (left empty, so the end is not asked) and MinimumAmount.
+        Assert.Empty(MessageBoxes.ShownMessages(Sub() myViewer.LoadReportFile(SampleReport()), Typed:={"South", "", "500"}))
         Dim myControl = CType(myViewer.Controls.Find("CRViewer", True).Single, CrystalDecisions.Windows.Forms.CrystalReportViewer)
         Dim myDoc = Assert.IsType(Of ReportDocument)(myControl.ReportSource)
         ' The viewer joins folder and file name with a backslash, which MONO_IOMAP reads as a slash.
         Assert.Equal(SampleReport(), myDoc.FileName.Replace("\", "/"))
         Assert.True(myControl.Visible)
+        Assert.Contains("Region = South" & vbCrLf & "  Period = (no value)" & vbCrLf & "  MinimumAmount = 500", ViewerText(myViewer))
+        myViewer.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AskForNewParameterValuesReplacesTheValueGiven()
+        TestSetup.NewSharedFolder()
+        Dim myViewer As New frmExplorerMain
+        myViewer.Show()
+        MessageBoxes.ShownMessages(Sub() myViewer.LoadReportFile(SampleReport()), Typed:={"South"})
+        MessageBoxes.ShownMessages(Sub() myViewer.AskForNewParameterValuesToolStripMenuItem.PerformClick(), Typed:={"East", "2024-02-01", "2024-02-29"})
+        Assert.Contains("Region = East" & vbCrLf & "  Period = 2024-02-01 to 2024-02-29", ViewerText(myViewer))
         myViewer.Close()
     End Sub
 

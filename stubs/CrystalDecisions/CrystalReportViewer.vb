@@ -2,6 +2,7 @@
 ' CrystalDecisions.Windows.Forms. It shows the plain text rendering of its ReportSource (a
 ' ReportDocument or a report file name) in a read-only text box, with a tool strip holding the
 ' Export and Parameters buttons and a side panel for the group tree or the parameter values.
+' It asks for parameter values in plain input boxes (see AskParameterValues).
 
 Imports System.Windows.Forms
 Imports CrystalDecisions.CrystalReports.Engine
@@ -31,8 +32,7 @@ Namespace CrystalDecisions.Windows.Forms
         Public Property ActiveViewIndex As Integer = -1
 
         ''' <summary>
-        ''' When False, RefreshReport opens the parameter panel, the stand-in's place for asking
-        ''' for parameter values again.
+        ''' When False, RefreshReport asks for the parameter values again.
         ''' </summary>
         Public Property ReuseParameterValuesOnRefresh As Boolean = True
 
@@ -58,7 +58,8 @@ Namespace CrystalDecisions.Windows.Forms
         End Sub
 
         ''' <summary>
-        ''' A ReportDocument is shown as it stands; a file name is loaded into a new document.
+        ''' A ReportDocument is shown as it stands; a file name is loaded into a new document. When
+        ''' a parameter of it has no current value, the viewer asks for the values first.
         ''' </summary>
         Public Property ReportSource As Object
             Get
@@ -67,6 +68,7 @@ Namespace CrystalDecisions.Windows.Forms
             Set(ByVal value As Object)
                 mSource = value
                 OpenSource()
+                If mDocument IsNot Nothing AndAlso mDocument.DataDefinition.ParameterFields.Any(Function(p) p.CurrentValues.Count = 0) Then AskParameterValues()
                 Draw()
             End Set
         End Property
@@ -113,8 +115,29 @@ Namespace CrystalDecisions.Windows.Forms
                     mError = ex.Message
                 End Try
             End If
-            If Not ReuseParameterValuesOnRefresh Then mToolPanelView = ToolPanelViewType.ParameterPanel
+            If Not ReuseParameterValuesOnRefresh AndAlso mDocument IsNot Nothing Then AskParameterValues()
             Draw()
+        End Sub
+
+        ''' <summary>
+        ''' Asks for each parameter's value in turn in an input box showing its name and current
+        ''' value, a range as its two ends, and applies it as LoadParameter does: a discrete or a
+        ''' range value into CurrentValues. Cancel or an empty answer keeps the value it had.
+        ''' </summary>
+        Private Sub AskParameterValues()
+            For Each p As ParameterFieldDefinition In mDocument.DataDefinition.ParameterFields
+                Dim sPrompt As String = p.Name & " = " & ReportDocument.ParameterText(p)
+                Dim myValues As New ParameterValues
+                If p.DiscreteOrRangeKind = DiscreteOrRangeKind.RangeValue Then
+                    Dim sStart As String = InputBox(sPrompt & vbCrLf & "Start of the range:", "Enter Parameter Values")
+                    Dim sEnd As String = If(sStart = "", "", InputBox(sPrompt & vbCrLf & "End of the range:", "Enter Parameter Values"))
+                    If sEnd <> "" Then myValues.Add(New ParameterRangeValue With {.StartValue = sStart, .EndValue = sEnd})
+                Else
+                    Dim sValue As String = InputBox(sPrompt, "Enter Parameter Values")
+                    If sValue <> "" Then myValues.Add(New ParameterDiscreteValue With {.Value = sValue})
+                End If
+                If myValues.Count > 0 Then p.ApplyCurrentValues(myValues)
+            Next
         End Sub
 
         Private Sub OpenSource()
