@@ -63,9 +63,12 @@ Public Class ParamsTests
     End Sub
 
     <Fact>
-    Public Sub BatchRunRecordsEachConnectionAndTheLogonSavedOnItIsApplied()
+    Public Sub ViewedReportRecordsEachConnectionAndTheLogonSavedOnItIsApplied()
         Dim SharedDir As String = TestSetup.NewSharedFolder()
-        RunBatch(SharedDir, SampleReport(), "")
+        Dim myViewer As New DorriNia.frmExplorerMain
+        myViewer.Show()
+        MessageBoxes.ShownMessages(Sub() myViewer.LoadReportFile(SampleReport()))
+        myViewer.Close()
         Dim Records As New clsDatabaseDoc
         Records.LoadDoc(SharedDir & "database.xml", "DatabaseDoc")
         Records.GetIndex("RecID")
