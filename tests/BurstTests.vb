@@ -81,8 +81,8 @@ Public Class BurstTests
         File.Copy(Report, SharedDir & "Sales.rpt")
         File.WriteAllLines(SharedDir & "Sales.bst", {DiskLine("North", SharedDir), DiskLine("South", SharedDir)})
         Dim myForm As frmBurst = NewUsersBurstWindow()
-        FileDialogs.Answered(Sub() myForm.btnBrowse.PerformClick(), SharedDir & "Sales.rpt")
-        FileDialogs.Answered(Sub() myForm.btnBrowseBurstFile.PerformClick(), SharedDir & "Sales.bst")
+        MessageBoxes.ShownMessages(Sub() myForm.btnBrowse.PerformClick(), FileName:=SharedDir & "Sales.rpt")
+        MessageBoxes.ShownMessages(Sub() myForm.btnBrowseBurstFile.PerformClick(), FileName:=SharedDir & "Sales.bst")
         myForm.cmbOtherParameters.SelectedItem = "MinimumAmount"
         myForm.txtOtherParamVal.Text = "500"
 

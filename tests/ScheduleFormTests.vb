@@ -67,7 +67,7 @@ Public Class ScheduleFormTests
         Dim Report As String = Path.GetFullPath(Path.Combine(AppContext.BaseDirectory, "..", "..", "..", "..", "stubs", "CrystalDecisions", "Sample.rpt"))
         Dim myForm As frmSchedule = ShowSchedule()
 
-        FileDialogs.Answered(Sub() myForm.CrystalReportToolStripMenuItem.PerformClick(), Report)
+        MessageBoxes.ShownMessages(Sub() myForm.CrystalReportToolStripMenuItem.PerformClick(), FileName:=Report)
 
         Assert.Equal({"1"}, GridIDs(myForm))
         Dim myDoc As New clsRecordDoc
@@ -114,7 +114,7 @@ Public Class ScheduleFormTests
         File.WriteAllText(SharedDir & "schedule.xml", "<Schedule />")
 
         ' The file dialog gets the backup's name; the message boxes are answered Yes.
-        Dim Shown As List(Of String) = MessageBoxes.ShownMessages(Sub() FileDialogs.Answered(Sub() myForm.RestoreScheduleDatabaseToolStripMenuItem.PerformClick(), Backup), "Yes")
+        Dim Shown As List(Of String) = MessageBoxes.ShownMessages(Sub() myForm.RestoreScheduleDatabaseToolStripMenuItem.PerformClick(), "Yes", FileName:=Backup)
 
         Assert.Contains("Files Restored", Shown.Last)
         Assert.Equal(Original, File.ReadAllText(SharedDir & "schedule.xml"))

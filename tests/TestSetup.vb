@@ -20,11 +20,13 @@ End Module
 ''' <summary>
 ''' Runs an action on this thread and answers every message box it shows, by clicking the button
 ''' named Answer ("Yes", "OK") or, with none, closing it. Returns "caption: text" for each box.
-''' Every input box gets the next of Typed and OK, or, with none left, is closed (Cancel).
+''' Every input box gets the next of Typed and OK, or, with none left, is closed (Cancel). Every
+''' file dialog gets FileName and Open (or Cancel, should Open not close it after twenty tries).
 ''' </summary>
 Public Module MessageBoxes
-    Public Function ShownMessages(ByVal Job As Action, Optional ByVal Answer As String = "", Optional ByVal Typed As String() = Nothing) As List(Of String)
+    Public Function ShownMessages(ByVal Job As Action, Optional ByVal Answer As String = "", Optional ByVal Typed As String() = Nothing, Optional ByVal FileName As String = "") As List(Of String)
         Dim Seen As New List(Of String)
+        Dim Tries As Integer = 0
         Dim myTyped As New Queue(Of String)(If(Typed, {}))
         Dim myTimer As New Timer With {.Interval = 100}
         AddHandler myTimer.Tick,
@@ -35,6 +37,11 @@ Public Module MessageBoxes
                         If myTyped.Count = 0 Then myForm.Close() : Continue For
                         myForm.Controls.OfType(Of TextBox).Single.Text = myTyped.Dequeue
                         myForm.AcceptButton.PerformClick()
+                    End If
+                    If myForm.GetType.Name = "DialogForm" Then
+                        Tries += 1
+                        myForm.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
+                        myForm.Controls.OfType(Of Button).First(Function(b) b.Text = If(Tries > 20, "Cancel", "Open")).PerformClick()
                     End If
                     If myForm.GetType.Name <> "MessageBoxForm" Then Continue For
                     Dim myText = myForm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
@@ -51,31 +58,6 @@ Public Module MessageBoxes
         End Try
         Return Seen
     End Function
-End Module
-
-''' <summary>
-''' Runs an action on this thread and answers every file dialog it opens with FileName and Open (or
-''' Cancel, should Open not close it after ten tries).
-''' </summary>
-Public Module FileDialogs
-    Public Sub Answered(ByVal Job As Action, ByVal FileName As String)
-        Dim Tries As Integer = 0
-        Dim myTimer As New Timer With {.Interval = 200}
-        AddHandler myTimer.Tick,
-            Sub()
-                For Each myDialog As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType.Name = "DialogForm").ToList
-                    Tries += 1
-                    myDialog.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
-                    myDialog.Controls.OfType(Of Button).First(Function(b) b.Text = If(Tries > 10, "Cancel", "Open")).PerformClick()
-                Next
-            End Sub
-        myTimer.Start()
-        Try
-            Job()
-        Finally
-            myTimer.Stop()
-        End Try
-    End Sub
 End Module
 
 ''' <summary>
