@@ -274,37 +274,34 @@ Partial Public Class frmSchedule
     End Sub
 
     Private Sub ProcessToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProcessToolStripMenuItem.Click
+        InsertItem("Process File (*.bat)|*.bat|All Files (*.*)|*.*", "Process")
+    End Sub
+
+    Private Sub CrystalReportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CrystalReportToolStripMenuItem.Click
+        InsertItem("Crystal Report (*.rpt)|*.rpt|All Files (*.*)|*.*", "Crystal Report")
+    End Sub
+
+    ''' <summary>
+    ''' Asks for a file of FileFilter and adds it as a schedule item of ItemApplication.
+    ''' </summary>
+    Private Sub InsertItem(ByVal FileFilter As String, ByVal ItemApplication As String)
         Dim dlgFile As New OpenFileDialog
         Dim sFile, myscheduleID As String
         Dim myScheduleDoc As New clsScheduleDoc
 
-        dlgFile.Filter = "Process File (*.bat)|*.bat|All Files (*.*)|*.*"
+        dlgFile.Filter = FileFilter
         If dlgFile.ShowDialog = Windows.Forms.DialogResult.OK Then
             sFile = dlgFile.FileName
             Cursor = Cursors.WaitCursor
             myScheduleDoc.LoadDoc(ScheduleFileName, "ScheduleDoc")
-            ' The chosen file is added as a schedule item of type Process.
-            myscheduleID = myScheduleDoc.AddItem(dlgFile.FileName, "Process")
+            ' The chosen file is added as a schedule item of that application.
+            myscheduleID = myScheduleDoc.AddItem(dlgFile.FileName, ItemApplication)
 
             Cursor = Cursors.Default
         End If
         ' The grid is reloaded even when the dialog is cancelled.
         LoadGrid()
 
-    End Sub
-
-    Private Sub CrystalReportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CrystalReportToolStripMenuItem.Click
-        Dim dlgFile As New OpenFileDialog
-        Dim myScheduleDoc As New clsScheduleDoc
-
-        dlgFile.Filter = "Crystal Report (*.rpt)|*.rpt|All Files (*.*)|*.*"
-        If dlgFile.ShowDialog = Windows.Forms.DialogResult.OK Then
-            Cursor = Cursors.WaitCursor
-            myScheduleDoc.LoadDoc(ScheduleFileName, "ScheduleDoc")
-            myScheduleDoc.AddItem(dlgFile.FileName, "Crystal Report")
-            Cursor = Cursors.Default
-        End If
-        LoadGrid()
     End Sub
 
     Private Sub ResetFormLocationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResetFormLocationToolStripMenuItem.Click
