@@ -80,10 +80,12 @@ Namespace AlraTro
             myValues.Clear()
             myReports.Clear()
             TraceString = New StringBuilder
+            Dim i As Integer
             For Each crField As ParameterFieldDefinition In crDoc.DataDefinition.ParameterFields
                 myNames.Add(crField.Name)
                 myReports.Add(crField.ReportName)
-                myValues.Add(If(myHeld.Contains(crField.Name), myHeldValues(myHeld.IndexOf(crField.Name)), ""))
+                i = myHeld.IndexOf(crField.Name)
+                myValues.Add(If(i < 0, "", myHeldValues(i)))
                 TraceString.Append("Parameter=" & crField.Name & " Report=" & crField.ReportName & "</br>")
             Next
             LoadValuesFromDoc(crDoc)
