@@ -5,7 +5,7 @@ Imports DorriNia
 ''' and from a schedule item.
 ''' </summary>
 Public Class BurstTests
-    Private Shared ReadOnly Report As String = Path.GetFullPath(Path.Combine(AppContext.BaseDirectory, "..", "..", "..", "..", "stubs", "CrystalDecisions", "Sample.rpt"))
+    Private Shared ReadOnly Report As String = TestSetup.SampleReport()
 
     ''' <summary>
     ''' A new shared folder, with its folders as every start makes them, holding schedule item 1:

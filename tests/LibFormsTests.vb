@@ -88,7 +88,7 @@ Public Class LibFormsTests
     <Fact>
     Public Sub ParameterValueSavedOnTheFormIsTheOneAScheduledRunApplies()
         Dim SharedDir As String = TestSetup.NewSharedFolder()
-        Dim Report As String = Path.GetFullPath(Path.Combine(AppContext.BaseDirectory, "..", "..", "..", "..", "stubs", "CrystalDecisions", "Sample.rpt"))
+        Dim Report As String = TestSetup.SampleReport()
         Dim OutFile As String = SharedDir & "Sample.txt"
         File.WriteAllText(SharedDir & "schedule.xml", "<Schedule><ScheduleRecord><ScheduleID>1</ScheduleID><Application>Crystal Report</Application>" & _
                           "<ScheduleFile>" & Report & "</ScheduleFile><Destination>Disk</Destination><OutputFormat>Text File</OutputFormat>" & _

@@ -6,10 +6,6 @@ Imports CrystalDecisions.Shared
 ''' </summary>
 Public Class ParamsTests
 
-    Private Function SampleReport() As String
-        Return Path.GetFullPath(Path.Combine(AppContext.BaseDirectory, "..", "..", "..", "..", "stubs", "CrystalDecisions", "Sample.rpt"))
-    End Function
-
     Private Function RunBatch(ByVal SharedDir As String, ByVal ReportFile As String, ByVal Parameters As String) As String
         AlraTroShared.CheckPublicFolder()
         File.WriteAllText(SharedDir & "batch.xml", "<BatchDoc><Output>Text File</Output><ReportFile>" & ReportFile & "</ReportFile>" &

@@ -24,7 +24,7 @@ Public Class SchedTests
     <Fact>
     Public Sub DiskItemLeavesExportHistoryAndLastRun()
         Dim SharedDir As String = TestSetup.NewSharedFolder()
-        Dim Report As String = Path.GetFullPath(Path.Combine(AppContext.BaseDirectory, "..", "..", "..", "..", "stubs", "CrystalDecisions", "Sample.rpt"))
+        Dim Report As String = TestSetup.SampleReport()
         Dim OutFile As String = SharedDir & "Sample.pdf"
         File.WriteAllText(SharedDir & "schedule.xml", "<Schedule>" & Record("1", "<Application>Crystal Report</Application><ScheduleFile>" & Report & _
                           "</ScheduleFile><Destination>Disk</Destination><OutputFormat>Acrobat File</OutputFormat><OutputFile>" & OutFile & "</OutputFile>") & "</Schedule>")

@@ -64,7 +64,7 @@ Public Class ScheduleFormTests
     <Fact>
     Public Sub InsertCrystalReportAddsAReportItem()
         Dim SharedDir As String = TestSetup.NewSharedFolder()
-        Dim Report As String = Path.GetFullPath(Path.Combine(AppContext.BaseDirectory, "..", "..", "..", "..", "stubs", "CrystalDecisions", "Sample.rpt"))
+        Dim Report As String = TestSetup.SampleReport()
         Dim myForm As frmSchedule = ShowSchedule()
 
         MessageBoxes.ShownMessages(Sub() myForm.CrystalReportToolStripMenuItem.PerformClick(), FileName:=Report)
@@ -86,7 +86,7 @@ Public Class ScheduleFormTests
     <Fact>
     Public Sub RunNowOnDesktopExportsADiskItemAndWritesItsHistory()
         Dim SharedDir As String = TestSetup.NewSharedFolder()
-        Dim Report As String = Path.GetFullPath(Path.Combine(AppContext.BaseDirectory, "..", "..", "..", "..", "stubs", "CrystalDecisions", "Sample.rpt"))
+        Dim Report As String = TestSetup.SampleReport()
         Dim OutFile As String = SharedDir & "Out/Sample.pdf"
         Directory.CreateDirectory(SharedDir & "Out")
         File.WriteAllText(SharedDir & "schedule.xml", "<Schedule>" & Record("7", "<Application>Crystal Report</Application><ScheduleFile>" & Report & _

@@ -15,6 +15,13 @@ Public Module TestSetup
         Environment.SetEnvironmentVariable("AlraTro_SharedFolder", myFolder)
         Return myFolder
     End Function
+
+    ''' <summary>
+    ''' The stand-in's sample report, four folders up from the test assembly (tests/bin/Debug/net48).
+    ''' </summary>
+    Public Function SampleReport() As String
+        Return Path.GetFullPath(Path.Combine(AppContext.BaseDirectory, "..", "..", "..", "..", "stubs", "CrystalDecisions", "Sample.rpt"))
+    End Function
 End Module
 
 ''' <summary>

@@ -3,17 +3,6 @@ Imports CrystalDecisions.CrystalReports.Engine
 Imports DorriNia
 
 Public Class ViewerTests
-    ''' <summary>
-    ''' The stand-in's sample report, found by walking up from the test assembly to the repository.
-    ''' </summary>
-    Private Function SampleReport() As String
-        Dim myFolder As String = AppDomain.CurrentDomain.BaseDirectory
-        While Not File.Exists(Path.Combine(myFolder, "stubs", "CrystalDecisions", "Sample.rpt"))
-            myFolder = Path.GetDirectoryName(myFolder.TrimEnd("/"c, "\"c))
-        End While
-        Return Path.Combine(myFolder, "stubs", "CrystalDecisions", "Sample.rpt")
-    End Function
-
     <Fact>
     Public Sub MainWithoutLicenceOpensOnlyTheActivationForm()
         ' A trial date written by hand, with no issuer's signature, is no licence.
