@@ -52,6 +52,9 @@ Public Class ServiceManagerTests
             Assert.Equal("Stopped", form.txtStatus.Text)
             Assert.Contains("Service", form.cmbScheduler.Items.Cast(Of String))
             Assert.Equal("Remove Service", form.btnInstall.Text)
+            ' The user is kept for the next start, the password is not.
+            Assert.Equal("scheduler", AlraTroShared.GetUserReg("Software\AlraTro\Explorer\Service", "Service User"))
+            Assert.Equal("", AlraTroShared.GetUserReg("Software\AlraTro\Explorer\Service", "Service Password"))
 
             ShownMessages(Sub() form.btnStart.PerformClick())
             Assert.Equal("Running", form.txtStatus.Text)

@@ -214,11 +214,11 @@ Public Class ServiceMain
             MsgBox("You need full admin rights to do this", , "Install Service")
             Return
         End If
-        If txtFileName.Text = "" Then
+        If bInstall = True And txtFileName.Text = "" Then
             MsgBox("AlraTro Engine.exe not specified", , btnInstall.Text)
             Return
         End If
-        If System.IO.File.Exists(txtFileName.Text) = False Then
+        If bInstall = True And System.IO.File.Exists(txtFileName.Text) = False Then
             MsgBox("Cannot find " & txtFileName.Text, , btnInstall.Text)
             Return
         End If
@@ -250,9 +250,10 @@ Public Class ServiceMain
 
             ' The description is set by a second sc call after create.
             sCommand2 = "description ""AlraTro Engine"" ""Crystal Reports Scheduler"""
-            ' The account is stored so LoadConfig can refill the fields next time.
+            ' The user is stored so LoadConfig can refill the field next time. The password is not
+            ' kept: sc hands it to the service manager, and a password stored before is cleared.
             LanmeLin.AlraTro.AlraTroShared.SetUserReg("Software\AlraTro\Explorer\Service", "Service User", txtUser.Text)
-            LanmeLin.AlraTro.AlraTroShared.SetUserReg("Software\AlraTro\Explorer\Service", "Service Password", txtPassword.Text)
+            LanmeLin.AlraTro.AlraTroShared.SetUserReg("Software\AlraTro\Explorer\Service", "Service Password", "")
 
         Else
             sCommand = "delete ""AlraTro Engine"""
@@ -425,21 +426,25 @@ Public Class ServiceMain
         Settings = Nothing
 
         ' Setting an empty value deletes the variable. Machine-level variables need admin rights
-        ' to change.
-        If chkUseDefault.Checked = True Or txtSharedFolder.Text = "" Then
-            'Remove Environment Variable
-            Environment.SetEnvironmentVariable("AlraTro_SharedFolder", "", EnvironmentVariableTarget.Machine)
-        Else
-            ' A trailing backslash is added before comparing, so "D:\Share" becomes "D:\Share\"
-            ' and matches a stored "D:\Share\" without being rewritten.
-            If txtSharedFolder.Text.EndsWith("\") = False Then txtSharedFolder.Text = txtSharedFolder.Text & "\"
-            If txtSharedFolder.Text <> sOldFolder Then
-                Environment.SetEnvironmentVariable("AlraTro_SharedFolder", txtSharedFolder.Text, EnvironmentVariableTarget.Machine)
+        ' to change, so a refusal is shown rather than ending the program.
+        Try
+            If chkUseDefault.Checked = True Or txtSharedFolder.Text = "" Then
+                'Remove Environment Variable
+                If sOldFolder <> "" Then Environment.SetEnvironmentVariable("AlraTro_SharedFolder", "", EnvironmentVariableTarget.Machine)
+            Else
+                ' A trailing backslash is added before comparing, so "D:\Share" becomes "D:\Share\"
+                ' and matches a stored "D:\Share\" without being rewritten.
+                If txtSharedFolder.Text.EndsWith("\") = False Then txtSharedFolder.Text = txtSharedFolder.Text & "\"
+                If txtSharedFolder.Text <> sOldFolder Then
+                    Environment.SetEnvironmentVariable("AlraTro_SharedFolder", txtSharedFolder.Text, EnvironmentVariableTarget.Machine)
+                End If
             End If
-        End If
-        If txtOutputFolder.Text <> sOutput Then
-            Environment.SetEnvironmentVariable("AlraTro_OutputFolder", txtOutputFolder.Text, EnvironmentVariableTarget.Machine)
-        End If
+            If txtOutputFolder.Text <> sOutput Then
+                Environment.SetEnvironmentVariable("AlraTro_OutputFolder", txtOutputFolder.Text, EnvironmentVariableTarget.Machine)
+            End If
+        Catch ex As Exception
+            MsgBox("Cannot set the shared and output folders. " & ex.Message, , "Save")
+        End Try
 
 
     End Sub
