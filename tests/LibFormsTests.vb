@@ -60,6 +60,7 @@ Public Class LibFormsTests
         Using myZip As ZipFile = ZipFile.Read(ZipName)
             Dim myEntry As ZipEntry = myZip("salaries.pdf")
             Assert.True(myEntry.UsesEncryption)
+            Assert.Equal(EncryptionAlgorithm.WinZipAes256, myEntry.Encryption)
             Dim myStream As New MemoryStream
             myEntry.ExtractWithPassword(myStream, "s3cret")
             Assert.Equal("salary figures", Text.Encoding.UTF8.GetString(myStream.ToArray))

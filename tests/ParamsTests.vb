@@ -25,6 +25,8 @@ Public Class ParamsTests
         Assert.Contains("Export format: Text", Export)
         Assert.Contains("Region = South", Export)
         Assert.Contains("MinimumAmount = 500", Export)
+        ' With no user configured, the subreport's table keeps the user saved in the report, as the main report's does.
+        Assert.Contains("Customer: Server=localhost; Database=CrmDb; User=report", Export)
     End Sub
 
     <Fact>
@@ -47,11 +49,11 @@ Public Class ParamsTests
         Dim crDoc As New ReportDocument
         Dim Params As New clsReportParameters
         Params.LoadNamesFromReportFile(crDoc, SharedDir & "Orders.rpt")
-        Params.LoadValueFromString("{?Regions}North|East{?Period}2024-01-01~2024-01-31")
+        Params.LoadValueFromString("{?Regions}North|East|yearnumber{?Period}2024-01-01~2024-01-31")
         AlraTroShared.LoadParameter(crDoc, "", Params, "", "")
 
         Dim Regions As ParameterValues = crDoc.DataDefinition.ParameterFields("Regions").CurrentValues
-        Assert.Equal({"North", "East"}, Regions.Cast(Of ParameterDiscreteValue).Select(Function(v) CStr(v.Value)))
+        Assert.Equal({"North", "East", Today.Year.ToString}, Regions.Cast(Of ParameterDiscreteValue).Select(Function(v) CStr(v.Value)))
         Dim Period As ParameterValues = crDoc.DataDefinition.ParameterFields("Period").CurrentValues
         Assert.Equal(1, Period.Count)
         Assert.Equal(#1/1/2024#, CDate(CType(Period(0), ParameterRangeValue).StartValue))

@@ -101,8 +101,10 @@ Partial Public Class AlraTroShared
                             logoninfo.ConnectionInfo.IntegratedSecurity = True
                         Else
                             logoninfo.ConnectionInfo.IntegratedSecurity = False
-                            logoninfo.ConnectionInfo.UserID = myDatabaseDoc.User
-                            logoninfo.ConnectionInfo.Password = myDatabaseDoc.Password
+                            If myDatabaseDoc.User <> "" Then
+                                logoninfo.ConnectionInfo.UserID = myDatabaseDoc.User
+                                logoninfo.ConnectionInfo.Password = myDatabaseDoc.Password
+                            End If
                         End If
                         If myDatabaseDoc.SetLocation Then
                             If myDatabaseDoc.NewServer <> "" Then logoninfo.ConnectionInfo.ServerName = myDatabaseDoc.NewServer
@@ -176,10 +178,10 @@ Partial Public Class AlraTroShared
                         If CrystalDoc.DataDefinition.ParameterFields(i).ParameterValueKind = ParameterValueKind.DateTimeParameter Then
                             CurrentVal.Value = GetDateValueField(ParamValue, myTimeZone)
                         Else
-                            CurrentVal.Value = GetDynamicStringField(ParamValue)
+                            ParamValue = GetDynamicStringField(ParamValue)
                             myDate = GetDateValueField(ParamValue, myTimeZone)
                             ' Same date test as the single-value case: a year before 2000 keeps
-                            ' the raw text, otherwise the parsed date is sent as text.
+                            ' the converted text, otherwise the parsed date is sent as text.
                             If myDate.Year < 2000 Then
                                 CurrentVal.Value = ParamValue
                             Else
@@ -412,33 +414,35 @@ Partial Public Class AlraTroShared
         ' A ZipFile built on an existing path reads that archive, so the old file is deleted first
         ' to keep its entries out of the new zip.
         If result Then File.Delete(ZipFileName)
-        Dim zip As New ZipFile(ZipFileName)
-        'Encryption Setting file has encrypted/decrypted Encryption Password
-        Dim EncryptionSettings As clsEncryptionSetting
-        Dim EncryptionPassword As String
-        EncryptionSettings = New clsEncryptionSetting
-        EncryptionSettings.LoadDoc(SharedFolder() & "encryptionsettings.xml", "EncryptionSettingDoc")
-        EncryptionSettings.ParseEncryption()
-        EncryptionPassword = EncryptionSettings.FindSettingValue(EncryptionKey)
-        ' With no password found for the key, the file is only compressed, and history records
-        ' "Compress" instead of "Encryption".
-        If EncryptionPassword = "" Then
-            SaveHistory(SharedFolder() & _
-                        "schedulehistory.xml", "AlraTro Scheduler", "Compress", ItemID, SourceFile, Start, Now, _
-                        "File Compressed to " & ZipFileName, "", "")
-        Else
-            ' DotNetZip applies Password only to entries added after it is set, so it must be
-            ' assigned before AddFile below; moving it later would store the file without a
-            ' password.
-            zip.Password = EncryptionPassword
-            SaveHistory(SharedFolder() & _
-                        "schedulehistory.xml", "AlraTro Scheduler", "Encryption", ItemID, SourceFile, Start, Now, _
-                        "File Encryoted to " & ZipFileName, EncryptionKey, "")
-        End If
-        ' The empty directory name stores the file at the root of the archive without its folder
-        ' path.
-        zip.AddFile(SourceFile, "")
-        zip.Save()
+        Using zip As New ZipFile(ZipFileName)
+            'Encryption Setting file has encrypted/decrypted Encryption Password
+            Dim EncryptionSettings As clsEncryptionSetting
+            Dim EncryptionPassword As String
+            EncryptionSettings = New clsEncryptionSetting
+            EncryptionSettings.LoadDoc(SharedFolder() & "encryptionsettings.xml", "EncryptionSettingDoc")
+            EncryptionSettings.ParseEncryption()
+            EncryptionPassword = EncryptionSettings.FindSettingValue(EncryptionKey)
+            ' With no password found for the key, the file is only compressed, and history records
+            ' "Compress" instead of "Encryption".
+            If EncryptionPassword = "" Then
+                SaveHistory(SharedFolder() & _
+                            "schedulehistory.xml", "AlraTro Scheduler", "Compress", ItemID, SourceFile, Start, Now, _
+                            "File Compressed to " & ZipFileName, "", "")
+            Else
+                ' DotNetZip applies Password and Encryption only to entries added after they are
+                ' set, so they must be assigned before AddFile below; moving them later would store
+                ' the file without a password.
+                zip.Password = EncryptionPassword
+                zip.Encryption = EncryptionAlgorithm.WinZipAes256
+                SaveHistory(SharedFolder() & _
+                            "schedulehistory.xml", "AlraTro Scheduler", "Encryption", ItemID, SourceFile, Start, Now, _
+                            "File Encryoted to " & ZipFileName, EncryptionKey, "")
+            End If
+            ' The empty directory name stores the file at the root of the archive without its folder
+            ' path.
+            zip.AddFile(SourceFile, "")
+            zip.Save()
+        End Using
         'Audit if file does not exist
         result = File.Exists(ZipFileName)
         If result = False Then SaveHistory(SharedFolder() & _
