@@ -130,4 +130,22 @@ Public Class DocsTests
         Assert.False(AlraTroShared.InvalidEmail("", True))
         Assert.False(AlraTroShared.InvalidEmail("manager@example.com"))
     End Sub
+
+    <Fact>
+    Public Sub ShadowCopyCarriesTheFilesTheWildcardMatches()
+        Dim SharedDir As String = TestSetup.NewSharedFolder()
+        Dim Sink As New SmtpSink(2)
+        Dim Smtp As New clsSMTPSettings
+        Smtp.SMTPServer = "127.0.0.1"
+        Smtp.SMTPPort = Sink.Port
+        Smtp.SMTPFrom = "scheduler@example.com"
+        Smtp.ShadowCopy = "audit@example.com"
+        Smtp.SaveFile(SharedDir & "smtpsetting.xml")
+        File.WriteAllText(SharedDir & "Sales.csv", "Region,Total")
+
+        AlraTroShared.SendMessage("", "manager@example.com", "", "", "Sales report", "Attached", SharedDir & "*.csv")
+
+        Dim Message As String = Sink.WaitForMessage()
+        Assert.Contains("Sales.csv", Message.Substring(Message.IndexOf("RCPT TO:<audit@example.com>")))
+    End Sub
 End Class

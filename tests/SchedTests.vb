@@ -39,6 +39,19 @@ Public Class SchedTests
     End Sub
 
     <Fact>
+    Public Sub RenameOfAWildcardWithReplaceDuplicatesKeepsTheFile()
+        Dim SharedDir As String = TestSetup.NewSharedFolder()
+        Directory.CreateDirectory(SharedDir & "Out")
+        File.WriteAllText(SharedDir & "Out/a.txt", "a")
+
+        ' The pattern's text is not in the matched path, so the target is the file itself.
+        Dim Result As String = AlraTroShared.ProcessRenameCommand(SharedDir & "Out/*.txt", SharedDir & "Out/b.txt", "Replace Duplicates")
+
+        Assert.StartsWith("ERROR:", Result)
+        Assert.Equal("a", File.ReadAllText(SharedDir & "Out/a.txt"))
+    End Sub
+
+    <Fact>
     Public Sub NextRunMovesByDailyAndWeeklyFrequency()
         Dim SharedDir As String = TestSetup.NewSharedFolder()
         Dim Past As Date = AlraTroShared.DateTimeExtract(AlraTroShared.InternalDateTimeFormat(Now.AddMinutes(-5)))

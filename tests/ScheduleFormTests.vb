@@ -107,10 +107,19 @@ Public Class ScheduleFormTests
         Dim Original As String = "<Schedule>" & Record("1", "<ScheduleName>Kept</ScheduleName>") & "</Schedule>"
         File.WriteAllText(SharedDir & "schedule.xml", Original)
         File.WriteAllText(SharedDir & "parameters.xml", "<ParameterDoc />")
+        Dim Backup As String = SharedDir & "Backup/schedule" & Today.ToString("dd") & ".xml"
+        Dim ParamBackup As String = SharedDir & "Backup/parameters" & Today.ToString("dd") & ".xml"
+        ' Last month's copy of the same day is refreshed.
+        Directory.CreateDirectory(SharedDir & "Backup")
+        File.WriteAllText(Backup, "<Schedule />")
+        File.SetLastWriteTime(Backup, Today.AddMonths(-1))
         Dim myForm As frmSchedule = ShowSchedule()
         myForm.BackupScheduleDatabaseToolStripMenuItem.PerformClick()
-        Dim Backup As String = SharedDir & "Backup/schedule" & Today.ToString("dd") & ".xml"
-        Assert.True(File.Exists(Backup))
+        Assert.Equal(Original, File.ReadAllText(Backup))
+        ' A missing parameters copy is made though the schedule copy is current.
+        File.Delete(ParamBackup)
+        myForm.BackupScheduleDatabaseToolStripMenuItem.PerformClick()
+        Assert.True(File.Exists(ParamBackup))
         File.WriteAllText(SharedDir & "schedule.xml", "<Schedule />")
 
         ' The file dialog gets the backup's name; the message boxes are answered Yes.

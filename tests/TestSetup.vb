@@ -68,8 +68,8 @@ Public Module MessageBoxes
 End Module
 
 ''' <summary>
-''' A one-session SMTP server on 127.0.0.1, on a port the system picks, that answers every command
-''' and keeps all the client sent: the envelope and the message.
+''' An SMTP server on 127.0.0.1, on a port the system picks, for one session or the given number of
+''' them, that answers every command and keeps all the client sent: the envelopes and the messages.
 ''' </summary>
 Public Class SmtpSink
     Public ReadOnly Port As Integer
@@ -77,10 +77,13 @@ Public Class SmtpSink
     Private ReadOnly Listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
     Private ReadOnly Worker As Threading.Thread
 
-    Public Sub New()
+    Public Sub New(Optional ByVal Sessions As Integer = 1)
         Listener.Start()
         Port = CType(Listener.LocalEndpoint, Net.IPEndPoint).Port
-        Worker = New Threading.Thread(AddressOf Serve) With {.IsBackground = True}
+        Worker = New Threading.Thread(Sub()
+                                          For Session As Integer = 1 To Sessions : Serve() : Next
+                                          Listener.Stop()
+                                      End Sub) With {.IsBackground = True}
         Worker.Start()
     End Sub
 
@@ -104,11 +107,10 @@ Public Class SmtpSink
             Loop
             Writer.WriteLine("221 bye")
         End Using
-        Listener.Stop()
     End Sub
 
     ''' <summary>
-    ''' Waits for the session to end and returns all that was sent.
+    ''' Waits for the sessions to end and returns all that was sent.
     ''' </summary>
     Public Function WaitForMessage() As String
         Worker.Join(20000)

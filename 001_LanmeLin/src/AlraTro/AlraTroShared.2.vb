@@ -21,8 +21,9 @@ Partial Public Class AlraTroShared
 
 
         ' Copies are named by day of month only, so schedule07.xml is written on the 7th. A copy
-        ' is made only when no file of that name exists yet.
-        If File.Exists(sScheduleCopy) = True Then
+        ' is made only when no file of that name holds the file's latest data yet (a missing file
+        ' reads as written in 1601).
+        If File.GetLastWriteTime(sScheduleCopy) >= File.GetLastWriteTime(sSchedule) And File.GetLastWriteTime(sParamCopy) >= File.GetLastWriteTime(sParameters) Then
             'Check if file data is already there
             'No point backing it up every time
         Else
@@ -32,7 +33,7 @@ Partial Public Class AlraTroShared
             End If
 
             ' Exiting here also skips the trace lines below, so no completion trace is written.
-            If File.Exists(sParamCopy) = True Then
+            If File.GetLastWriteTime(sParamCopy) >= File.GetLastWriteTime(sParameters) Then
                 'Check if file data is already there
                 'No point backing it up every time
                 Exit Sub
@@ -217,7 +218,9 @@ Partial Public Class AlraTroShared
                 sMoveTo = sFileFrom.Replace(DiskFileFrom, DiskFileTo)
 
                 If File.Exists(sMoveTo) = True Then
-                    If DiskRule = "Replace Duplicates" Then
+                    ' A target that is the file itself, as when a wildcard's text is not in the
+                    ' matched path, is not deleted; the rename is refused.
+                    If DiskRule = "Replace Duplicates" And sMoveTo <> sFileFrom Then
                         File.Delete(sMoveTo)
                         File.Move(sFileFrom, sMoveTo)
                     Else
@@ -444,10 +447,11 @@ Partial Public Class AlraTroShared
 
             Try
                 client.Send(message)
-                ' The message is disposed only when the send succeeds.
-                message.Dispose()
             Catch ex As System.Exception
                 WriteEventError("AlraTro Explorer", "Error Sending Email: " & ex.Message & " when sending message to " & MsgTo)
+            Finally
+                ' Disposing the message closes its attachment files.
+                message.Dispose()
             End Try
 
             ' Send a shadow copy unless blank or set to test
@@ -480,14 +484,20 @@ Partial Public Class AlraTroShared
                     Dim afiles() As String = Split(Attachments, ";")
                     For Each sFile As String In afiles
                         Dim oAttachment As System.Net.Mail.Attachment
-                        ' The shadow copy attaches each path as given, without wildcard expansion.
-                        oAttachment = New System.Net.Mail.Attachment(sFile)
-                        message.Attachments.Add(oAttachment)
+                        ' Each entry is expanded as a wildcard, as for the message itself.
+                        For Each txtName As String In System.IO.Directory.EnumerateFiles(System.IO.Path.GetDirectoryName(sFile), System.IO.Path.GetFileName(sFile))
+                            oAttachment = New System.Net.Mail.Attachment(txtName)
+                            message.Attachments.Add(oAttachment)
+                        Next
                     Next
                 End If
 
                 ' This send is outside the Try, so a failure here reaches the caller.
-                client.Send(message)
+                Try
+                    client.Send(message)
+                Finally
+                    message.Dispose()
+                End Try
 
             End If
 
@@ -533,7 +543,7 @@ Partial Public Class AlraTroShared
         a_rxReg = New Regex("mail exchanger = (?<server>[^\\\s]+)")
         NSLookup = ""
         a_sAns = ""
-        Do While a_StreamReader.Peek() > -1
+        Do Until a_StreamReader.EndOfStream
             a_sStr = a_StreamReader.ReadLine()
             a_mtMt = a_rxReg.Match(a_sStr)
             If a_mtMt.Success Then
@@ -541,6 +551,8 @@ Partial Public Class AlraTroShared
                 Exit Do
             End If
         Loop
+        a_Process.WaitForExit()
+        a_Process.Dispose()
 
     End Function
     Public Shared Function InvalidEmail(ByVal EmailAddress As String, Optional ByVal AllowBlanks As Boolean = False) As Boolean
