@@ -148,4 +148,20 @@ Public Class DocsTests
         Dim Message As String = Sink.WaitForMessage()
         Assert.Contains("Sales.csv", Message.Substring(Message.IndexOf("RCPT TO:<audit@example.com>")))
     End Sub
+
+    <Fact>
+    Public Sub CreateEmptyFolderKeepsASubfolderWithFilesOfAnotherType()
+        Dim SharedDir As String = TestSetup.NewSharedFolder()
+        Directory.CreateDirectory(SharedDir & "images/old")
+        Directory.CreateDirectory(SharedDir & "images/empty")
+        File.WriteAllText(SharedDir & "images/old/a.xml", "a")
+        File.WriteAllText(SharedDir & "images/old/b.txt", "b")
+        File.WriteAllText(SharedDir & "images/c.xml", "c")
+
+        Assert.Equal(2, AlraTroShared.CreateEmptyFolder(SharedDir & "images\", "*.xml"))
+
+        Assert.Equal({"b.txt"}, Directory.GetFiles(SharedDir & "images/old").Select(Function(f) Path.GetFileName(f)))
+        Assert.False(Directory.Exists(SharedDir & "images/empty"))
+        Assert.False(File.Exists(SharedDir & "images/c.xml"))
+    End Sub
 End Class

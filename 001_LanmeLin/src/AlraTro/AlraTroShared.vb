@@ -195,12 +195,13 @@ Partial Public Class AlraTroShared
         Try
             ' Overwrites any existing page. Write errors are logged to the event log and are not
             ' raised to the caller.
-            Dim myFile As New StreamWriter(WebFolder() & PageFile)
+            Using myFile As New StreamWriter(WebFolder() & PageFile)
 
-            myFile.WriteLine(WebHeading(PageHeading, WithoutLinks))
-            myFile.WriteLine(PageContents)
-            myFile.WriteLine(WebTail)
-            myFile.Close()
+                myFile.WriteLine(WebHeading(PageHeading, WithoutLinks))
+                myFile.WriteLine(PageContents)
+                myFile.WriteLine(WebTail)
+                myFile.Close()
+            End Using
 
         Catch ex As Exception
             WriteEventError("AlraTro Explorer", "Could not write to web file=" & PageFile & " Error=" & ex.Message)
@@ -288,7 +289,8 @@ Partial Public Class AlraTroShared
     Public Shared Sub DownloadBlackList()
         ' The download is attempted only after a successful reach test, so when offline nothing
         ' happens.
-        If IsConnectionAvailable() Then My.Computer.Network.DownloadFile("http://www.vendor.example/download/blacklist.xml", SharedFolder() & "webdata.xml")
+        ' The list of an earlier run is overwritten (100000 ms is the timeout of the short form).
+        If IsConnectionAvailable() Then My.Computer.Network.DownloadFile("http://www.vendor.example/download/blacklist.xml", SharedFolder() & "webdata.xml", "", "", False, 100000, True)
 
     End Sub
     Public Shared Sub SavePlatformWebPage(ByVal HTMLFile As String, ByVal PageTitle As String)
@@ -384,8 +386,8 @@ Partial Public Class AlraTroShared
     End Sub
     ''' <summary>
     ''' Deletes the files matching sPattern in the folder of sFile and in all its subfolders, then
-    ''' removes the subfolders. Returns the number of files deleted, or 0 if the folder does not
-    ''' exist.
+    ''' removes the subfolders left empty. Returns the number of files deleted, or 0 if the folder
+    ''' does not exist.
     ''' </summary>
     Public Shared Function CreateEmptyFolder(ByVal sFile As String, ByVal sPattern As String) As Integer
         Dim Count As Integer, myFolder As String, mySubFolder As String, myFile As String, myFolderList() As String, myFileList() As String
@@ -403,9 +405,10 @@ Partial Public Class AlraTroShared
                 ' The dummy "a.txt" is there because GetDirectoryName strips the last segment,
                 ' which leaves the subfolder itself as the folder to empty.
                 Count += CreateEmptyFolder(mySubFolder & "\a.txt", sPattern)
-                ' The subfolder is deleted only after its contents are cleared, since
-                ' Directory.Delete without the recursive flag needs an empty folder.
-                Directory.Delete(mySubFolder)
+                ' The subfolder is deleted only when clearing it left it empty, since
+                ' Directory.Delete without the recursive flag needs an empty folder; files that
+                ' do not match sPattern keep it.
+                If Directory.GetFileSystemEntries(mySubFolder).Length = 0 Then Directory.Delete(mySubFolder)
             Next
         End If
 
