@@ -754,39 +754,39 @@ Namespace AlraTro
                         ReturnDate = nextPeriod.AddDays(-1)
 
                     Case "quarter start", "quarter start thisyear"
-                        todayDay = (Today.Month - 1) / 4
+                        todayDay = (Today.Month - 1) \ 3
                         ReturnDate = DateSerial(Today.Year, todayDay * 3 + 1, 1).AddDays(dateOffset)
 
                     Case "quarter end", "quarter end thisyear"
-                        todayDay = CInt((Today.Month - 1) / 4) + 1
+                        todayDay = CInt((Today.Month - 1) \ 3) + 1
                         ReturnDate = DateSerial(Today.Year, todayDay * 3 + 1, 1).AddDays(dateOffset - 1)
 
                     Case "quarter start lastyear"
-                        todayDay = (Today.Month - 1) / 4
+                        todayDay = (Today.Month - 1) \ 3
                         ReturnDate = DateSerial(Today.Year - 1, todayDay * 3 + 1, 1).AddDays(dateOffset)
 
                     Case "quarter end lastyear"
-                        todayDay = CInt((Today.Month - 1) / 4) + 1
+                        todayDay = CInt((Today.Month - 1) \ 3) + 1
                         ReturnDate = DateSerial(Today.Year - 1, todayDay * 3 + 1, 1).AddDays(dateOffset - 1)
 
                     Case "quarter start nextyear"
-                        todayDay = (Today.Month - 1) / 4
+                        todayDay = (Today.Month - 1) \ 3
                         ReturnDate = DateSerial(Today.Year + 1, todayDay * 3 + 1, 1).AddDays(dateOffset)
 
                     Case "quarter end nextyear"
-                        todayDay = CInt((Today.Month - 1) / 4) + 1
+                        todayDay = CInt((Today.Month - 1) \ 3) + 1
                         ReturnDate = DateSerial(Today.Year + 1, todayDay * 3 + 1, 1).AddDays(dateOffset - 1)
 
                     Case "previousquarter start", "previousquarter start thisyear"
-                        todayDay = (Today.Month - 1) / 4
+                        todayDay = (Today.Month - 1) \ 3
                         If todayDay = 0 Then
-                            ReturnDate = DateSerial(Today.Year - 1, 9, 1).AddDays(dateOffset)
+                            ReturnDate = DateSerial(Today.Year - 1, 10, 1).AddDays(dateOffset)
                         Else
                             ReturnDate = DateSerial(Today.Year, todayDay * 3 - 2, 1).AddDays(dateOffset)
                         End If
 
                     Case "previousquarter end", "previousquarter end thisyear"
-                        todayDay = (Today.Month - 1) / 4
+                        todayDay = (Today.Month - 1) \ 3
                         If todayDay = 0 Then
                             ReturnDate = DateSerial(Today.Year - 1, 12, 31).AddDays(dateOffset)
                         Else
@@ -794,15 +794,15 @@ Namespace AlraTro
                         End If
 
                     Case "previousquarter start lastyear"
-                        todayDay = (Today.Month - 1) / 4
+                        todayDay = (Today.Month - 1) \ 3
                         If todayDay = 0 Then
-                            ReturnDate = DateSerial(Today.Year - 2, 9, 1).AddDays(dateOffset)
+                            ReturnDate = DateSerial(Today.Year - 2, 10, 1).AddDays(dateOffset)
                         Else
                             ReturnDate = DateSerial(Today.Year - 1, todayDay * 3 - 2, 1).AddDays(dateOffset)
                         End If
 
                     Case "previousquarter end lastyear"
-                        todayDay = (Today.Month - 1) / 4
+                        todayDay = (Today.Month - 1) \ 3
                         If todayDay = 0 Then
                             ReturnDate = DateSerial(Today.Year - 2, 12, 31).AddDays(dateOffset)
                         Else
@@ -810,23 +810,23 @@ Namespace AlraTro
                         End If
 
                     Case "previousquarter start nextyear"
-                        todayDay = (Today.Month - 1) / 4
+                        todayDay = (Today.Month - 1) \ 3
                         If todayDay = 0 Then
-                            ReturnDate = DateSerial(Today.Year, 9, 1).AddDays(dateOffset)
+                            ReturnDate = DateSerial(Today.Year, 10, 1).AddDays(dateOffset)
                         Else
-                            ReturnDate = DateSerial(Today.Year, todayDay * 3 - 2, 1).AddDays(dateOffset)
+                            ReturnDate = DateSerial(Today.Year + 1, todayDay * 3 - 2, 1).AddDays(dateOffset)
                         End If
 
                     Case "previousquarter end nextyear"
-                        todayDay = (Today.Month - 1) / 4
+                        todayDay = (Today.Month - 1) \ 3
                         If todayDay = 0 Then
-                            ReturnDate = DateSerial(Today.Year, 12, 31).AddDays(dateOffset - 1)
+                            ReturnDate = DateSerial(Today.Year, 12, 31).AddDays(dateOffset)
                         Else
-                            ReturnDate = DateSerial(Today.Year, todayDay * 3 + 1, 1).AddDays(dateOffset - 1)
+                            ReturnDate = DateSerial(Today.Year + 1, todayDay * 3 + 1, 1).AddDays(dateOffset - 1)
                         End If
 
                     Case "nextquarter start", "nextquarter start thisyear"
-                        todayDay = (Today.Month - 1) / 4
+                        todayDay = (Today.Month - 1) \ 3
                         If todayDay = 3 Then
                             ReturnDate = DateSerial(Today.Year + 1, 1, 1).AddDays(dateOffset)
                         Else
@@ -834,7 +834,7 @@ Namespace AlraTro
                         End If
 
                     Case "nextquarter end", "nextquarter end thisyear"
-                        todayDay = (Today.Month - 1) / 4
+                        todayDay = (Today.Month - 1) \ 3
                         If todayDay = 3 Then
                             ReturnDate = DateSerial(Today.Year + 1, 3, 31).AddDays(dateOffset)
                         Else
@@ -842,7 +842,7 @@ Namespace AlraTro
                         End If
 
                     Case "nextquarter start lastyear"
-                        todayDay = (Today.Month - 1) / 4
+                        todayDay = (Today.Month - 1) \ 3
                         If todayDay = 3 Then
                             ReturnDate = DateSerial(Today.Year, 1, 1).AddDays(dateOffset)
                         Else
@@ -850,7 +850,7 @@ Namespace AlraTro
                         End If
 
                     Case "nextquarter end lastyear"
-                        todayDay = (Today.Month - 1) / 4
+                        todayDay = (Today.Month - 1) \ 3
                         If todayDay = 3 Then
                             ReturnDate = DateSerial(Today.Year, 3, 31).AddDays(dateOffset)
                         Else
@@ -858,7 +858,7 @@ Namespace AlraTro
                         End If
 
                     Case "nextquarter start nextyear"
-                        todayDay = (Today.Month - 1) / 4
+                        todayDay = (Today.Month - 1) \ 3
                         If todayDay = 3 Then
                             ReturnDate = DateSerial(Today.Year + 2, 1, 1).AddDays(dateOffset)
                         Else
@@ -866,7 +866,7 @@ Namespace AlraTro
                         End If
 
                     Case "nextquarter end nextyear"
-                        todayDay = (Today.Month - 1) / 4
+                        todayDay = (Today.Month - 1) \ 3
                         If todayDay = 3 Then
                             ReturnDate = DateSerial(Today.Year + 2, 3, 31).AddDays(dateOffset)
                         Else
