@@ -106,7 +106,7 @@ Namespace AlraTro
                         ElseIf LDoc.AccountingPeriod <> "Full Month" Then
                             monthPart = 2
                             If Today <= LDoc.PeriodOne Then
-                                ReturnDate = LDoc.YearStart.AddDays(dateOffset).AddDays(dateOffset)
+                                ReturnDate = LDoc.YearStart.AddDays(dateOffset)
                             Else
                                 nextPeriod = LDoc.PeriodOne.AddDays(1)
                                 NextMonthStart = nextPeriod
@@ -128,7 +128,7 @@ Namespace AlraTro
                                         nextPeriod = nextPeriod.AddDays(7 * 4)
                                     End If
                                 End While
-                                thisMonthStart = NextMonthStart.AddDays(dateOffset)
+                                thisMonthStart = NextMonthStart
                                 ReturnDate = thisMonthStart.AddDays(dateOffset)
                             End If
                         End If
@@ -150,7 +150,7 @@ Namespace AlraTro
                         ElseIf LDoc.AccountingPeriod <> "Full Month" Then
                             monthPart = 2
                             If Today <= LDoc.PeriodOne Then
-                                nextPeriod = LDoc.YearStart.AddDays(dateOffset)
+                                nextPeriod = LDoc.YearStart
                                 ReturnDate = nextPeriod.AddYears(-1).AddDays(dateOffset)
                             Else
                                 nextPeriod = LDoc.PeriodOne.AddDays(1)
@@ -166,7 +166,7 @@ Namespace AlraTro
                                         nextPeriod = nextPeriod.AddDays(7 * 4)
                                     End If
                                 End While
-                                nextPeriod = NextMonthStart.AddDays(dateOffset)
+                                nextPeriod = NextMonthStart
                                 ReturnDate = nextPeriod.AddYears(-1).AddDays(dateOffset)
                             End If
                         End If
@@ -185,7 +185,7 @@ Namespace AlraTro
                         ElseIf LDoc.AccountingPeriod <> "Full Month" Then
                             monthPart = 2
                             If Today <= LDoc.PeriodOne Then
-                                nextPeriod = LDoc.YearStart.AddDays(dateOffset)
+                                nextPeriod = LDoc.YearStart
                                 ReturnDate = nextPeriod.AddYears(1).AddDays(dateOffset)
                             Else
                                 nextPeriod = LDoc.PeriodOne.AddDays(1)
@@ -201,7 +201,7 @@ Namespace AlraTro
                                         nextPeriod = nextPeriod.AddDays(7 * 4)
                                     End If
                                 End While
-                                nextPeriod = NextMonthStart.AddDays(dateOffset)
+                                nextPeriod = NextMonthStart
                                 ReturnDate = nextPeriod.AddYears(1).AddDays(dateOffset)
                             End If
                         End If
@@ -211,7 +211,7 @@ Namespace AlraTro
                             thisMonthStart = DateSerial(Today.Year, Today.Month, 1)
                             thisMonthStart = thisMonthStart.AddMonths(1)
                             If LDoc.MonthStart = 0 Then
-                                ReturnDate = thisMonthStart.AddDays(dateOffset - 1).AddDays(dateOffset)
+                                ReturnDate = thisMonthStart.AddDays(dateOffset - 1)
                             Else
                                 ' has the month start already come round this month ?
                                 thisMonthStart = LDoc.ThisMonthEnd(Today)
@@ -248,7 +248,7 @@ Namespace AlraTro
                     Case "month end lastyear"
                         If LDoc.AccountingPeriod = "Full Month" Then
                             thisMonthStart = DateSerial(Today.Year, Today.Month, 1)
-                            thisMonthStart = thisMonthStart.AddMonths(1).AddDays(dateOffset - 1)
+                            thisMonthStart = thisMonthStart.AddMonths(1).AddDays(-1)
                             If LDoc.MonthStart = 0 Then
                                 ReturnDate = thisMonthStart.AddYears(-1).AddDays(dateOffset)
                             Else
@@ -283,7 +283,7 @@ Namespace AlraTro
                     Case "month end nextyear"
                         If LDoc.AccountingPeriod = "Full Month" Then
                             thisMonthStart = DateSerial(Today.Year, Today.Month, 1)
-                            thisMonthStart = thisMonthStart.AddMonths(1).AddDays(dateOffset - 1)
+                            thisMonthStart = thisMonthStart.AddMonths(1).AddDays(-1)
                             If LDoc.MonthStart = 0 Then
                                 ReturnDate = thisMonthStart.AddYears(1).AddDays(dateOffset)
                             Else
@@ -328,11 +328,12 @@ Namespace AlraTro
                                 ' When today is still in period one, the previous period is the
                                 ' last one of last year. For "4 Weeks", 309 = 1 + 11 × 28 days
                                 ' after the end of last year's period one, which is the start of
-                                ' its 13th four-week period.
+                                ' its 13th four-week period. For "4-4-5 Weeks", 1 + 43 weeks is the
+                                ' start of its 12th period, the last five-week one.
                                 If LDoc.AccountingPeriod = "4 Weeks" Then
                                     ReturnDate = LDoc.PeriodOneLY.AddDays(dateOffset + 309)
                                 Else
-                                    ReturnDate = LDoc.PeriodOneLY.AddDays(dateOffset + 43 * 7)
+                                    ReturnDate = LDoc.PeriodOneLY.AddDays(dateOffset + 1 + 43 * 7)
                                 End If
                             Else
                                 nextPeriod = LDoc.PeriodOne.AddDays(1)
@@ -373,9 +374,9 @@ Namespace AlraTro
                             ' calendar's prior year happens.
                             If Today.AddYears(-1) <= LDoc.PeriodOneLY Then
                                 If LDoc.AccountingPeriod = "4 Weeks" Then
-                                    ReturnDate = LDoc.PeriodOneLY.AddDays(dateOffset + 309)
+                                    ReturnDate = LDoc.PeriodOneLY.AddYears(-1).AddDays(dateOffset + 309)
                                 Else
-                                    ReturnDate = LDoc.PeriodOneLY.AddDays(dateOffset + 43 * 7)
+                                    ReturnDate = LDoc.PeriodOneLY.AddYears(-1).AddDays(dateOffset + 1 + 43 * 7)
                                 End If
                             Else
                                 nextPeriod = LDoc.PeriodOneLY.AddDays(1)
@@ -410,9 +411,9 @@ Namespace AlraTro
                             monthPart = 2
                             If Today.AddYears(1) <= LDoc.PeriodOneNY Then
                                 If LDoc.AccountingPeriod = "4 Weeks" Then
-                                    ReturnDate = LDoc.PeriodOneNY.AddDays(dateOffset + 309)
+                                    ReturnDate = LDoc.PeriodOne.AddDays(dateOffset + 309)
                                 Else
-                                    ReturnDate = LDoc.PeriodOneNY.AddDays(dateOffset + 43 * 7)
+                                    ReturnDate = LDoc.PeriodOne.AddDays(dateOffset + 1 + 43 * 7)
                                 End If
                             Else
                                 nextPeriod = LDoc.PeriodOneNY.AddDays(1)
@@ -624,7 +625,7 @@ Namespace AlraTro
                         ElseIf LDoc.AccountingPeriod <> "Full Month" Then
                             monthPart = 2
                             If Today <= LDoc.PeriodOne Then
-                                ReturnDate = LDoc.PeriodOne.AddDays(dateOffset)
+                                ReturnDate = LDoc.PeriodOne.AddDays(7 * 4 + dateOffset)
                             Else
                                 nextPeriod = LDoc.PeriodOne.AddDays(1)
                                 NextMonthStart = nextPeriod
@@ -659,9 +660,9 @@ Namespace AlraTro
                         ElseIf LDoc.AccountingPeriod <> "Full Month" Then
                             monthPart = 2
                             If Today.AddYears(-1) <= LDoc.PeriodOneLY Then
-                                ' Returns at once, so last year's period-one end is given without
+                                ' Returns at once, so last year's period-two end is given without
                                 ' the time zone shift.
-                                Return LDoc.PeriodOneLY.AddDays(dateOffset)
+                                Return LDoc.PeriodOneLY.AddDays(7 * 4 + dateOffset)
                             Else
                                 nextPeriod = LDoc.PeriodOneLY.AddDays(1)
                                 NextMonthStart = nextPeriod
@@ -692,9 +693,9 @@ Namespace AlraTro
                         ElseIf LDoc.AccountingPeriod <> "Full Month" Then
                             monthPart = 2
                             If Today.AddYears(1) <= LDoc.PeriodOneNY Then
-                                ' Returns at once, so next year's period-one end is given without
+                                ' Returns at once, so next year's period-two end is given without
                                 ' the time zone shift.
-                                Return LDoc.PeriodOneNY.AddDays(dateOffset)
+                                Return LDoc.PeriodOneNY.AddDays(7 * 4 + dateOffset)
                             Else
                                 nextPeriod = LDoc.PeriodOneNY.AddDays(1)
                                 NextMonthStart = nextPeriod
