@@ -435,7 +435,8 @@ Namespace AlraTro
                     myIncrement = 12
                 Case "daynumber"
                     myValue = FieldDate.Day + DateAdjustment
-                    myIncrement = 1
+                    ' A day before the 1st counts back from the end of the previous month.
+                    myIncrement = DateSerial(FieldDate.Year, FieldDate.Month, 1).AddDays(-1).Day
                     ' This wraps by the current month's length only. Day 28 + 5 in a 30-day month
                     ' gives 3.
                     While myValue > EndOfMonth
