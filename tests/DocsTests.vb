@@ -95,6 +95,63 @@ Public Class DocsTests
 
 
     <Fact>
+    Public Sub QuarterKeywordsAndDayNumbersCountFromTheCalendarQuarterAndMonth()
+        Dim SharedDir As String = TestSetup.NewSharedFolder()
+        WriteCalendar(SharedDir, "<AccountingPeriod>Full Month</AccountingPeriod><MonthStart>0</MonthStart>")
+        ' Quarters start on 1 January, 1 April, 1 July and 1 October.
+        Dim QuarterStart As Date = DateSerial(Today.Year, ((Today.Month - 1) \ 3) * 3 + 1, 1)
+        Assert.Equal(QuarterStart, AlraTroShared.GetDateValueField("quarter start", ""))
+        Assert.Equal(QuarterStart.AddMonths(-3), AlraTroShared.GetDateValueField("previousquarter start", ""))
+        Assert.Equal(QuarterStart.AddMonths(-3).AddYears(-1), AlraTroShared.GetDateValueField("previousquarter start lastyear", ""))
+        Assert.Equal(QuarterStart.AddMonths(-3).AddYears(1), AlraTroShared.GetDateValueField("previousquarter start nextyear", ""))
+        Assert.Equal(QuarterStart.AddDays(-1).AddYears(1), AlraTroShared.GetDateValueField("previousquarter end nextyear", ""))
+
+        ' A day number before the 1st is a day of the previous month.
+        Dim DaysBack As Integer = Today.Day + 1
+        Assert.Equal(Today.AddDays(-DaysBack).Day.ToString, AlraTroShared.GetDynamicStringField("daynumber-" & DaysBack))
+    End Sub
+
+    <Fact>
+    Public Sub MonthKeywordsApplyTheDayAdjustmentOnceAndStepWholePeriods()
+        Dim SharedDir As String = TestSetup.NewSharedFolder()
+        WriteCalendar(SharedDir, "<AccountingPeriod>Full Month</AccountingPeriod><MonthStart>0</MonthStart>")
+        Dim MonthEnd As Date = DateSerial(Today.Year, Today.Month, 1).AddMonths(1).AddDays(-1)
+        Assert.Equal(MonthEnd.AddDays(2), AlraTroShared.GetDateValueField("month end+2", ""))
+        Assert.Equal(MonthEnd.AddYears(-1).AddDays(2), AlraTroShared.GetDateValueField("month end lastyear+2", ""))
+        Assert.Equal(MonthEnd.AddYears(1).AddDays(2), AlraTroShared.GetDateValueField("month end nextyear+2", ""))
+
+        ' Four-week periods, today in period one: period one ends 17 days from now.
+        Dim YearStart As Date = Today.AddDays(-10)
+        Dim PeriodOne As Date = YearStart.AddDays(27)
+        WriteCalendar(SharedDir, "<AccountingPeriod>4 Weeks</AccountingPeriod>" & CalendarDates(YearStart, PeriodOne, PeriodOne.AddYears(-1), PeriodOne.AddYears(1)))
+        Assert.Equal(YearStart.AddDays(2), AlraTroShared.GetDateValueField("month start+2", ""))
+        Assert.Equal(YearStart.AddYears(-1).AddDays(2), AlraTroShared.GetDateValueField("month start lastyear+2", ""))
+        ' The next period is period two, four weeks after period one.
+        Assert.Equal(PeriodOne.AddDays(28), AlraTroShared.GetDateValueField("nextmonth end", ""))
+        Assert.Equal(PeriodOne.AddYears(1).AddDays(28), AlraTroShared.GetDateValueField("nextmonth end nextyear", ""))
+        ' The period before a year's period one is the 13th of the year before, 1 + 11 x 28 days
+        ' after that year's period one.
+        Assert.Equal(PeriodOne.AddYears(-2).AddDays(309), AlraTroShared.GetDateValueField("previousmonth start lastyear", ""))
+        Assert.Equal(PeriodOne.AddDays(309), AlraTroShared.GetDateValueField("previousmonth start nextyear", ""))
+
+        ' 4-4-5 periods, last year 52 weeks before this one: its last period is five weeks long.
+        WriteCalendar(SharedDir, "<AccountingPeriod>4-4-5 Weeks</AccountingPeriod>" & CalendarDates(YearStart, PeriodOne, PeriodOne.AddDays(-364), PeriodOne.AddDays(364)))
+        Assert.Equal(YearStart.AddDays(-35), AlraTroShared.GetDateValueField("previousmonth start", ""))
+
+        ' Four-week periods, today in period two.
+        YearStart = Today.AddDays(-40)
+        PeriodOne = YearStart.AddDays(27)
+        WriteCalendar(SharedDir, "<AccountingPeriod>4 Weeks</AccountingPeriod>" & CalendarDates(YearStart, PeriodOne, PeriodOne.AddYears(-1), PeriodOne.AddYears(1)))
+        Assert.Equal(PeriodOne.AddDays(1 + 2), AlraTroShared.GetDateValueField("month start+2", ""))
+        Assert.Equal(PeriodOne.AddDays(1).AddYears(1).AddDays(2), AlraTroShared.GetDateValueField("month start nextyear+2", ""))
+    End Sub
+
+    Private Function CalendarDates(ByVal YearStart As Date, ByVal PeriodOne As Date, ByVal PeriodOneLY As Date, ByVal PeriodOneNY As Date) As String
+        Return "<YearStart>" & AlraTroShared.InternalDateFormat(YearStart) & "</YearStart><PeriodOne>" & AlraTroShared.InternalDateFormat(PeriodOne) &
+            "</PeriodOne><PeriodOneLY>" & AlraTroShared.InternalDateFormat(PeriodOneLY) & "</PeriodOneLY><PeriodOneNY>" & AlraTroShared.InternalDateFormat(PeriodOneNY) & "</PeriodOneNY>"
+    End Function
+
+    <Fact>
     Public Sub BusinessCalendarFormKeepsItsWeekStart()
         TestSetup.NewSharedFolder()
         Dim myForm As New DorriNia.frmBusinessCalendar
