@@ -81,8 +81,9 @@ Public Class DocsTests
     Public Sub RelativeDatesFollowTheBusinessCalendar()
         Dim SharedDir As String = TestSetup.NewSharedFolder()
         WriteCalendar(SharedDir, "<AccountingPeriod>Full Month</AccountingPeriod><MonthStart>0</MonthStart><WeekStart>1</WeekStart>")
-        Dim MonthEnd As Date = DateSerial(Today.Year, Today.Month, 1).AddMonths(1).AddDays(-1)
-        Assert.Equal(MonthEnd.AddYears(-1), AlraTroShared.GetDateValueField("month end lastyear", ""))
+        ' Last year's month end: 29 February when last February had one.
+        Dim LastYearMonthEnd As Date = DateSerial(Today.Year - 1, Today.Month, 1).AddMonths(1).AddDays(-1)
+        Assert.Equal(LastYearMonthEnd, AlraTroShared.GetDateValueField("month end lastyear", ""))
         ' WeekStart 1 is Monday: the Monday on or before today.
         Assert.Equal(Today.AddDays(-((Today.DayOfWeek + 6) Mod 7)), AlraTroShared.GetDateValueField("week start", ""))
 
@@ -117,8 +118,8 @@ Public Class DocsTests
         WriteCalendar(SharedDir, "<AccountingPeriod>Full Month</AccountingPeriod><MonthStart>0</MonthStart>")
         Dim MonthEnd As Date = DateSerial(Today.Year, Today.Month, 1).AddMonths(1).AddDays(-1)
         Assert.Equal(MonthEnd.AddDays(2), AlraTroShared.GetDateValueField("month end+2", ""))
-        Assert.Equal(MonthEnd.AddYears(-1).AddDays(2), AlraTroShared.GetDateValueField("month end lastyear+2", ""))
-        Assert.Equal(MonthEnd.AddYears(1).AddDays(2), AlraTroShared.GetDateValueField("month end nextyear+2", ""))
+        Assert.Equal(DateSerial(Today.Year - 1, Today.Month, 1).AddMonths(1).AddDays(-1 + 2), AlraTroShared.GetDateValueField("month end lastyear+2", ""))
+        Assert.Equal(DateSerial(Today.Year + 1, Today.Month, 1).AddMonths(1).AddDays(-1 + 2), AlraTroShared.GetDateValueField("month end nextyear+2", ""))
 
         ' Four-week periods, today in period one: period one ends 17 days from now.
         Dim YearStart As Date = Today.AddDays(-10)

@@ -247,10 +247,10 @@ Namespace AlraTro
 
                     Case "month end lastyear"
                         If LDoc.AccountingPeriod = "Full Month" Then
-                            thisMonthStart = DateSerial(Today.Year, Today.Month, 1)
+                            thisMonthStart = DateSerial(Today.Year - 1, Today.Month, 1)
                             thisMonthStart = thisMonthStart.AddMonths(1).AddDays(-1)
                             If LDoc.MonthStart = 0 Then
-                                ReturnDate = thisMonthStart.AddYears(-1).AddDays(dateOffset)
+                                ReturnDate = thisMonthStart.AddDays(dateOffset)
                             Else
                                 ' has the month start already come round this month ?
                                 ReturnDate = LDoc.ThisMonthEnd(Today).AddYears(-1).AddDays(dateOffset)
@@ -282,10 +282,10 @@ Namespace AlraTro
 
                     Case "month end nextyear"
                         If LDoc.AccountingPeriod = "Full Month" Then
-                            thisMonthStart = DateSerial(Today.Year, Today.Month, 1)
+                            thisMonthStart = DateSerial(Today.Year + 1, Today.Month, 1)
                             thisMonthStart = thisMonthStart.AddMonths(1).AddDays(-1)
                             If LDoc.MonthStart = 0 Then
-                                ReturnDate = thisMonthStart.AddYears(1).AddDays(dateOffset)
+                                ReturnDate = thisMonthStart.AddDays(dateOffset)
                             Else
                                 ' has the month start already come round this month ?
                                 ReturnDate = LDoc.ThisMonthEnd(Today).AddYears(1).AddDays(dateOffset)
