@@ -106,7 +106,7 @@ Namespace AlraTro
                         ElseIf LDoc.AccountingPeriod <> "Full Month" Then
                             monthPart = 2
                             If Today <= LDoc.PeriodOne Then
-                                ReturnDate = LDoc.YearStart.AddDays(dateOffset).AddDays(dateOffset)
+                                ReturnDate = LDoc.YearStart.AddDays(dateOffset)
                             Else
                                 nextPeriod = LDoc.PeriodOne.AddDays(1)
                                 NextMonthStart = nextPeriod
@@ -128,7 +128,7 @@ Namespace AlraTro
                                         nextPeriod = nextPeriod.AddDays(7 * 4)
                                     End If
                                 End While
-                                thisMonthStart = NextMonthStart.AddDays(dateOffset)
+                                thisMonthStart = NextMonthStart
                                 ReturnDate = thisMonthStart.AddDays(dateOffset)
                             End If
                         End If
@@ -150,7 +150,7 @@ Namespace AlraTro
                         ElseIf LDoc.AccountingPeriod <> "Full Month" Then
                             monthPart = 2
                             If Today <= LDoc.PeriodOne Then
-                                nextPeriod = LDoc.YearStart.AddDays(dateOffset)
+                                nextPeriod = LDoc.YearStart
                                 ReturnDate = nextPeriod.AddYears(-1).AddDays(dateOffset)
                             Else
                                 nextPeriod = LDoc.PeriodOne.AddDays(1)
@@ -166,7 +166,7 @@ Namespace AlraTro
                                         nextPeriod = nextPeriod.AddDays(7 * 4)
                                     End If
                                 End While
-                                nextPeriod = NextMonthStart.AddDays(dateOffset)
+                                nextPeriod = NextMonthStart
                                 ReturnDate = nextPeriod.AddYears(-1).AddDays(dateOffset)
                             End If
                         End If
@@ -185,7 +185,7 @@ Namespace AlraTro
                         ElseIf LDoc.AccountingPeriod <> "Full Month" Then
                             monthPart = 2
                             If Today <= LDoc.PeriodOne Then
-                                nextPeriod = LDoc.YearStart.AddDays(dateOffset)
+                                nextPeriod = LDoc.YearStart
                                 ReturnDate = nextPeriod.AddYears(1).AddDays(dateOffset)
                             Else
                                 nextPeriod = LDoc.PeriodOne.AddDays(1)
@@ -201,7 +201,7 @@ Namespace AlraTro
                                         nextPeriod = nextPeriod.AddDays(7 * 4)
                                     End If
                                 End While
-                                nextPeriod = NextMonthStart.AddDays(dateOffset)
+                                nextPeriod = NextMonthStart
                                 ReturnDate = nextPeriod.AddYears(1).AddDays(dateOffset)
                             End If
                         End If
@@ -211,7 +211,7 @@ Namespace AlraTro
                             thisMonthStart = DateSerial(Today.Year, Today.Month, 1)
                             thisMonthStart = thisMonthStart.AddMonths(1)
                             If LDoc.MonthStart = 0 Then
-                                ReturnDate = thisMonthStart.AddDays(dateOffset - 1).AddDays(dateOffset)
+                                ReturnDate = thisMonthStart.AddDays(dateOffset - 1)
                             Else
                                 ' has the month start already come round this month ?
                                 thisMonthStart = LDoc.ThisMonthEnd(Today)
@@ -247,10 +247,10 @@ Namespace AlraTro
 
                     Case "month end lastyear"
                         If LDoc.AccountingPeriod = "Full Month" Then
-                            thisMonthStart = DateSerial(Today.Year, Today.Month, 1)
-                            thisMonthStart = thisMonthStart.AddMonths(1).AddDays(dateOffset - 1)
+                            thisMonthStart = DateSerial(Today.Year - 1, Today.Month, 1)
+                            thisMonthStart = thisMonthStart.AddMonths(1).AddDays(-1)
                             If LDoc.MonthStart = 0 Then
-                                ReturnDate = thisMonthStart.AddYears(-1).AddDays(dateOffset)
+                                ReturnDate = thisMonthStart.AddDays(dateOffset)
                             Else
                                 ' has the month start already come round this month ?
                                 ReturnDate = LDoc.ThisMonthEnd(Today).AddYears(-1).AddDays(dateOffset)
@@ -282,10 +282,10 @@ Namespace AlraTro
 
                     Case "month end nextyear"
                         If LDoc.AccountingPeriod = "Full Month" Then
-                            thisMonthStart = DateSerial(Today.Year, Today.Month, 1)
-                            thisMonthStart = thisMonthStart.AddMonths(1).AddDays(dateOffset - 1)
+                            thisMonthStart = DateSerial(Today.Year + 1, Today.Month, 1)
+                            thisMonthStart = thisMonthStart.AddMonths(1).AddDays(-1)
                             If LDoc.MonthStart = 0 Then
-                                ReturnDate = thisMonthStart.AddYears(1).AddDays(dateOffset)
+                                ReturnDate = thisMonthStart.AddDays(dateOffset)
                             Else
                                 ' has the month start already come round this month ?
                                 ReturnDate = LDoc.ThisMonthEnd(Today).AddYears(1).AddDays(dateOffset)
@@ -328,11 +328,12 @@ Namespace AlraTro
                                 ' When today is still in period one, the previous period is the
                                 ' last one of last year. For "4 Weeks", 309 = 1 + 11 × 28 days
                                 ' after the end of last year's period one, which is the start of
-                                ' its 13th four-week period.
+                                ' its 13th four-week period. For "4-4-5 Weeks", 1 + 43 weeks is the
+                                ' start of its 12th period, the last five-week one.
                                 If LDoc.AccountingPeriod = "4 Weeks" Then
                                     ReturnDate = LDoc.PeriodOneLY.AddDays(dateOffset + 309)
                                 Else
-                                    ReturnDate = LDoc.PeriodOneLY.AddDays(dateOffset + 43 * 7)
+                                    ReturnDate = LDoc.PeriodOneLY.AddDays(dateOffset + 1 + 43 * 7)
                                 End If
                             Else
                                 nextPeriod = LDoc.PeriodOne.AddDays(1)
@@ -373,9 +374,9 @@ Namespace AlraTro
                             ' calendar's prior year happens.
                             If Today.AddYears(-1) <= LDoc.PeriodOneLY Then
                                 If LDoc.AccountingPeriod = "4 Weeks" Then
-                                    ReturnDate = LDoc.PeriodOneLY.AddDays(dateOffset + 309)
+                                    ReturnDate = LDoc.PeriodOneLY.AddYears(-1).AddDays(dateOffset + 309)
                                 Else
-                                    ReturnDate = LDoc.PeriodOneLY.AddDays(dateOffset + 43 * 7)
+                                    ReturnDate = LDoc.PeriodOneLY.AddYears(-1).AddDays(dateOffset + 1 + 43 * 7)
                                 End If
                             Else
                                 nextPeriod = LDoc.PeriodOneLY.AddDays(1)
@@ -410,9 +411,9 @@ Namespace AlraTro
                             monthPart = 2
                             If Today.AddYears(1) <= LDoc.PeriodOneNY Then
                                 If LDoc.AccountingPeriod = "4 Weeks" Then
-                                    ReturnDate = LDoc.PeriodOneNY.AddDays(dateOffset + 309)
+                                    ReturnDate = LDoc.PeriodOne.AddDays(dateOffset + 309)
                                 Else
-                                    ReturnDate = LDoc.PeriodOneNY.AddDays(dateOffset + 43 * 7)
+                                    ReturnDate = LDoc.PeriodOne.AddDays(dateOffset + 1 + 43 * 7)
                                 End If
                             Else
                                 nextPeriod = LDoc.PeriodOneNY.AddDays(1)
@@ -624,7 +625,7 @@ Namespace AlraTro
                         ElseIf LDoc.AccountingPeriod <> "Full Month" Then
                             monthPart = 2
                             If Today <= LDoc.PeriodOne Then
-                                ReturnDate = LDoc.PeriodOne.AddDays(dateOffset)
+                                ReturnDate = LDoc.PeriodOne.AddDays(7 * 4 + dateOffset)
                             Else
                                 nextPeriod = LDoc.PeriodOne.AddDays(1)
                                 NextMonthStart = nextPeriod
@@ -659,9 +660,9 @@ Namespace AlraTro
                         ElseIf LDoc.AccountingPeriod <> "Full Month" Then
                             monthPart = 2
                             If Today.AddYears(-1) <= LDoc.PeriodOneLY Then
-                                ' Returns at once, so last year's period-one end is given without
+                                ' Returns at once, so last year's period-two end is given without
                                 ' the time zone shift.
-                                Return LDoc.PeriodOneLY.AddDays(dateOffset)
+                                Return LDoc.PeriodOneLY.AddDays(7 * 4 + dateOffset)
                             Else
                                 nextPeriod = LDoc.PeriodOneLY.AddDays(1)
                                 NextMonthStart = nextPeriod
@@ -692,9 +693,9 @@ Namespace AlraTro
                         ElseIf LDoc.AccountingPeriod <> "Full Month" Then
                             monthPart = 2
                             If Today.AddYears(1) <= LDoc.PeriodOneNY Then
-                                ' Returns at once, so next year's period-one end is given without
+                                ' Returns at once, so next year's period-two end is given without
                                 ' the time zone shift.
-                                Return LDoc.PeriodOneNY.AddDays(dateOffset)
+                                Return LDoc.PeriodOneNY.AddDays(7 * 4 + dateOffset)
                             Else
                                 nextPeriod = LDoc.PeriodOneNY.AddDays(1)
                                 NextMonthStart = nextPeriod
@@ -754,39 +755,39 @@ Namespace AlraTro
                         ReturnDate = nextPeriod.AddDays(-1)
 
                     Case "quarter start", "quarter start thisyear"
-                        todayDay = (Today.Month - 1) / 4
+                        todayDay = (Today.Month - 1) \ 3
                         ReturnDate = DateSerial(Today.Year, todayDay * 3 + 1, 1).AddDays(dateOffset)
 
                     Case "quarter end", "quarter end thisyear"
-                        todayDay = CInt((Today.Month - 1) / 4) + 1
+                        todayDay = CInt((Today.Month - 1) \ 3) + 1
                         ReturnDate = DateSerial(Today.Year, todayDay * 3 + 1, 1).AddDays(dateOffset - 1)
 
                     Case "quarter start lastyear"
-                        todayDay = (Today.Month - 1) / 4
+                        todayDay = (Today.Month - 1) \ 3
                         ReturnDate = DateSerial(Today.Year - 1, todayDay * 3 + 1, 1).AddDays(dateOffset)
 
                     Case "quarter end lastyear"
-                        todayDay = CInt((Today.Month - 1) / 4) + 1
+                        todayDay = CInt((Today.Month - 1) \ 3) + 1
                         ReturnDate = DateSerial(Today.Year - 1, todayDay * 3 + 1, 1).AddDays(dateOffset - 1)
 
                     Case "quarter start nextyear"
-                        todayDay = (Today.Month - 1) / 4
+                        todayDay = (Today.Month - 1) \ 3
                         ReturnDate = DateSerial(Today.Year + 1, todayDay * 3 + 1, 1).AddDays(dateOffset)
 
                     Case "quarter end nextyear"
-                        todayDay = CInt((Today.Month - 1) / 4) + 1
+                        todayDay = CInt((Today.Month - 1) \ 3) + 1
                         ReturnDate = DateSerial(Today.Year + 1, todayDay * 3 + 1, 1).AddDays(dateOffset - 1)
 
                     Case "previousquarter start", "previousquarter start thisyear"
-                        todayDay = (Today.Month - 1) / 4
+                        todayDay = (Today.Month - 1) \ 3
                         If todayDay = 0 Then
-                            ReturnDate = DateSerial(Today.Year - 1, 9, 1).AddDays(dateOffset)
+                            ReturnDate = DateSerial(Today.Year - 1, 10, 1).AddDays(dateOffset)
                         Else
                             ReturnDate = DateSerial(Today.Year, todayDay * 3 - 2, 1).AddDays(dateOffset)
                         End If
 
                     Case "previousquarter end", "previousquarter end thisyear"
-                        todayDay = (Today.Month - 1) / 4
+                        todayDay = (Today.Month - 1) \ 3
                         If todayDay = 0 Then
                             ReturnDate = DateSerial(Today.Year - 1, 12, 31).AddDays(dateOffset)
                         Else
@@ -794,15 +795,15 @@ Namespace AlraTro
                         End If
 
                     Case "previousquarter start lastyear"
-                        todayDay = (Today.Month - 1) / 4
+                        todayDay = (Today.Month - 1) \ 3
                         If todayDay = 0 Then
-                            ReturnDate = DateSerial(Today.Year - 2, 9, 1).AddDays(dateOffset)
+                            ReturnDate = DateSerial(Today.Year - 2, 10, 1).AddDays(dateOffset)
                         Else
                             ReturnDate = DateSerial(Today.Year - 1, todayDay * 3 - 2, 1).AddDays(dateOffset)
                         End If
 
                     Case "previousquarter end lastyear"
-                        todayDay = (Today.Month - 1) / 4
+                        todayDay = (Today.Month - 1) \ 3
                         If todayDay = 0 Then
                             ReturnDate = DateSerial(Today.Year - 2, 12, 31).AddDays(dateOffset)
                         Else
@@ -810,23 +811,23 @@ Namespace AlraTro
                         End If
 
                     Case "previousquarter start nextyear"
-                        todayDay = (Today.Month - 1) / 4
+                        todayDay = (Today.Month - 1) \ 3
                         If todayDay = 0 Then
-                            ReturnDate = DateSerial(Today.Year, 9, 1).AddDays(dateOffset)
+                            ReturnDate = DateSerial(Today.Year, 10, 1).AddDays(dateOffset)
                         Else
-                            ReturnDate = DateSerial(Today.Year, todayDay * 3 - 2, 1).AddDays(dateOffset)
+                            ReturnDate = DateSerial(Today.Year + 1, todayDay * 3 - 2, 1).AddDays(dateOffset)
                         End If
 
                     Case "previousquarter end nextyear"
-                        todayDay = (Today.Month - 1) / 4
+                        todayDay = (Today.Month - 1) \ 3
                         If todayDay = 0 Then
-                            ReturnDate = DateSerial(Today.Year, 12, 31).AddDays(dateOffset - 1)
+                            ReturnDate = DateSerial(Today.Year, 12, 31).AddDays(dateOffset)
                         Else
-                            ReturnDate = DateSerial(Today.Year, todayDay * 3 + 1, 1).AddDays(dateOffset - 1)
+                            ReturnDate = DateSerial(Today.Year + 1, todayDay * 3 + 1, 1).AddDays(dateOffset - 1)
                         End If
 
                     Case "nextquarter start", "nextquarter start thisyear"
-                        todayDay = (Today.Month - 1) / 4
+                        todayDay = (Today.Month - 1) \ 3
                         If todayDay = 3 Then
                             ReturnDate = DateSerial(Today.Year + 1, 1, 1).AddDays(dateOffset)
                         Else
@@ -834,7 +835,7 @@ Namespace AlraTro
                         End If
 
                     Case "nextquarter end", "nextquarter end thisyear"
-                        todayDay = (Today.Month - 1) / 4
+                        todayDay = (Today.Month - 1) \ 3
                         If todayDay = 3 Then
                             ReturnDate = DateSerial(Today.Year + 1, 3, 31).AddDays(dateOffset)
                         Else
@@ -842,7 +843,7 @@ Namespace AlraTro
                         End If
 
                     Case "nextquarter start lastyear"
-                        todayDay = (Today.Month - 1) / 4
+                        todayDay = (Today.Month - 1) \ 3
                         If todayDay = 3 Then
                             ReturnDate = DateSerial(Today.Year, 1, 1).AddDays(dateOffset)
                         Else
@@ -850,7 +851,7 @@ Namespace AlraTro
                         End If
 
                     Case "nextquarter end lastyear"
-                        todayDay = (Today.Month - 1) / 4
+                        todayDay = (Today.Month - 1) \ 3
                         If todayDay = 3 Then
                             ReturnDate = DateSerial(Today.Year, 3, 31).AddDays(dateOffset)
                         Else
@@ -858,7 +859,7 @@ Namespace AlraTro
                         End If
 
                     Case "nextquarter start nextyear"
-                        todayDay = (Today.Month - 1) / 4
+                        todayDay = (Today.Month - 1) \ 3
                         If todayDay = 3 Then
                             ReturnDate = DateSerial(Today.Year + 2, 1, 1).AddDays(dateOffset)
                         Else
@@ -866,7 +867,7 @@ Namespace AlraTro
                         End If
 
                     Case "nextquarter end nextyear"
-                        todayDay = (Today.Month - 1) / 4
+                        todayDay = (Today.Month - 1) \ 3
                         If todayDay = 3 Then
                             ReturnDate = DateSerial(Today.Year + 2, 3, 31).AddDays(dateOffset)
                         Else
