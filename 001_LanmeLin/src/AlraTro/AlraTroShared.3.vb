@@ -78,9 +78,9 @@ Namespace AlraTro
 
         Public Shared Function GetReg(ByVal Node As String, ByVal Key As String, ByVal sDefault As String) As String
             Try
-                ' sDefault is returned when the value name is absent. Any exception is logged and
-                ' "" is returned.
-                Return (Registry.GetValue("HKEY_CURRENT_USER\Software\AlraTro\" & ApplicationName() & "\" & Node, Key, sDefault)).ToString
+                ' sDefault is returned when the value name or its key is absent. Any exception is
+                ' logged and "" is returned.
+                Return (If(Registry.GetValue("HKEY_CURRENT_USER\Software\AlraTro\" & ApplicationName() & "\" & Node, Key, sDefault), sDefault)).ToString
             Catch ex As Exception
                 WriteEventError(ApplicationName(), "Error Retrieving from Node='" & "HKEY_CURRENTUSER\Software\AlraTro\" & _
                                 ApplicationName() & "\" & Node & "', Key=" & Key)
