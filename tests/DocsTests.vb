@@ -73,6 +73,13 @@ Public Class DocsTests
         Assert.Equal(Today.AddHours(-5), AlraTroShared.GetDateValueField("today", "EST"))
     End Sub
 
+    <Fact>
+    Public Sub XMLValueWithAnUnendedNumericReferenceIsReturned()
+        Dim Convert As Threading.Tasks.Task(Of String) = Threading.Tasks.Task.Run(Function() AlraTroShared.ConvertXMLValue("caf&#0233; at &#5"))
+        Assert.True(Convert.Wait(5000))
+        Assert.Equal("caf" & Chr(233) & " at &#5", Convert.Result)
+    End Sub
+
     Private Sub WriteCalendar(ByVal SharedDir As String, ByVal Fields As String)
         File.WriteAllText(SharedDir & "businesscalendar.xml", "<BusinessCalendarDoc>" & Fields & "</BusinessCalendarDoc>")
     End Sub

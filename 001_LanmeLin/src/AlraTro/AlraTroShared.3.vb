@@ -176,6 +176,9 @@ Namespace AlraTro
                 If iEnd > 0 Then
                     sTarget = sTarget.Substring(0, iStart) & Chr(CInt(sTarget.Substring(iStart + 2, iEnd - iStart - 2))) & _
                     sTarget.Substring(iEnd + 1)
+                Else
+                    ' With no ";" left, no later reference can end either.
+                    Exit While
                 End If
                 iStart = sTarget.IndexOf("&#")
             End While
