@@ -56,6 +56,31 @@ Public Class SchedTests
     End Sub
 
     <Fact>
+    Public Sub NextRunFollowsTheDaysOfWeekAndDaysOfMonthMasks()
+        Dim SharedDir As String = TestSetup.NewSharedFolder()
+        ' The masks keep the hour and minute of the run.
+        Dim Past As Date = Today.AddHours(Now.Hour).AddMinutes(Now.Minute - 5)
+        ' From last December the next 5th of the month is in January.
+        Dim December As Date = DateSerial(Today.Year - 1, 12, 20).AddHours(8)
+        File.WriteAllText(SharedDir & "schedule.xml", "<Schedule>" & Record("1", "<ScheduleFrequency>Days of Week</ScheduleFrequency><ScheduleDays>Mon</ScheduleDays><NextRun>" & _
+                          AlraTroShared.InternalDateTimeFormat(Past) & "</NextRun>") & Record("2", "<ScheduleFrequency>Days of Month</ScheduleFrequency>" & _
+                          "<ScheduleDays>5</ScheduleDays><NextRun>" & AlraTroShared.InternalDateTimeFormat(December) & "</NextRun>") & "</Schedule>")
+
+        LoadSchedule(SharedDir).ProcessSetNextRunField("1")
+        LoadSchedule(SharedDir).ProcessSetNextRunField("2")
+
+        Dim Monday As Date = Past.AddDays(1)
+        Do While Monday.DayOfWeek <> DayOfWeek.Monday
+            Monday = Monday.AddDays(1)
+        Loop
+        Dim Fifth As Date = DateSerial(Today.Year, Today.Month, 5).AddHours(8)
+        If Fifth <= Now Then Fifth = Fifth.AddMonths(1)
+        Dim myDoc As clsScheduleDoc = LoadSchedule(SharedDir)
+        Assert.Equal(AlraTroShared.InternalDateTimeFormat(Monday), myDoc.GetField("ScheduleID", "1", "NextRun"))
+        Assert.Equal(AlraTroShared.InternalDateTimeFormat(Fifth), myDoc.GetField("ScheduleID", "2", "NextRun"))
+    End Sub
+
+    <Fact>
     Public Sub BusinessDaysSkipAHolidayOfTheBusinessCalendar()
         Dim SharedDir As String = TestSetup.NewSharedFolder()
         Dim Past As Date = AlraTroShared.DateTimeExtract(AlraTroShared.InternalDateTimeFormat(Now.AddMinutes(-5)))

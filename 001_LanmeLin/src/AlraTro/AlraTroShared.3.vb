@@ -430,7 +430,7 @@ Namespace AlraTro
         End Function
 
         Public Shared Function CalcDaysOfWeek(ByVal dtVal As Date, ByVal WeekMask As String) As Date
-            Dim strChars() As String = Split(WeekMask, ";")
+            Dim strChars() As String = Split(If(Right(WeekMask, 1) = ";", WeekMask, WeekMask & ";"), ";")
             Dim dtTest As Date = DateSerial(dtVal.Year, dtVal.Month, dtVal.Day)
             Dim Idx As Integer
             Dim strDay As String
@@ -448,8 +448,8 @@ Namespace AlraTro
                 Return (DateSerial(1500, 1, 1))
             End If
 
-            ' The mask must end with ";" because the last split element is skipped. "Mon;Fri;"
-            ' searches Mon and Fri; without the trailing ";" the final day is ignored.
+            ' The last split element, after the ";" that ends the mask, is skipped. "Mon;Fri;" and
+            ' "Mon;Fri" both search Mon and Fri, as the ";" is added when missing.
             Dim SearchDates(strChars.Count - 2) As Date
 
             For Idx = 0 To strChars.Count - 2
@@ -527,7 +527,7 @@ Namespace AlraTro
 
             Array.Sort(SearchDates)
 
-            If SearchDates(0).Year < dtVal.Year + 1 Then
+            If SearchDates(0).Year <= dtVal.Year + 1 Then
                 Return SearchDates(0)
             Else
                 Return DateSerial(1500, 1, 1)
