@@ -29,15 +29,16 @@ Public Class ScheduleFormTests
         File.WriteAllText(SharedDir & "schedule.xml", "<Schedule>" & _
                           Record("1", "<ScheduleName>Charlie</ScheduleName><WorkGroup>Sales</WorkGroup><NextRun>2030/01/03 08:00:00</NextRun>") & _
                           Record("2", "<ScheduleName>alpha</ScheduleName><NextRun>2030/01/01 08:00:00</NextRun>") & _
-                          Record("10", "<ScheduleName>Bravo</ScheduleName><WorkGroup>Sales</WorkGroup><NextRun>2030/01/02 08:00:00</NextRun>") & "</Schedule>")
+                          Record("10", "<ScheduleName>Bravo</ScheduleName><WorkGroup>Sales</WorkGroup><NextRun>2030/01/02 08:00:00</NextRun>") & _
+                          Record("3", "<ScheduleName>delta</ScheduleName><NextRun>2030/01/01 07:00:00</NextRun>") & "</Schedule>")
         Dim myForm As frmSchedule = ShowSchedule()
 
-        Assert.Equal({"1", "2", "10"}, GridIDs(myForm))
+        Assert.Equal({"1", "2", "3", "10"}, GridIDs(myForm))
         myForm.ByNameToolStripMenuItem.PerformClick()
-        Assert.Equal({"2", "10", "1"}, GridIDs(myForm))
+        Assert.Equal({"2", "10", "1", "3"}, GridIDs(myForm))
         myForm.ByNextRunToolStripMenuItem.PerformClick()
-        Assert.Equal({"2", "10", "1"}, GridIDs(myForm))
-        Assert.Equal("01-Jan-2030 08:00", myForm.dgSchedule.Rows(0).Cells("NextRun").Value)
+        Assert.Equal({"3", "2", "10", "1"}, GridIDs(myForm))
+        Assert.Equal("01-Jan-2030 07:00", myForm.dgSchedule.Rows(0).Cells("NextRun").Value)
         myForm.cmbWorkGroup.SelectedItem = "Sales"
         Assert.Equal({"10", "1"}, GridIDs(myForm))
         myForm.Close()

@@ -736,11 +736,12 @@ Namespace AlraTro
                 ' DateSerial(3000, 1, 1).
                 Return DateSerial(3000, 1, 1)
             End If
-            If IsInternalDateFormat(DateString) Then
-                Return DateExtract(DateString)
-            End If
+            ' A date-time is tested first, as the date test also accepts it and would drop its time.
             If IsInternalDateTimeFormat(DateString) Then
                 Return DateTimeExtract(DateString)
+            End If
+            If IsInternalDateFormat(DateString) Then
+                Return DateExtract(DateString)
             End If
             If IsDate(DateString) Then
                 Return CDate(DateString)
