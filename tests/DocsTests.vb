@@ -74,6 +74,14 @@ Public Class DocsTests
     End Sub
 
     <Fact>
+    Public Sub RemoveXMLNodeTakesARecordOutOfItsDocument()
+        Dim Doc As New XmlDocument
+        Doc.LoadXml("<Schedule><ScheduleRecord><ScheduleID>1</ScheduleID></ScheduleRecord><ScheduleRecord><ScheduleID>2</ScheduleID></ScheduleRecord></Schedule>")
+        AlraTroShared.RemoveXMLNode(Doc, Doc.DocumentElement.FirstChild)
+        Assert.Equal("<Schedule><ScheduleRecord><ScheduleID>2</ScheduleID></ScheduleRecord></Schedule>", Doc.OuterXml)
+    End Sub
+
+    <Fact>
     Public Sub XMLValueWithAnUnendedNumericReferenceIsReturned()
         Dim Convert As Threading.Tasks.Task(Of String) = Threading.Tasks.Task.Run(Function() AlraTroShared.ConvertXMLValue("caf&#0233; at &#5"))
         Assert.True(Convert.Wait(5000))

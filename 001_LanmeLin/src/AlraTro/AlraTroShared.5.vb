@@ -35,9 +35,8 @@ Namespace AlraTro
             Return NewXMLElement
         End Function
         Public Shared Sub RemoveXMLNode(ByRef xmldoc As Xml.XmlDocument, ByRef RemoveNode As Xml.XmlNode)
-            ' XmlDocument.RemoveChild removes only direct children of the document itself. A node
-            ' deeper in the tree raises ArgumentException.
-            xmldoc.RemoveChild(RemoveNode)
+            ' The node is removed through its parent, so a node at any depth of xmldoc goes.
+            RemoveNode.ParentNode.RemoveChild(RemoveNode)
         End Sub
 #End Region 'Add and Remove Nodes
         Public Shared Function SearchForNode(ByVal xNode As System.Xml.XmlNode, ByVal sTag As String) As Xml.XmlNode
