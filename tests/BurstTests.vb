@@ -117,6 +117,24 @@ Public Class BurstTests
     End Sub
 
     <Fact>
+    Public Sub InBodyTextMailAfterAnHTMLOneCarriesNoAttachment()
+        Dim SharedDir As String = BurstItem()
+        File.WriteAllText(SharedDir & "schedule.xml", File.ReadAllText(SharedDir & "schedule.xml").Replace("</ScheduleRecord>", "<InBody>In Body</InBody></ScheduleRecord>"))
+        File.WriteAllLines(SharedDir & "Sales.bst", {"""{?Region}"",""North"",""EMail"",""HTML Document"",""north@example.com"",""Sales for North""", _
+                                                    """{?Region}"",""South"",""EMail"",""Text File"",""south@example.com"",""Sales for South"""})
+        Dim Sink As New SmtpSink(2)
+        SaveSmtp(SharedDir, Sink.Port, "")
+
+        AlraTroShared.ProcessScheduleItem(Nothing, "1")
+
+        Dim Messages As String() = Sink.WaitForMessage().Split({"MAIL FROM:"}, StringSplitOptions.None)
+        Assert.Contains("Subject: Sales for North", Messages(1))
+        Assert.Contains("Export.htm", Messages(1))
+        Assert.Contains("Subject: Sales for South", Messages(2))
+        Assert.DoesNotContain("Export.htm", Messages(2))
+    End Sub
+
+    <Fact>
     Public Sub LineOfTheWrongFormatIsLoggedAndTheRunGoesOn()
         Dim SharedDir As String = BurstItem()
         File.WriteAllLines(SharedDir & "Sales.bst", {"""{?Region}"",""Central"",""Disk""", DiskLine("South", SharedDir)})

@@ -68,16 +68,18 @@ Public Module MessageBoxes
 End Module
 
 ''' <summary>
-''' A one-session SMTP server on 127.0.0.1, on a port the system picks, that answers every command
-''' and keeps all the client sent: the envelope and the message.
+''' An SMTP server for Sessions sessions (one by default) on 127.0.0.1, on a port the system
+''' picks, that answers every command and keeps all the clients sent: the envelope and the message.
 ''' </summary>
 Public Class SmtpSink
     Public ReadOnly Port As Integer
     Private ReadOnly Received As New Text.StringBuilder
     Private ReadOnly Listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
     Private ReadOnly Worker As Threading.Thread
+    Private ReadOnly Sessions As Integer
 
-    Public Sub New()
+    Public Sub New(Optional ByVal Sessions As Integer = 1)
+        Me.Sessions = Sessions
         Listener.Start()
         Port = CType(Listener.LocalEndpoint, Net.IPEndPoint).Port
         Worker = New Threading.Thread(AddressOf Serve) With {.IsBackground = True}
@@ -85,30 +87,32 @@ Public Class SmtpSink
     End Sub
 
     Private Sub Serve()
-        Using Client = Listener.AcceptTcpClient(), Stream = Client.GetStream()
-            Dim Reader As New StreamReader(Stream)
-            Dim Writer As New StreamWriter(Stream) With {.AutoFlush = True, .NewLine = vbCrLf}
-            Writer.WriteLine("220 localhost")
-            Dim InData As Boolean = False
-            Dim Line As String = Reader.ReadLine()
-            Do Until Line Is Nothing OrElse (Not InData AndAlso Line.StartsWith("QUIT"))
-                Received.AppendLine(Line)
-                If InData Then
-                    If Line = "." Then InData = False : Writer.WriteLine("250 OK")
-                ElseIf Line.StartsWith("DATA") Then
-                    InData = True : Writer.WriteLine("354 go on")
-                Else
-                    Writer.WriteLine("250 OK")
-                End If
-                Line = Reader.ReadLine()
-            Loop
-            Writer.WriteLine("221 bye")
-        End Using
+        For Session As Integer = 1 To Sessions
+            Using Client = Listener.AcceptTcpClient(), Stream = Client.GetStream()
+                Dim Reader As New StreamReader(Stream)
+                Dim Writer As New StreamWriter(Stream) With {.AutoFlush = True, .NewLine = vbCrLf}
+                Writer.WriteLine("220 localhost")
+                Dim InData As Boolean = False
+                Dim Line As String = Reader.ReadLine()
+                Do Until Line Is Nothing OrElse (Not InData AndAlso Line.StartsWith("QUIT"))
+                    Received.AppendLine(Line)
+                    If InData Then
+                        If Line = "." Then InData = False : Writer.WriteLine("250 OK")
+                    ElseIf Line.StartsWith("DATA") Then
+                        InData = True : Writer.WriteLine("354 go on")
+                    Else
+                        Writer.WriteLine("250 OK")
+                    End If
+                    Line = Reader.ReadLine()
+                Loop
+                Writer.WriteLine("221 bye")
+            End Using
+        Next
         Listener.Stop()
     End Sub
 
     ''' <summary>
-    ''' Waits for the session to end and returns all that was sent.
+    ''' Waits for the sessions to end and returns all that was sent.
     ''' </summary>
     Public Function WaitForMessage() As String
         Worker.Join(20000)

@@ -240,8 +240,9 @@ Namespace AlraTro
                                                 HTMLText = AlraTroShared.ModHTMLFile(HTMLText)
                                                 File.WriteAllText(FileBurstSave, HTMLText)
                                             Else
-                                                ' HTML TEXT BODY
+                                                ' HTML TEXT BODY, with no attachment
                                                 IsHTML = False
+                                                HTMLAttach = ""
                                             End If
                                             ' This path attaches only HTMLAttach, which is the
                                             ' exported file plus its images. Files gathered into
