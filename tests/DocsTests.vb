@@ -74,6 +74,22 @@ Public Class DocsTests
     End Sub
 
     <Fact>
+    Public Sub RemovingAZoneOrSettingNotInTheListRemovesNothing()
+        Dim Zones As New clsTimeZone
+        Zones.NewTimeZone("EST")
+        Zones.RemoveTimeZone("PST")
+        Zones.NewTimeZone("CET")
+        Zones.FindTimeZoneValues("EST")
+        Zones.RemoveTimeZone("PST")
+        Assert.Equal({"EST", "CET"}, Zones.TimeZone.Take(Zones.TimeZoneCount))
+        Dim Settings As New clsEncryptionSetting
+        Settings.NewSetting("Payroll")
+        Settings.NewSetting("Sales")
+        Settings.RemoveSetting("Stock")
+        Assert.Equal({"Payroll", "Sales"}, Settings.EncryptionNames.Take(Settings.EncryptionCount))
+    End Sub
+
+    <Fact>
     Public Sub RemoveXMLNodeTakesARecordOutOfItsDocument()
         Dim Doc As New XmlDocument
         Doc.LoadXml("<Schedule><ScheduleRecord><ScheduleID>1</ScheduleID></ScheduleRecord><ScheduleRecord><ScheduleID>2</ScheduleID></ScheduleRecord></Schedule>")

@@ -123,6 +123,8 @@ Namespace AlraTro
 
             If ZoneCode = "" Or EncryptionCount = 0 Then Return
             FindSetting(ZoneCode)
+            ' A name not in the list leaves the selection as it was, and nothing is removed.
+            If EncryptionNames(CurrentEncryptionId) <> ZoneCode Then Return
             ' Later entries shift down one place so the order is kept, and a last entry is dropped
             ' just by lowering the count. The selection then resets to 0.
             If CurrentEncryptionId < EncryptionCount - 1 Then

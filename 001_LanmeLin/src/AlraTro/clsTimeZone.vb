@@ -80,6 +80,8 @@ Namespace AlraTro
             Dim I As Integer
             If ZoneCode = "" Or TimeZoneCount = 0 Then Return
             FindTimeZoneValues(ZoneCode)
+            ' A code not in the list leaves the selection as it was, and nothing is removed.
+            If CurrentTimeZone < 0 OrElse TimeZone(CurrentTimeZone) <> ZoneCode Then Return
             ' When the entry is last, no shift is needed, because lowering the count drops it.
             ' Earlier entries are shifted down one place, which keeps the list in order.
             If CurrentTimeZone < TimeZoneCount - 1 Then
