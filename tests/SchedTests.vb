@@ -81,6 +81,26 @@ Public Class SchedTests
     End Sub
 
     <Fact>
+    Public Sub CustomCalendarGivesTheNearestDateOfItsFile()
+        Dim SharedDir As String = TestSetup.NewSharedFolder()
+        Dim NextRun As String = "<NextRun>" & AlraTroShared.InternalDateTimeFormat(Now.AddMinutes(-5)) & "</NextRun>"
+        Directory.CreateDirectory(SharedDir & "List")
+        File.WriteAllText(SharedDir & "List/dates.txt", "2030/01/05" & vbCrLf & "monday" & vbCrLf & "friday 9" & vbCrLf & "2030/01/03")
+        Dim Custom As String = "<ScheduleFrequency>Custom Calendar</ScheduleFrequency><CustomCalendar>dates.txt</CustomCalendar>" & NextRun
+        File.WriteAllText(SharedDir & "schedule.xml", "<Schedule>" & Record("1", Custom) & Record("2", Custom) & "</Schedule>")
+
+        LoadSchedule(SharedDir).ProcessSetNextRunField("1")
+        ' A file that cannot be read gives no date.
+        Using Locked As New FileStream(SharedDir & "List/dates.txt", FileMode.Open, FileAccess.Read, FileShare.None)
+            LoadSchedule(SharedDir).ProcessSetNextRunField("2")
+        End Using
+
+        Dim myDoc As clsScheduleDoc = LoadSchedule(SharedDir)
+        Assert.Equal("2030/01/03 00:00:00", myDoc.GetField("ScheduleID", "1", "NextRun"))
+        Assert.Equal("", myDoc.GetField("ScheduleID", "2", "NextRun"))
+    End Sub
+
+    <Fact>
     Public Sub BusinessDaysSkipAHolidayOfTheBusinessCalendar()
         Dim SharedDir As String = TestSetup.NewSharedFolder()
         Dim Past As Date = AlraTroShared.DateTimeExtract(AlraTroShared.InternalDateTimeFormat(Now.AddMinutes(-5)))

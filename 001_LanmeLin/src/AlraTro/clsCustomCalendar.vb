@@ -17,8 +17,8 @@ Namespace AlraTro
         '------ Core Functions for validation and calculating dates Next Custom Date in File
         Private Function CalcDateField(ByVal sField As String, ByVal sDay As String, ByVal iOffset As Integer, ByVal dtNow As Date) As String
             ' Expects text like "monday 09:30": the day name, one separator, a two-digit hour, a
-            ' colon at day length + 3, then two-digit minutes. A day name without enough text
-            ' after it makes Substring throw.
+            ' colon at day length + 3, then two-digit minutes. A day name without that much text
+            ' after it is taken as one with no time.
             Dim dtWk As Date, dtResult As Date
             Dim iHr As Integer
             Dim iMins As Integer
@@ -35,7 +35,7 @@ Namespace AlraTro
             If iPos < 0 Then Return sCheck
 
             '2. Calculate Time at :03:00
-            If sCheck.Substring(iPos + sDay.Length + 3, 1) = ":" Then
+            If sCheck.Length >= iPos + sDay.Length + 6 AndAlso sCheck.Substring(iPos + sDay.Length + 3, 1) = ":" Then
                 sTime = sCheck.Substring(iPos + sDay.Length + 1, 2)
                 If IsNumeric(sTime) Then iHr = CInt(sTime) Else iHr = 0
                 sTime = sCheck.Substring(iPos + sDay.Length + 4, 2)
@@ -169,9 +169,12 @@ Namespace AlraTro
             If sCustomFile = "" Then Return
             If System.IO.File.Exists(sCustomFile) = False Then Return
             '----------- Open and parse a custom calendar schedule file item
+            ' Until the file is read, the list is one marker, not an earlier file's dates.
+            dtList = New Date() {DateSerial(1500, 1, 1)}
             Try
                 objReader = New System.IO.StreamReader(sCustomFile)
                 sFile = objReader.ReadToEnd()
+                objReader.Close()
                 ' Lines split only on CrLf, so a file with bare LF line ends becomes one entry. A
                 ' trailing CrLf adds a blank entry that becomes a marker.
                 sCustom = Split(sFile, ControlChars.CrLf)
@@ -189,9 +192,10 @@ Namespace AlraTro
                 Next iElement
                 Array.Sort(dtList)
             Catch ex1 As System.Exception
-                ' Any failure is logged and swallowed, which leaves dtList as built up to that
-                ' point and unsorted.
+                ' Any failure is logged and swallowed. dtList keeps what was built up to that point,
+                ' sorted.
                 SaveWebPage("Error-ReportNextRun", "Error Trace File - Report Next Run", ex1.Message & "<br>" & ex1.StackTrace, False)
+                Array.Sort(dtList)
             End Try
             Return
 
