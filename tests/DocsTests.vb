@@ -73,6 +73,37 @@ Public Class DocsTests
         Assert.Equal(Today.AddHours(-5), AlraTroShared.GetDateValueField("today", "EST"))
     End Sub
 
+    <Fact>
+    Public Sub RemovingAZoneOrSettingNotInTheListRemovesNothing()
+        Dim Zones As New clsTimeZone
+        Zones.NewTimeZone("EST")
+        Zones.RemoveTimeZone("PST")
+        Zones.NewTimeZone("CET")
+        Zones.FindTimeZoneValues("EST")
+        Zones.RemoveTimeZone("PST")
+        Assert.Equal({"EST", "CET"}, Zones.TimeZone.Take(Zones.TimeZoneCount))
+        Dim Settings As New clsEncryptionSetting
+        Settings.NewSetting("Payroll")
+        Settings.NewSetting("Sales")
+        Settings.RemoveSetting("Stock")
+        Assert.Equal({"Payroll", "Sales"}, Settings.EncryptionNames.Take(Settings.EncryptionCount))
+    End Sub
+
+    <Fact>
+    Public Sub RemoveXMLNodeTakesARecordOutOfItsDocument()
+        Dim Doc As New XmlDocument
+        Doc.LoadXml("<Schedule><ScheduleRecord><ScheduleID>1</ScheduleID></ScheduleRecord><ScheduleRecord><ScheduleID>2</ScheduleID></ScheduleRecord></Schedule>")
+        AlraTroShared.RemoveXMLNode(Doc, Doc.DocumentElement.FirstChild)
+        Assert.Equal("<Schedule><ScheduleRecord><ScheduleID>2</ScheduleID></ScheduleRecord></Schedule>", Doc.OuterXml)
+    End Sub
+
+    <Fact>
+    Public Sub XMLValueWithAnUnendedNumericReferenceIsReturned()
+        Dim Convert As Threading.Tasks.Task(Of String) = Threading.Tasks.Task.Run(Function() AlraTroShared.ConvertXMLValue("caf&#0233; at &#5"))
+        Assert.True(Convert.Wait(5000))
+        Assert.Equal("caf" & Chr(233) & " at &#5", Convert.Result)
+    End Sub
+
     Private Sub WriteCalendar(ByVal SharedDir As String, ByVal Fields As String)
         File.WriteAllText(SharedDir & "businesscalendar.xml", "<BusinessCalendarDoc>" & Fields & "</BusinessCalendarDoc>")
     End Sub

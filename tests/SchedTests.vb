@@ -69,6 +69,51 @@ Public Class SchedTests
     End Sub
 
     <Fact>
+    Public Sub NextRunFollowsTheDaysOfWeekAndDaysOfMonthMasks()
+        Dim SharedDir As String = TestSetup.NewSharedFolder()
+        ' The masks keep the hour and minute of the run.
+        Dim Past As Date = Today.AddHours(Now.Hour).AddMinutes(Now.Minute - 5)
+        ' From last December the next 5th of the month is in January.
+        Dim December As Date = DateSerial(Today.Year - 1, 12, 20).AddHours(8)
+        File.WriteAllText(SharedDir & "schedule.xml", "<Schedule>" & Record("1", "<ScheduleFrequency>Days of Week</ScheduleFrequency><ScheduleDays>Mon</ScheduleDays><NextRun>" & _
+                          AlraTroShared.InternalDateTimeFormat(Past) & "</NextRun>") & Record("2", "<ScheduleFrequency>Days of Month</ScheduleFrequency>" & _
+                          "<ScheduleDays>5</ScheduleDays><NextRun>" & AlraTroShared.InternalDateTimeFormat(December) & "</NextRun>") & "</Schedule>")
+
+        LoadSchedule(SharedDir).ProcessSetNextRunField("1")
+        LoadSchedule(SharedDir).ProcessSetNextRunField("2")
+
+        Dim Monday As Date = Past.AddDays(1)
+        Do While Monday.DayOfWeek <> DayOfWeek.Monday
+            Monday = Monday.AddDays(1)
+        Loop
+        Dim Fifth As Date = DateSerial(Today.Year, Today.Month, 5).AddHours(8)
+        If Fifth <= Now Then Fifth = Fifth.AddMonths(1)
+        Dim myDoc As clsScheduleDoc = LoadSchedule(SharedDir)
+        Assert.Equal(AlraTroShared.InternalDateTimeFormat(Monday), myDoc.GetField("ScheduleID", "1", "NextRun"))
+        Assert.Equal(AlraTroShared.InternalDateTimeFormat(Fifth), myDoc.GetField("ScheduleID", "2", "NextRun"))
+    End Sub
+
+    <Fact>
+    Public Sub CustomCalendarGivesTheNearestDateOfItsFile()
+        Dim SharedDir As String = TestSetup.NewSharedFolder()
+        Dim NextRun As String = "<NextRun>" & AlraTroShared.InternalDateTimeFormat(Now.AddMinutes(-5)) & "</NextRun>"
+        Directory.CreateDirectory(SharedDir & "List")
+        File.WriteAllText(SharedDir & "List/dates.txt", "2030/01/05" & vbCrLf & "monday" & vbCrLf & "friday 9" & vbCrLf & "2030/01/03")
+        Dim Custom As String = "<ScheduleFrequency>Custom Calendar</ScheduleFrequency><CustomCalendar>dates.txt</CustomCalendar>" & NextRun
+        File.WriteAllText(SharedDir & "schedule.xml", "<Schedule>" & Record("1", Custom) & Record("2", Custom) & "</Schedule>")
+
+        LoadSchedule(SharedDir).ProcessSetNextRunField("1")
+        ' A file that cannot be read gives no date.
+        Using Locked As New FileStream(SharedDir & "List/dates.txt", FileMode.Open, FileAccess.Read, FileShare.None)
+            LoadSchedule(SharedDir).ProcessSetNextRunField("2")
+        End Using
+
+        Dim myDoc As clsScheduleDoc = LoadSchedule(SharedDir)
+        Assert.Equal("2030/01/03 00:00:00", myDoc.GetField("ScheduleID", "1", "NextRun"))
+        Assert.Equal("", myDoc.GetField("ScheduleID", "2", "NextRun"))
+    End Sub
+
+    <Fact>
     Public Sub BusinessDaysSkipAHolidayOfTheBusinessCalendar()
         Dim SharedDir As String = TestSetup.NewSharedFolder()
         Dim Past As Date = AlraTroShared.DateTimeExtract(AlraTroShared.InternalDateTimeFormat(Now.AddMinutes(-5)))

@@ -78,9 +78,9 @@ Namespace AlraTro
 
         Public Shared Function GetReg(ByVal Node As String, ByVal Key As String, ByVal sDefault As String) As String
             Try
-                ' sDefault is returned when the value name is absent. Any exception is logged and
-                ' "" is returned.
-                Return (Registry.GetValue("HKEY_CURRENT_USER\Software\AlraTro\" & ApplicationName() & "\" & Node, Key, sDefault)).ToString
+                ' sDefault is returned when the value name or its key is absent. Any exception is
+                ' logged and "" is returned.
+                Return (If(Registry.GetValue("HKEY_CURRENT_USER\Software\AlraTro\" & ApplicationName() & "\" & Node, Key, sDefault), sDefault)).ToString
             Catch ex As Exception
                 WriteEventError(ApplicationName(), "Error Retrieving from Node='" & "HKEY_CURRENTUSER\Software\AlraTro\" & _
                                 ApplicationName() & "\" & Node & "', Key=" & Key)
@@ -176,6 +176,9 @@ Namespace AlraTro
                 If iEnd > 0 Then
                     sTarget = sTarget.Substring(0, iStart) & Chr(CInt(sTarget.Substring(iStart + 2, iEnd - iStart - 2))) & _
                     sTarget.Substring(iEnd + 1)
+                Else
+                    ' With no ";" left, no later reference can end either.
+                    Exit While
                 End If
                 iStart = sTarget.IndexOf("&#")
             End While
@@ -427,7 +430,7 @@ Namespace AlraTro
         End Function
 
         Public Shared Function CalcDaysOfWeek(ByVal dtVal As Date, ByVal WeekMask As String) As Date
-            Dim strChars() As String = Split(WeekMask, ";")
+            Dim strChars() As String = Split(If(Right(WeekMask, 1) = ";", WeekMask, WeekMask & ";"), ";")
             Dim dtTest As Date = DateSerial(dtVal.Year, dtVal.Month, dtVal.Day)
             Dim Idx As Integer
             Dim strDay As String
@@ -445,8 +448,8 @@ Namespace AlraTro
                 Return (DateSerial(1500, 1, 1))
             End If
 
-            ' The mask must end with ";" because the last split element is skipped. "Mon;Fri;"
-            ' searches Mon and Fri; without the trailing ";" the final day is ignored.
+            ' The last split element, after the ";" that ends the mask, is skipped. "Mon;Fri;" and
+            ' "Mon;Fri" both search Mon and Fri, as the ";" is added when missing.
             Dim SearchDates(strChars.Count - 2) As Date
 
             For Idx = 0 To strChars.Count - 2
@@ -524,7 +527,7 @@ Namespace AlraTro
 
             Array.Sort(SearchDates)
 
-            If SearchDates(0).Year < dtVal.Year + 1 Then
+            If SearchDates(0).Year <= dtVal.Year + 1 Then
                 Return SearchDates(0)
             Else
                 Return DateSerial(1500, 1, 1)
@@ -733,11 +736,12 @@ Namespace AlraTro
                 ' DateSerial(3000, 1, 1).
                 Return DateSerial(3000, 1, 1)
             End If
-            If IsInternalDateFormat(DateString) Then
-                Return DateExtract(DateString)
-            End If
+            ' A date-time is tested first, as the date test also accepts it and would drop its time.
             If IsInternalDateTimeFormat(DateString) Then
                 Return DateTimeExtract(DateString)
+            End If
+            If IsInternalDateFormat(DateString) Then
+                Return DateExtract(DateString)
             End If
             If IsDate(DateString) Then
                 Return CDate(DateString)
