@@ -21,6 +21,7 @@ Public Class frmScheduleProperties
         xSchedule.GetIndex("ScheduleID")
         ' The navigation buttons step through this ordered list of ScheduleID values.
         xIndex = xSchedule.CurrentIndex
+        CurrentIndex = Array.IndexOf(xIndex, ItemID)
         ' LoadScheduleItem must run before LoadWizard, because the wizard list is built from
         ' lApplication.Text, which it fills.
         LoadScheduleItem(ItemID)
@@ -34,9 +35,10 @@ Public Class frmScheduleProperties
         txtTagFile.Text = xSchedule.GetField("ScheduleID", ItemId, "TagFile", "")
         txtDescription.Text = xSchedule.GetField("ScheduleID", ItemId, "Description", "")
         lApplication.Text = xSchedule.GetField("ScheduleID", ItemId, "Application", "")
-        ' The file check applies only to Crystal Report items. A missing file turns the box pink
-        ' but does not block editing or saving.
-        If lApplication.Text = "Crystal Report" Then
+        ' The file check applies only to Crystal Report items, which an empty Application also
+        ' means (see below). A missing file turns the box pink but does not block editing or saving.
+        txtFileName.BackColor = SystemColors.Window
+        If lApplication.Text = "Crystal Report" Or lApplication.Text = "" Then
             'Because this window will handle non-crystal files we
             'will make sure that the schedule file exists if application = Crystal Report
             If IO.File.Exists(txtFileName.Text) Then
