@@ -20,6 +20,7 @@ Public Class frmScheduleNotify
 
         xSchedule.GetIndex("ScheduleID")
         xIndex = xSchedule.CurrentIndex
+        CurrentIndex = Array.IndexOf(xIndex, ItemID)
 
         LoadScheduleItem(ItemID)
 
