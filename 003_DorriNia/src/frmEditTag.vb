@@ -58,6 +58,8 @@ Public Class frmEditTag
             xMain = xTags.xmlDoc.SelectSingleNode("TagDoc")
 
             Me.lbTags.Items.Clear()
+            ' No tag of the new file is shown yet, so the next selection stores nothing.
+            iCurrentTag = -1
             If xMain Is Nothing Then Exit Sub
 
             Dim xSection As Xml.XmlNode
@@ -126,7 +128,7 @@ Public Class frmEditTag
             End If
         Next
 
-        ReDim Preserve TagValues(TagValues.Count + 1)
+        ReDim Preserve TagValues(Me.lbTags.Items.Count)
 
         Me.lbTags.Items.Add(sName)
         Me.lbTags.SelectedItem = sName
@@ -148,7 +150,8 @@ Public Class frmEditTag
         Dim iIndex As Integer
 
         iIndex = Me.lbTags.SelectedIndex
-        Me.txtTagValue.Text = TagValues(iIndex)
+        ' -1 when the selection goes, as when the list is cleared or the selected tag removed.
+        If iIndex >= 0 Then Me.txtTagValue.Text = TagValues(iIndex) Else Me.txtTagValue.Text = ""
         iCurrentTag = iIndex
 
     End Sub
@@ -159,6 +162,11 @@ Public Class frmEditTag
         If iCurrentTag >= 0 Then
             TagValues(iCurrentTag) = Me.txtTagValue.Text
         End If
+        ' With no file named there is nowhere to save to.
+        If Me.txtTagFile.Text = "" Then
+            MsgBox("Enter or browse for the tag file to save to", , "Save Tags")
+            Exit Sub
+        End If
 
         xTags = New AlraTro.clsSettingDoc
         xTags.LoadDoc(Me.txtTagFile.Text, "TagDoc")
@@ -167,16 +175,15 @@ Public Class frmEditTag
         xMain = xTags.xmlDoc.SelectSingleNode("TagDoc")
 
         Dim xSection As Xml.XmlNode
-        Dim xList As Xml.XmlNodeList
-
-        xList = xMain.ChildNodes
 
         Dim iTag As Integer
 
         iTag = 0
-        ' Values go back to nodes by position only, so TagValues must keep the file's child order
-        ' as loaded. Nodes are reloaded from disk, so only their inner text changes.
-        For Each xSection In xList
+        ' The file's tags are replaced by the listed ones, in list order, so added tags are written
+        ' and removed ones go. TagValues index i holds the value of lbTags index i.
+        xMain.RemoveAll()
+        For Each sTag As Object In Me.lbTags.Items
+            xSection = xMain.AppendChild(xTags.xmlDoc.CreateElement(sTag.ToString))
             xSection.InnerText = TagValues(iTag)
             iTag = iTag + 1
         Next
@@ -200,6 +207,8 @@ Public Class frmEditTag
 
         ReDim Preserve TagValues(TagValues.Count - 1)
 
+        ' The removed tag's text must not be stored over the value shifted into its place.
+        iCurrentTag = -1
         Me.lbTags.Items.RemoveAt(iIndex)
     End Sub
 End Class
