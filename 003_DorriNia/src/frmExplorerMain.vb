@@ -84,8 +84,8 @@ Public Class frmExplorerMain
     
     ''' <summary>
     ''' Lists the top-level *.rpt files of a folder and then rebuilds the folder combo. It does
-    ''' nothing while the Navigator is hidden. An empty path clears the list and leaves only drives
-    ''' in the combo.
+    ''' nothing while the Navigator is hidden. An empty path, or a folder that cannot be read, clears
+    ''' the list and leaves only drives in the combo.
     ''' </summary>
     Private Sub ListFiles(ByVal folderPath As String)
         '*****************************************************************************************************************
@@ -94,6 +94,8 @@ Public Class frmExplorerMain
         '*****************************************************************************************************************
         'Verify that the Files Menu is Checked so we are supposed to be view the File list
         If FileWindowToolStripMenuItem.Checked = False Then Exit Sub
+        ' A folder that cannot be read, gone or on a drive with no media, is listed as none.
+        If Not System.IO.Directory.Exists(folderPath) Then folderPath = ""
         Me.filesListBox.Items.Clear()
         If folderPath <> "" Then
             Dim s As String
@@ -174,6 +176,7 @@ Public Class frmExplorerMain
     ''' </summary>
     Private Sub frmExplorerMain_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         SaveHistory(HistoryFile, "AlraTro Explorer", "Report Session", "", "", SessionStart, Now(), "Session Completed", SessionCount.ToString, "Reports")
+        crDoc.Close()
         If StartUpForm = True Then Application.Exit()
     End Sub
     ''' <summary>
@@ -240,6 +243,8 @@ Public Class frmExplorerMain
         '****************************************************************************************************'
         If StartUpForm = True Then
             Application.Exit()
+        Else
+            Me.Close()
         End If
     End Sub
 
@@ -1053,6 +1058,7 @@ Public Class frmExplorerMain
         '*****************************************************************************************************************
         '*btnRefresh_Click - Refresh Button, reopens current report and reinjects it back into the viewer
         '*****************************************************************************************************************
+        crDoc.Close()
         crDoc = New CrystalDecisions.CrystalReports.Engine.ReportDocument
         ' When CurrentReport is empty, File.Exists fails and LoadReportFile does nothing.
         LoadReportFile(CurrentReport)
@@ -1140,6 +1146,8 @@ Public Class frmExplorerMain
         ' Answering No leaves the timer and its state as they were.
         If MsgBox("AutoTimer Currently set to " & iFreq.ToString & " seconds. Do you want to change this?", MsgBoxStyle.YesNo, "Set AutoTimer") = MsgBoxResult.Yes Then
             sNum = InputBox("How many seconds do you want to set the default timer for?", "Set AutoTimer")
+            ' Cancel gives "", and only a whole number of at least 1 second is kept.
+            If Not Integer.TryParse(sNum, iFreq) OrElse iFreq < 1 Then Exit Sub
             ' This becomes the default for every viewer, and it also starts the timer on this
             ' form.
             SetUserReg("Software\AlraTro\Explorer\Forms\MainForm", "AutoTimer", sNum)
