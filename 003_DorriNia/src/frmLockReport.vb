@@ -27,8 +27,9 @@ Public Class frmLockReport
 
         txtSelect.Text = GetUserReg("Software\AlraTro\Explorer\Forms\LockReport", "SelectFolder")
 
-        ' An empty value means no folder was saved, so the list stays empty.
-        If Not txtSelect.Text = "" Then
+        ' An empty value means no folder was saved, and a folder gone since has nothing to list, so
+        ' the list stays empty.
+        If Not txtSelect.Text = "" AndAlso IO.Directory.Exists(txtSelect.Text) Then
             ListFiles(txtSelect.Text)
         End If
 
