@@ -74,7 +74,7 @@ Public Class frmMappedDrive
         Dim sDrive As String = cmbMaps.Text
         If sDrive = "" Then Exit Sub
         If CurrentMapping = "" Then Exit Sub
-        If CurrentMaps.Count = 1 Then
+        If CurrentMaps.Count = 1 AndAlso LanmeLin.AlraTro.AlraTroShared.MappedDriveVol(CurrentMaps(0)) = sDrive Then
             CurrentMapping = ""
             CurrentMaps = Split(CurrentMapping, ";")
             Exit Sub
@@ -83,9 +83,10 @@ Public Class frmMappedDrive
             If LanmeLin.AlraTro.AlraTroShared.MappedDriveVol(CurrentMaps(ix)) = sDrive Then
                 CurrentMaps(ix) = ""
                 CurrentMapping = Join(CurrentMaps, ";")
-                ' Clearing an entry in the middle leaves ";;", which is collapsed so the list
-                ' keeps one separator per entry.
-                CurrentMapping = CurrentMapping.Replace(";;", ";")
+                ' Clearing an entry in the middle leaves ";;", which is collapsed, and clearing the
+                ' first or last leaves a separator at that end, which is trimmed, so the list keeps
+                ' one separator between entries.
+                CurrentMapping = CurrentMapping.Replace(";;", ";").Trim(";"c)
                 CurrentMaps = Split(CurrentMapping, ";")
                 Exit For
             End If
