@@ -31,6 +31,7 @@ Public Class frmOptions
         lScheduleID.Text = ItemId
         lScheduleName.Text = xSchedule.GetField("ScheduleID", ItemId, "ScheduleName")
         lApplication.Text = xSchedule.GetField("ScheduleID", ItemId, "Application")
+        lWorkGroup.Text = xSchedule.GetField("ScheduleID", ItemId, "WorkGroup")
         ' Only the exact string "True" checks the box. A missing or other value leaves it
         ' unchecked.
         If xSchedule.GetField("ScheduleID", ItemId, "SaveRetainedData") = "True" Then
