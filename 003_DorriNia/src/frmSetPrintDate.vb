@@ -18,8 +18,10 @@ Public Class frmSetPrintDate
         Else
             cmbDateOption.SelectedIndex = 1
             ' Must come after the SelectedIndex change, whose handler sets both pickers to now;
-            ' assigning earlier would be overwritten.
-            dtpSetDate.Value = CDate(Main.SetDate)
+            ' assigning earlier would be overwritten. The date picker takes the date alone and the
+            ' time picker the time, as Apply adds the time's hours and minutes to the date.
+            dtpSetDate.Value = CDate(Main.SetDate).Date
+            dtpSetTime.Value = CDate(Main.SetDate)
         End If
     End Sub
 
