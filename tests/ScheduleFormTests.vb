@@ -149,4 +149,101 @@ Public Class ScheduleFormTests
         myDoc.LoadDoc(SharedDir & "schedule.xml", "Schedule")
         Assert.Equal(AlraTroShared.InternalDateTimeFormat(NewRun.AddDays(1)), myDoc.GetField("ScheduleID", "1", "NextRun"))
     End Sub
+
+    <Fact>
+    Public Sub ItemFormsStepToTheNeighboursOfTheOpenedItem()
+        Dim SharedDir As String = TestSetup.NewSharedFolder()
+        File.WriteAllText(SharedDir & "schedule.xml", "<Schedule>" & Record("1", "") & Record("2", "") & Record("3", "") & "</Schedule>")
+        Dim myForm As frmSchedule = ShowSchedule()
+        SelectRow(myForm, "2")
+        myForm.PropertiesToolStripMenuItem.PerformClick()
+        Dim myProperties As frmScheduleProperties = Application.OpenForms.OfType(Of frmScheduleProperties).Single
+        myProperties.btnNext.PerformClick()
+        Assert.Equal("3", myProperties.lScheduleID.Text)
+        myProperties.Close()
+        ' Main opens the notify form with LoadScheduleItem alone; its navigation needs LoadScheduleFile.
+        Dim myNotify As New frmScheduleNotify
+        myNotify.Show()
+        myNotify.LoadScheduleFile(SharedDir & "schedule.xml", "2")
+        myNotify.btnPrevious.PerformClick()
+        Assert.Equal("1", myNotify.lScheduleID.Text)
+        myNotify.Close()
+        myForm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TagEditorSavesTheTagsAsListed()
+        Dim SharedDir As String = TestSetup.NewSharedFolder()
+        Dim TagFile As String = SharedDir & "tags.xml"
+        File.WriteAllText(TagFile, "<TagDoc><A>a</A><B>b</B><C>c</C></TagDoc>")
+        AlraTroShared.SetUserReg("Software\AlraTro\Explorer\Forms\EditTag", "TagFile", "")
+        Dim myForm As frmSchedule = ShowSchedule()
+        myForm.TagFileToolStripMenuItem.PerformClick()
+        Dim myTags As frmEditTag = Application.OpenForms.OfType(Of frmEditTag).Single
+
+        ' A tag added before any file is loaded, saved with no file named, then a file browsed to
+        ' while it is selected.
+        MessageBoxes.ShownMessages(Sub() myTags.btnNew.PerformClick(), Typed:={"First"})
+        Assert.Equal({"Save Tags: Enter or browse for the tag file to save to"}, MessageBoxes.ShownMessages(Sub() myTags.btnSave.PerformClick()))
+        MessageBoxes.ShownMessages(Sub() myTags.btnBrowse.PerformClick(), FileName:=TagFile)
+        Assert.Equal({"A", "B", "C"}, myTags.lbTags.Items.Cast(Of String))
+        myTags.lbTags.SelectedItem = "B"
+        myTags.btnRemove.PerformClick()
+        MessageBoxes.ShownMessages(Sub() myTags.btnNew.PerformClick(), Typed:={"D"})
+        myTags.txtTagValue.Text = "d"
+        myTags.btnSave.PerformClick()
+
+        Assert.Equal("<TagDoc><A>a</A><C>c</C><D>d</D></TagDoc>", Xml.Linq.XDocument.Load(TagFile).Root.ToString(Xml.Linq.SaveOptions.DisableFormatting))
+        myTags.Close()
+        myForm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub MappedDriveSaveChangesOnlyTheChosenDrive()
+        Dim SharedDir As String = TestSetup.NewSharedFolder()
+        File.WriteAllText(SharedDir & "schedule.xml", "<Schedule>" & Record("1", "<MappedDrive>E: \\srv\e;F: \\srv\f;G: \\srv\g</MappedDrive>") & "</Schedule>")
+        Dim myForm As frmSchedule = ShowSchedule()
+        SelectRow(myForm, "1")
+        myForm.MappedDriveToolStripMenuItem.PerformClick()
+        Dim myMaps As frmMappedDrive = Application.OpenForms.OfType(Of frmMappedDrive).Single
+        Dim Mapping = Function() As String
+                          Dim myDoc As New clsRecordDoc
+                          myDoc.LoadDoc(SharedDir & "schedule.xml", "Schedule")
+                          Return myDoc.GetField("ScheduleID", "1", "MappedDrive")
+                      End Function
+
+        ' An empty path removes the chosen drive's entry: the first, the last, then one not mapped.
+        For Each Drive As String In {"E:", "G:", "H:"}
+            myMaps.cmbMaps.SelectedItem = Drive
+            myMaps.txtMap.Text = ""
+            myMaps.btnSave.PerformClick()
+            If Drive = "E:" Then Assert.Equal("F: \\srv\f;G: \\srv\g", Mapping())
+        Next
+
+        Assert.Equal("F: \\srv\f", Mapping())
+        myMaps.Close()
+        myForm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub OptionsCopiedToTheItemsWorkGroup()
+        Dim SharedDir As String = TestSetup.NewSharedFolder()
+        File.WriteAllText(SharedDir & "schedule.xml", "<Schedule>" & Record("1", "<WorkGroup>Sales</WorkGroup>") & Record("2", "<WorkGroup>Sales</WorkGroup>") & _
+                          Record("3", "<WorkGroup></WorkGroup>") & "</Schedule>")
+        Dim myForm As frmSchedule = ShowSchedule()
+        SelectRow(myForm, "1")
+        myForm.OptionButton.PerformClick()
+        Dim myOptions As frmOptions = Application.OpenForms.OfType(Of frmOptions).Single
+        myOptions.cmbNoRecords.SelectedItem = "No Report is Sent"
+
+        Dim Shown As List(Of String) = MessageBoxes.ShownMessages(Sub() myOptions.btnWorkGroup.PerformClick(), "Yes")
+
+        Assert.Equal({"Copy to WorkGroup=Sales: Confirm you want to copy these settings to every item with this workgroup"}, Shown)
+        Dim myDoc As New clsRecordDoc
+        myDoc.LoadDoc(SharedDir & "schedule.xml", "Schedule")
+        Assert.Equal("No Report is Sent", myDoc.GetField("ScheduleID", "2", "NoRecords"))
+        Assert.Equal("", myDoc.GetField("ScheduleID", "3", "NoRecords"))
+        myOptions.Close()
+        myForm.Close()
+    End Sub
 End Class

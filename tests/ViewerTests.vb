@@ -98,4 +98,50 @@ Public Class ViewerTests
         mySend.Close()
         myViewer.Close()
     End Sub
+
+    <Fact>
+    Public Sub SecondViewerWindowClosesOnExit()
+        TestSetup.NewSharedFolder()
+        Dim myViewer As New frmExplorerMain
+        myViewer.Show()
+        myViewer.NewViewerWindowToolStripMenuItem.PerformClick()
+        Dim mySecond = Application.OpenForms.OfType(Of frmExplorerMain).Single(Function(f) f IsNot myViewer)
+        mySecond.ExitToolStripMenuItem.PerformClick()
+        Assert.Equal({myViewer}, Application.OpenForms.OfType(Of frmExplorerMain))
+        myViewer.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ViewerKeepsWorkingOnAFolderGoneOrATimerCancelled()
+        Dim myShared = TestSetup.NewSharedFolder()
+        AlraTroShared.SetUserReg("Software\AlraTro\Explorer\Forms\MainForm", "Navigator", "On")
+        AlraTroShared.SetUserReg("Software\AlraTro\Explorer\System", "CurrentFolder", myShared & "Gone\")
+        AlraTroShared.SetUserReg("Software\AlraTro\Explorer\Forms\MainForm", "AutoTimer", "45")
+        Dim myViewer As New frmExplorerMain
+        myViewer.Show()
+        ' Its Load ran to the end, where it hides the Bursting menu.
+        Assert.False(myViewer.ReportBurstingToolStripMenuItem.Available)
+        ' Yes to changing the timer, then the input box is cancelled.
+        Assert.Single(MessageBoxes.ShownMessages(Sub() myViewer.SetAutoRefreshTimerToolStripMenuItem.PerformClick(), "Yes"))
+        Assert.Equal("45", AlraTroShared.GetUserReg("Software\AlraTro\Explorer\Forms\MainForm", "AutoTimer"))
+        myViewer.Close()
+    End Sub
+
+    <Fact>
+    Public Sub SideFormsReopenOnTheirSavedSettings()
+        ' The viewer's handlers show these two forms; no menu item calls them today.
+        Dim myShared = TestSetup.NewSharedFolder()
+        AlraTroShared.SetUserReg("Software\AlraTro\Explorer\Forms\LockReport", "SelectFolder", myShared & "Gone")
+        AlraTroShared.SetUserReg("Software\AlraTro\Explorer\Forms\LockReport", "SaveTo", myShared & "Locked")
+        Dim myLock As New frmLockReport
+        myLock.Show()
+        Assert.Equal(myShared & "Locked", myLock.txtSaveTo.Text)
+        myLock.Close()
+        Main.SetDate = "2024/03/05 10:20:00"
+        Dim myDate As New frmSetPrintDate
+        myDate.Show()
+        myDate.btnApply.PerformClick()
+        Assert.Equal("2024/03/05 10:20:00", Main.SetDate)
+        Main.SetDate = ""
+    End Sub
 End Class
