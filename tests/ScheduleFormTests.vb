@@ -171,10 +171,9 @@ Public Class ScheduleFormTests
         myProperties.btnNext.PerformClick()
         Assert.Equal("3", myProperties.lScheduleID.Text)
         myProperties.Close()
-        ' Main opens the notify form with LoadScheduleItem alone; its navigation needs LoadScheduleFile.
-        Dim myNotify As New frmScheduleNotify
-        myNotify.Show()
-        myNotify.LoadScheduleFile(SharedDir & "schedule.xml", "2")
+        ' The notify form opens as the item forms' Go opens it.
+        Main.ShowScheduleForm("Notify", "2")
+        Dim myNotify As frmScheduleNotify = Application.OpenForms.OfType(Of frmScheduleNotify).Single
         myNotify.btnPrevious.PerformClick()
         Assert.Equal("1", myNotify.lScheduleID.Text)
         myNotify.Close()

@@ -375,7 +375,7 @@ Module Main
                 frmScheduleProperties.LoadScheduleFile(AlraTroShared.SharedFolder & "schedule.xml", SelectID)
             Case "Where"
                 frmScheduleWhere.Show()
-                frmScheduleWhere.LoadScheduleItem(SelectID)
+                frmScheduleWhere.LoadScheduleFile(AlraTroShared.SharedFolder & "schedule.xml", SelectID)
             Case "Parameters"
                 ' Unlike the other cases, this creates a new parameters window on every call.
                 Dim xas As New LanmeLin.frmParameters
@@ -386,7 +386,7 @@ Module Main
                 frmScheduleFilter.LoadScheduleItem(SelectID)
             Case "Notify"
                 frmScheduleNotify.Show()
-                frmScheduleNotify.LoadScheduleItem(SelectID)
+                frmScheduleNotify.LoadScheduleFile(AlraTroShared.SharedFolder & "schedule.xml", SelectID)
             Case "When"
                 frmScheduleWhen.Show()
                 frmScheduleWhen.LoadScheduleItem(SelectID)
