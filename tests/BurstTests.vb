@@ -76,6 +76,39 @@ Public Class BurstTests
     End Sub
 
     <Fact>
+    Public Sub WorkFileWithNoDetailFileListsTheLinesOfTheReportsBstFile()
+        Dim SharedDir As String = TestSetup.NewSharedFolder()
+        File.Copy(Report, SharedDir & "Sales.rpt")
+        File.WriteAllLines(SharedDir & "Sales.bst", {DiskLine("North", SharedDir), DiskLine("South", SharedDir)})
+        Dim WorkFile As New clsSettingDoc
+        WorkFile.LoadDoc(SharedDir & "Sales.bwf", "BurstingDoc")
+        WorkFile.SaveSettingNode("ReportFile", SharedDir & "Sales.rpt")
+        WorkFile.SaveFile(SharedDir & "Sales.bwf")
+        Dim myForm As frmBurst = NewUsersBurstWindow()
+
+        MessageBoxes.ShownMessages(Sub() myForm.OpenControlFileToolStripMenuItem.PerformClick(), FileName:=SharedDir & "Sales.bwf")
+
+        Assert.Equal(SharedDir & "Sales.bst", myForm.txtBurstFile.Text)
+        Assert.Equal({"North", "South"}, myForm.lbBurst.Items.Cast(Of String))
+        myForm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ScheduleItemWithAMissingReportOpensWithItsDetailLines()
+        Dim SharedDir As String = BurstItem()
+        File.WriteAllText(SharedDir & "schedule.xml", File.ReadAllText(SharedDir & "schedule.xml").Replace(Report, SharedDir & "Gone.rpt"))
+        File.WriteAllLines(SharedDir & "Sales.bst", {DiskLine("North", SharedDir)})
+        Dim myForm As New frmBurst
+        myForm.Show()
+
+        Assert.Empty(MessageBoxes.ShownMessages(Sub() myForm.LoadScheduleFormSettings("1")))
+
+        Assert.Equal(Drawing.Color.Red, myForm.txtReportName.BackColor)
+        Assert.Equal({"North"}, myForm.lbBurst.Items.Cast(Of String))
+        myForm.Close()
+    End Sub
+
+    <Fact>
     Public Sub RunNowCarriesTheOtherParameterTypedOnTheForm()
         Dim SharedDir As String = BurstItem()
         File.Copy(Report, SharedDir & "Sales.rpt")

@@ -172,7 +172,9 @@ Public Class frmBurst
     ParameterControlFile = LanmeLin.AlraTro.AlraTroShared.SharedFolder & "parameters.xml"
     xParams.LoadDoc(ParameterControlFile, "ScheduleParameterDoc")
     xParams.LoadValuesFromXML(ParameterControlFile, "ScheduleParameterDoc", "ParameterRecord")
-    ' With no report parameters there is nothing to override.
+    ' With no report parameters, or none loaded because the report file is missing, there is
+    ' nothing to override.
+    If xReportParameters Is Nothing Then Exit Sub
     If xReportParameters.ParameterCount = 0 Then Exit Sub
     For i = 0 To xReportParameters.ParameterCount - 1
       myName = xReportParameters.GetParameterName(i)
@@ -199,7 +201,7 @@ Public Class frmBurst
       Else
         txtBurstFile.Text = myValue
       End If
-      LoadBstFile(myValue)
+      LoadBstFile(txtBurstFile.Text)
     End If
     myValue = xBurstFile.GetSettingNode("ControlParameter", "")
     LoadReportParameters(crDoc, txtReportName.Text, myValue, BurstWorkFile, "BurstingDoc")
@@ -727,6 +729,10 @@ Public Class frmBurst
       myDoc.SelectTo = sFileLines.Count - 1
     Else
       SettingFileName = LanmeLin.AlraTro.AlraTroShared.CheckBurstRange(txtSelectFrom.Text, txtSelectTo.Text, lbBurst.Items.Count - 1)
+      If SettingFileName <> "" Then
+        MsgBox(SettingFileName, , "Burst with selected range")
+        Exit Sub
+      End If
       Dim myStr1 As String
       Dim myStr2 As String
       Try
@@ -981,8 +987,8 @@ Public Class frmBurst
     If SaveFileDialog1.ShowDialog = DialogResult.OK Then
       BurstWorkFile = SaveFileDialog1.FileName
       SaveBurstFile()
+      LanmeLin.AlraTro.AlraTroShared.SetUserReg("Software\AlraTro\Explorer\Forms\Burst", "WorkFile", SaveFileDialog1.FileName)
     End If
-    LanmeLin.AlraTro.AlraTroShared.SetUserReg("Software\AlraTro\Explorer\Forms\Burst", "WorkFile", SaveFileDialog1.FileName)
   End Sub
 
   Private Sub NewWorkFileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewWorkFileToolStripMenuItem.Click
