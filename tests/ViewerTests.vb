@@ -76,6 +76,39 @@ Public Class ViewerTests
         myViewer.Close()
     End Sub
 
+    ''' <summary>
+    ''' The export form as the viewer's application button opens it on the viewed report.
+    ''' </summary>
+    Private Function ShowExportForm(ByVal myViewer As frmExplorerMain) As frmApplication
+        myViewer.AppButton.PerformClick()
+        Return Application.OpenForms.OfType(Of frmApplication).Single
+    End Function
+
+    <Fact>
+    Public Sub ExportFormTakesTheFormatsExtensionAndAPlainCustomName()
+        Dim myShared As String = TestSetup.NewSharedFolder()
+        Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\AlraTro\Explorer\Forms\ViewApp", False)
+        Dim myViewer As New frmExplorerMain
+        myViewer.Show()
+        MessageBoxes.ShownMessages(Sub() myViewer.LoadReportFile(SampleReport()))
+        Dim myExport As frmApplication = ShowExportForm(myViewer)
+        myExport.cmbFolder.SelectedItem = "AlraTro Shared"
+        myExport.cmbFormat.SelectedItem = "Text File"
+        ' A typed name with another extension is exported with the format's one.
+        myExport.txtFileName.Text = "Sales.pdf"
+        Assert.Equal({"Export to Text File: Report exported to " & myShared & "Output\Sales.txt"}, MessageBoxes.ShownMessages(Sub() myExport.btnSaveToDisk.PerformClick()))
+        Assert.Contains("Export format: Text", File.ReadAllText(myShared & "Output/Sales.txt"))
+        Assert.False(File.Exists(myShared & "Output/Sales.pdf"))
+        ' A plain name in the Custom folder leaves no folder to put before the next report's name.
+        myExport.cmbFolder.SelectedItem = "Custom"
+        myExport.txtFileName.Text = "Sales.txt"
+        myExport.Close()
+        myExport = ShowExportForm(myViewer)
+        Assert.Equal("Sample.txt", myExport.txtFileName.Text)
+        myExport.Close()
+        myViewer.Close()
+    End Sub
+
     <Fact>
     Public Sub EmailedReportReachesTheSmtpServerWithTheExportAttached()
         Dim myShared = TestSetup.NewSharedFolder()

@@ -90,8 +90,11 @@ Public Class frmApplication
         AlraTroShared.SetUserReg("Software\AlraTro\Explorer\Forms\ViewApp", "Folder", cmbFolder.Text.ToString)
         If cmbFolder.Text = "Custom" Then
             ' The trailing backslash lets LoadReport append a file name directly; for example
-            ' "C:\Out\sales.pdf" is saved as "C:\Out\".
-            AlraTroShared.SetUserReg("Software\AlraTro\Explorer\Forms\ViewApp", "CustomPath", System.IO.Path.GetDirectoryName(txtFileName.Text) + "\")
+            ' "C:\Out\sales.pdf" is saved as "C:\Out\". A plain name such as "sales.pdf" has no
+            ' folder, so an empty path is saved and LoadReport uses the name alone.
+            Dim sPath As String = System.IO.Path.GetDirectoryName(txtFileName.Text)
+            If sPath <> "" Then sPath += "\"
+            AlraTroShared.SetUserReg("Software\AlraTro\Explorer\Forms\ViewApp", "CustomPath", sPath)
         End If
     End Sub
 
@@ -159,9 +162,11 @@ Public Class frmApplication
         ' so the caller resets it here.
         Me.Cursor = Cursors.Default
         ' Only a file that exists is opened in its associated application, so an "ERROR: " result
-        ' or an empty result is never launched.
+        ' or an empty result is never launched; an error is shown instead.
         If System.IO.File.Exists(sOut) Then
             System.Diagnostics.Process.Start(sOut)
+        ElseIf sOut.StartsWith("ERROR:") Then
+            MsgBox(sOut, MsgBoxStyle.OkOnly, "View " & cmbFormat.Text)
         End If
     End Sub
     Private Function ProcessExportFile() As String
@@ -190,9 +195,8 @@ Public Class frmApplication
             sFolder = AlraTroShared.SharedFolder() + "Output\"
         End If
 
-        FullPath = sFolder + txtFileName.Text
-        ' FullPath above was built from the file name before this call updates its extension.
         UpdateExtension() ' make sure the extension on txtexportfile matches the format.
+        FullPath = sFolder + txtFileName.Text
         LanmeLin.AlraTro.AlraTroShared.BuildFolder(FullPath)
 
         If cmbFormat.Text = "HTML Document" Or cmbFormat.Text = "DHTML Document" Then
@@ -222,10 +226,11 @@ Public Class frmApplication
 
         If ReportFormulas.FormulaCount > 0 Then ReportFormulas.ModifyFormulas(myReport)
         Try
-            LanmeLin.AlraTro.AlraTroShared.ExportReportToDisk(myReport, FullPath, cmbFormat.Text)
+            Dim sResult As String = LanmeLin.AlraTro.AlraTroShared.ExportReportToDisk(myReport, FullPath, cmbFormat.Text)
+            If sResult.StartsWith("ERROR:") Then Return sResult
         Catch ex As Exception
             ' Export failures come back as text instead of an exception, and both buttons still
-            ' log them to history.
+            ' log them to history and show them.
             Return "ERROR: " & ex.Message
         End Try
         Return FullPath
@@ -239,7 +244,12 @@ Public Class frmApplication
         Dim StartTime As DateTime = Now()
         Dim sOut As String
         sOut = Me.ProcessExportFile()
-        MsgBox("Report exported to " + sOut, MsgBoxStyle.OkOnly, "Export to " & cmbFormat.Text)
+        ' An empty result was already reported by ProcessExportFile; an error is shown as it is.
+        If sOut.StartsWith("ERROR:") Then
+            MsgBox(sOut, MsgBoxStyle.OkOnly, "Export to " & cmbFormat.Text)
+        ElseIf sOut <> "" Then
+            MsgBox("Report exported to " + sOut, MsgBoxStyle.OkOnly, "Export to " & cmbFormat.Text)
+        End If
         LanmeLin.AlraTro.AlraTroShared.SaveHistory(sFile, "AlraTro Explorer", "Viewer", "", Me.CurrentReport, StartTime, Now(), sOut & " exported as " & cmbFormat.Text, myReport.Rows.Count.ToString, "Records")
         Me.Cursor = Cursors.Default
     End Sub
