@@ -79,5 +79,17 @@ Public Class ParamsTests
         myForm.Close()
         RunBatch(SharedDir, SampleReport(), "")
         Assert.Contains("Orders: Server=localhost; Database=SalesDb; User=clerk", File.ReadAllText(SharedDir & "Sales.txt"))
+        ' Once the first connection is removed, the form shows the next one and saves onto it.
+        myForm = New DorriNia.frmDatabase
+        myForm.Show()
+        Assert.EndsWith("Database=SalesDb", Assert.Single(MessageBoxes.ShownMessages(Sub() myForm.btnRemove.PerformClick(), "Yes")))
+        Assert.Equal("CrmDb", myForm.txtDatabase.Text)
+        myForm.txtUser.Text = "auditor"
+        myForm.txtPassword.Text = "secret"
+        myForm.txtConfirm.Text = "secret"
+        Assert.Empty(MessageBoxes.ShownMessages(Sub() myForm.btnSave.PerformClick()))
+        myForm.Close()
+        Records.LoadDoc(SharedDir & "database.xml", "DatabaseDoc")
+        Assert.Equal("auditor", Records.GetField("RecID", "1", "User"))
     End Sub
 End Class

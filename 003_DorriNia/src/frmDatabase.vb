@@ -38,7 +38,7 @@ Public Class frmDatabase
         xDatabase.GetIndex("RecID")
 
         If xDatabase.RecordCount("RecID") > 0 Then
-            LoadFields(DatabaseFile, 0)
+            LoadFields(DatabaseFile, xDatabase.CurrentIndex(0))
         Else
             MsgBox("Currently no Database Connection Information")
         End If
@@ -55,6 +55,8 @@ Public Class frmDatabase
         If xDatabase.GetField("RecID", RecID.ToString, "UseTrusted", "") = "Yes" Then
             chkTrusted.Checked = True
             gbCredentials.Enabled = False
+            txtUser.Text = ""
+            txtPassword.Text = ""
         Else
             chkTrusted.Checked = False
             gbCredentials.Enabled = True
