@@ -113,6 +113,14 @@ Public Class ScheduleFormTests
         Assert.True(File.Exists(Backup))
         File.WriteAllText(SharedDir & "schedule.xml", "<Schedule />")
 
+        ' Without the matching parameters backup nothing is restored.
+        Dim ParamBackup As String = SharedDir & "Backup/parameters" & Today.ToString("dd") & ".xml"
+        File.Move(ParamBackup, ParamBackup & ".away")
+        Dim Refused As List(Of String) = MessageBoxes.ShownMessages(Sub() myForm.RestoreScheduleDatabaseToolStripMenuItem.PerformClick(), "Yes", FileName:=Backup)
+        Assert.Contains("nothing restored", Refused.Last)
+        Assert.Equal("<Schedule />", File.ReadAllText(SharedDir & "schedule.xml"))
+        File.Move(ParamBackup & ".away", ParamBackup)
+
         ' The file dialog gets the backup's name; the message boxes are answered Yes.
         Dim Shown As List(Of String) = MessageBoxes.ShownMessages(Sub() myForm.RestoreScheduleDatabaseToolStripMenuItem.PerformClick(), "Yes", FileName:=Backup)
 

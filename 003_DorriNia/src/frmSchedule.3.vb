@@ -53,12 +53,16 @@ Partial Public Class frmSchedule
             ' Both copies overwrite the live files, so nothing changes unless the user confirms.
             If MsgBox("Confirm you want to restore " & SchedPath, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
 
+                'get the corresponding parameters.xml backup for the schedule---
+                Dim ParamFile As String = SharedFolder() & "Backup\" & "parameters" & SchedPath.Substring(SchedPath.Length - 6, 2) & ".xml"
+                ' Without the matching Parameters backup neither file is copied, so the two stay
+                ' matched.
+                If Not File.Exists(ParamFile) Then
+                    MsgBox("No matching parameters backup " & ParamFile & " - nothing restored", MsgBoxStyle.OkOnly, "Restore")
+                    Exit Sub
+                End If
                 'copy these files to their regeneration position--- schedule.xml and parameters.xml
                 File.Copy(SchedPath, SharedFolder() & "schedule.xml", True)
-                'get the corresponding parameters.xml backup for the schedule and resave it to the place---
-                Dim ParamFile As String = SharedFolder() & "Backup\" & "parameters" & SchedPath.Substring(SchedPath.Length - 6, 2) & ".xml"
-                ' schedule.xml is already overwritten by this point, so a missing Parameters
-                ' backup makes this copy throw and leaves the two files unmatched.
                 File.Copy(ParamFile, SharedFolder() & "parameters.xml", True)
 
                 MsgBox("Files Restored")
