@@ -54,6 +54,7 @@ Public Class frmScheduleFilter
             rpt = Nothing
 
         Catch ex As Exception
+            rpt.Close()
             MsgBox("Error- " & ex.Message, MsgBoxStyle.OkOnly, "Report Properties")
         End Try
     End Sub
@@ -73,6 +74,7 @@ Public Class frmScheduleFilter
         If lApplication.Text <> "Crystal Report" Then
             MsgBox("This form only available for Crystal Reports")
             Me.Close()
+            Exit Sub
         End If
 
         If IO.File.Exists(txtFileName.Text) Then
