@@ -320,9 +320,9 @@ Public Class frmSendReport
                 xFileName = AlraTroShared.EncryptFile(txtFileName.Text, cmbEncryption.Text, "Send Report")
             End If
             Dim attach As String = xFileName
-            ' InBody here depends on chkInBody's visibility, which was left by the last format
-            ' chosen, even though the format combo is hidden.
-            AlraTroShared.SendMessage(txtFrom.Text, txtTo.Text, txtCC.Text, txtBCC.Text, txtSubject.Text, AlraTroShared.ProcessFields(txtMessage.Text, "", xParameters, txtTagFile.Text, ""), attach, InBody)
+            ' The typed message is the body and the file only an attachment, so the body is plain
+            ' text whatever body option the last format chosen left ticked.
+            AlraTroShared.SendMessage(txtFrom.Text, txtTo.Text, txtCC.Text, txtBCC.Text, txtSubject.Text, AlraTroShared.ProcessFields(txtMessage.Text, "", xParameters, txtTagFile.Text, ""), attach, False)
             AlraTroShared.SaveHistory(xHistoryFile, "AlraTro Explorer", "Viewer", "", CurrentReport, dt, Now, attach & " sent by Email to " & txtTo.Text, "", "")
         End If
         Me.Cursor = Cursors.Default
