@@ -42,6 +42,8 @@ Public Class frmTimeZone
             ' Callers set cmbTimeZoneCode.SelectedIndex after this, and SelectedIndexChanged then
             ' loads that zone's values.
             xTimeZone.CurrentTimeZone = 0
+        Else
+            cmbTimeZoneCode.Items.Clear()
         End If
     End Sub
     Public Sub LoadRecordItem()
@@ -116,7 +118,7 @@ Public Class frmTimeZone
         ElseIf AlraTroShared.CountScheduleTag("TimeZone", TimeZoneCode) = 0 Then
             xTimeZone.RemoveTimeZone(TimeZoneCode)
             LoadZoneCombo()
-            cmbTimeZoneCode.SelectedIndex = 0
+            If xTimeZone.TimeZoneCount > 0 Then cmbTimeZoneCode.SelectedIndex = 0
         Else
             MsgBox("Cannot Delete a TimeZone that is being used on a schedule item", , "Delete Time Zone")
         End If
