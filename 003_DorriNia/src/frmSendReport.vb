@@ -282,7 +282,12 @@ Public Class frmSendReport
                 Exit Sub
             End If
             AlraTroShared.LoginToDatabase(myReport, AlraTroShared.SharedFolder & "database.xml")
-            AlraTroShared.ExportReportToDisk(myReport, xFileName, cmbFormat.Text)
+            Dim sResult As String = AlraTroShared.ExportReportToDisk(myReport, xFileName, cmbFormat.Text)
+            If sResult.StartsWith("ERROR:") Then
+                MsgBox(sResult, MsgBoxStyle.OkOnly, "Send message")
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End If
             Dim msg As String = File.ReadAllText(xFileName)
             Dim WithImages As String
             Dim InBodyImage As Boolean
