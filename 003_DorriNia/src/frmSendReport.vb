@@ -282,7 +282,12 @@ Public Class frmSendReport
                 Exit Sub
             End If
             AlraTroShared.LoginToDatabase(myReport, AlraTroShared.SharedFolder & "database.xml")
-            AlraTroShared.ExportReportToDisk(myReport, xFileName, cmbFormat.Text)
+            Dim sResult As String = AlraTroShared.ExportReportToDisk(myReport, xFileName, cmbFormat.Text)
+            If sResult.StartsWith("ERROR:") Then
+                MsgBox(sResult, MsgBoxStyle.OkOnly, "Send message")
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End If
             Dim msg As String = File.ReadAllText(xFileName)
             Dim WithImages As String
             Dim InBodyImage As Boolean
@@ -320,9 +325,9 @@ Public Class frmSendReport
                 xFileName = AlraTroShared.EncryptFile(txtFileName.Text, cmbEncryption.Text, "Send Report")
             End If
             Dim attach As String = xFileName
-            ' InBody here depends on chkInBody's visibility, which was left by the last format
-            ' chosen, even though the format combo is hidden.
-            AlraTroShared.SendMessage(txtFrom.Text, txtTo.Text, txtCC.Text, txtBCC.Text, txtSubject.Text, AlraTroShared.ProcessFields(txtMessage.Text, "", xParameters, txtTagFile.Text, ""), attach, InBody)
+            ' The typed message is the body and the file only an attachment, so the body is plain
+            ' text whatever body option the last format chosen left ticked.
+            AlraTroShared.SendMessage(txtFrom.Text, txtTo.Text, txtCC.Text, txtBCC.Text, txtSubject.Text, AlraTroShared.ProcessFields(txtMessage.Text, "", xParameters, txtTagFile.Text, ""), attach, False)
             AlraTroShared.SaveHistory(xHistoryFile, "AlraTro Explorer", "Viewer", "", CurrentReport, dt, Now, attach & " sent by Email to " & txtTo.Text, "", "")
         End If
         Me.Cursor = Cursors.Default
