@@ -124,7 +124,6 @@ Public Class ScheduleFormTests
         File.WriteAllText(SharedDir & "schedule.xml", "<Schedule />")
 
         ' Without the matching parameters backup nothing is restored.
-        Dim ParamBackup As String = SharedDir & "Backup/parameters" & Today.ToString("dd") & ".xml"
         File.Move(ParamBackup, ParamBackup & ".away")
         Dim Refused As List(Of String) = MessageBoxes.ShownMessages(Sub() myForm.RestoreScheduleDatabaseToolStripMenuItem.PerformClick(), "Yes", FileName:=Backup)
         Assert.Contains("nothing restored", Refused.Last)
