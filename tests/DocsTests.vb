@@ -218,23 +218,14 @@ Public Class DocsTests
         Assert.True(AlraTroShared.InvalidEmail(""))
         Assert.False(AlraTroShared.InvalidEmail("", True))
         Assert.False(AlraTroShared.InvalidEmail("manager@example.com"))
-    End Sub
 
-    <Fact>
-    Public Sub ShadowCopyCarriesTheFilesTheWildcardMatches()
-        Dim SharedDir As String = TestSetup.NewSharedFolder()
-        Dim Sink As New SmtpSink(2)
-        Dim Smtp As New clsSMTPSettings
-        Smtp.SMTPServer = "127.0.0.1"
+        ' The shadow copy carries the files a wildcard attachment matches.
+        Sink = New SmtpSink(2)
         Smtp.SMTPPort = Sink.Port
-        Smtp.SMTPFrom = "scheduler@example.com"
         Smtp.ShadowCopy = "audit@example.com"
         Smtp.SaveFile(SharedDir & "smtpsetting.xml")
-        File.WriteAllText(SharedDir & "Sales.csv", "Region,Total")
-
         AlraTroShared.SendMessage("", "manager@example.com", "", "", "Sales report", "Attached", SharedDir & "*.csv")
-
-        Dim Message As String = Sink.WaitForMessage()
+        Message = Sink.WaitForMessage()
         Assert.Contains("Sales.csv", Message.Substring(Message.IndexOf("RCPT TO:<audit@example.com>")))
     End Sub
 
