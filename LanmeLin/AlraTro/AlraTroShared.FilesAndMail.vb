@@ -522,9 +522,7 @@ Partial Public Class AlraTroShared
         Dim a_Process As Process
         Dim a_StreamReader As StreamReader
         Dim a_sStr As String
-        Dim a_sAns As String
         Dim a_mtMt As Match
-        Dim a_sMxServer As String
         Dim a_rxReg As Regex
 
         objProcess.UseShellExecute = False
@@ -542,7 +540,6 @@ Partial Public Class AlraTroShared
         ' The server name stops at the first backslash or whitespace.
         a_rxReg = New Regex("mail exchanger = (?<server>[^\\\s]+)")
         NSLookup = ""
-        a_sAns = ""
         Do Until a_StreamReader.EndOfStream
             a_sStr = a_StreamReader.ReadLine()
             a_mtMt = a_rxReg.Match(a_sStr)
