@@ -4,7 +4,6 @@ Imports Microsoft.Win32
 Imports System.Text
 Imports Ionic.Zip
 Imports System.Net.Mail
-Imports LanmeLin.AlraTroTables
 
 #End Region
 
@@ -67,7 +66,7 @@ Namespace AlraTro
                 ' succeeds.
                 oKey = Registry.CurrentUser.CreateSubKey(sKey)
             End If
-            oKey.SetValue(sName, CType(sVal, String))
+            oKey.SetValue(sName, sVal)
 
         End Sub
 
