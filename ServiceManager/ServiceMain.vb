@@ -203,8 +203,6 @@ Public Class ServiceMain
         Dim sCommand As String
         Dim sCommand2 As String = ""
         Dim sServiceName As String = "AlraTro Engine"
-        Dim sServices As String = ""
-        Dim sExcep As System.Exception
         Dim sService As ServiceController
         Dim Services() As ServiceController
         Dim bFoundService As Boolean
@@ -264,8 +262,7 @@ Public Class ServiceMain
             If sCommand2 <> "" Then Process.Start("sc", sCommand2).WaitForExit()
 
         Catch ex As Exception
-            sExcep = ex
-            MsgBox("Cannot modify AlraTro Engine service" & vbNewLine & sExcep.Message)
+            MsgBox("Cannot modify AlraTro Engine service" & vbNewLine & ex.Message)
 
         End Try
 
@@ -273,7 +270,6 @@ Public Class ServiceMain
         Services = ServiceController.GetServices()
         bFoundService = False
         For Each sService In Services
-            sServices = sServices & vbNewLine & sService.ServiceName
             If sService.ServiceName.ToLower = sServiceName.ToLower Then
                 bFoundService = True
                 Exit For
