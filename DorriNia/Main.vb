@@ -11,9 +11,7 @@ Module Main
     Private myBurstingLicense As Boolean
 
     Public Sub Main()
-        Dim sMessage As String
         Dim sCommandLine As String = ""
-        Dim xScheduleOptions As clsScheduleOptions
         Dim xActivate As New clsActivate
         Dim xSettingDoc As New clsSettingDoc
         Dim xReportFormulas As New clsReportFormulas
