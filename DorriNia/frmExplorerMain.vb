@@ -370,7 +370,6 @@ Public Class frmExplorerMain
         '*****************************************************************************************************************
         '*SaveFormSettings - Saves all of the forms ReportForm setting into the registry
         '*****************************************************************************************************************
-        Dim iNum As Integer
         If WindowState.ToString = "Minimized" Then Exit Sub
         If FileWindowToolStripMenuItem.Checked = True Then
             SetUserReg("Software\AlraTro\Explorer\Forms\MainForm", "Navigator", "On")
@@ -620,7 +619,6 @@ Public Class frmExplorerMain
         '*****************************************************************************************************************
         '*LoadBatchSettings - Batch Settings overwrite registry/file settings
         '*****************************************************************************************************************
-        Dim sVal As String
         Dim iNum As Integer
         Dim sState As String
         If BatchSettings.ViewerNavigator = "Off" Then

@@ -1,6 +1,5 @@
 Imports System.Windows.Forms.Form
 Imports LanmeLin
-Imports LanmeLin.AlraTro.AlraTroClass
 Imports LanmeLin.AlraTro.AlraTroShared
 
 Public Class frmScheduleProperties
