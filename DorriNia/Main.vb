@@ -376,9 +376,9 @@ Module Main
                 frmScheduleWhere.LoadScheduleFile(AlraTroShared.SharedFolder & "schedule.xml", SelectID)
             Case "Parameters"
                 ' Unlike the other cases, this creates a new parameters window on every call.
-                Dim xas As New LanmeLin.frmParameters
-                xas.Show()
-                xas.LoadScheduleItem(SelectID)
+                Dim xParameters As New LanmeLin.frmParameters
+                xParameters.Show()
+                xParameters.LoadScheduleItem(SelectID)
             Case "Filter"
                 frmScheduleFilter.Show()
                 frmScheduleFilter.LoadScheduleItem(SelectID)

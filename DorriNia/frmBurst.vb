@@ -718,7 +718,7 @@ Public Class frmBurst
   End Sub
 
   Private Sub ProcessBursting()
-    Dim SettingFileName As String
+    Dim RangeError As String
     Dim myDoc As LanmeLin.AlraTro.clsBurstDoc
     Dim mySMTP As New LanmeLin.AlraTro.clsSMTPSettings
     myDoc = New LanmeLin.AlraTro.clsBurstDoc
@@ -728,9 +728,9 @@ Public Class frmBurst
       myDoc.SelectFrom = 0
       myDoc.SelectTo = sFileLines.Count - 1
     Else
-      SettingFileName = LanmeLin.AlraTro.AlraTroShared.CheckBurstRange(txtSelectFrom.Text, txtSelectTo.Text, lbBurst.Items.Count - 1)
-      If SettingFileName <> "" Then
-        MsgBox(SettingFileName, , "Burst with selected range")
+      RangeError = LanmeLin.AlraTro.AlraTroShared.CheckBurstRange(txtSelectFrom.Text, txtSelectTo.Text, lbBurst.Items.Count - 1)
+      If RangeError <> "" Then
+        MsgBox(RangeError, , "Burst with selected range")
         Exit Sub
       End If
       Dim myStr1 As String

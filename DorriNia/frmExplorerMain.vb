@@ -424,19 +424,19 @@ Public Class frmExplorerMain
         '*****************************************************************************************************************
         '*LoadCombos - Loads various combo boxes with their default values
         '*****************************************************************************************************************        
-        Dim sFolder As String
+        Dim sGroupTree As String
         cmbGroupTree.Items.Clear()
         cmbGroupTree.Items.Add("None")
         cmbGroupTree.Items.Add("Group Tree")
         cmbGroupTree.Items.Add("Parameters")
         'SetDefault Group Tree
-        sFolder = GetUserReg("Software\AlraTro\Explorer\Forms\MainForm", "GroupTree")
-        If sFolder = "" Then
+        sGroupTree = GetUserReg("Software\AlraTro\Explorer\Forms\MainForm", "GroupTree")
+        If sGroupTree = "" Then
             ' Selecting an item raises SelectedIndexChanged, which applies the tool panel to the
             ' viewer at once.
             cmbGroupTree.SelectedIndex = 1
         Else
-            cmbGroupTree.SelectedItem = sFolder
+            cmbGroupTree.SelectedItem = sGroupTree
         End If
     End Sub
     ''' <summary>

@@ -27,16 +27,16 @@ Public Class frmItemHistory
         lMonth12.Text = DateLabel(12)
     End Sub
     ''' <summary>
-    ''' Offset is a calendar month number (1 to 12), not a distance from today. A month not yet past
+    ''' MonthNumber is a calendar month (1 to 12), not a distance from today. A month not yet past
     ''' this year takes last year's date: on any day in May 2024, months 1 to 4 show 2024 and months
     ''' 5 to 12 show 2023.
     ''' </summary>
-    Private Function DateLabel(ByVal Offset As Integer) As String
+    Private Function DateLabel(ByVal MonthNumber As Integer) As String
         Dim Month As Integer
         Dim Year As Integer
         Year = Today.Year
-        Month = Offset
-        If Today.Month <= Offset Then
+        Month = MonthNumber
+        If Today.Month <= MonthNumber Then
             Year = Year - 1
         End If
         Return DateSerial(Year, Month, 1).ToString("MMM-yyyy")

@@ -17,8 +17,7 @@ Public Class frmOptions
     End Sub
     Private Sub LoadWizard()
 
-        'Try standard 3 seconds timeout for loading the Wizards
-        'If timeout is reached the timeout may need to be increased to load the library
+        ' Preselects item 3 of the wizard combo, Filter.
         AlraTroShared.LoadWizardCombo(cmbWizard, lApplication.Text, 3)
 
     End Sub

@@ -18,12 +18,12 @@ Partial Public Class frmSchedule
             MsgBox("Can only use this menu item if Schedule Item is a Crystal Report")
             Exit Sub
         End If
-        Dim Temp As String = SelectID()
+        Dim sScheduleID As String = SelectID()
         ' open the schedule xml file
         Dim Schedule As New clsRecordDoc
         Schedule.LoadDoc(SharedFolder() & "schedule.xml", "Schedule")
         'get the report file for the schedule item
-        Dim ReportFile As String = Schedule.GetField("ScheduleID", Temp, "ScheduleFile", "")
+        Dim ReportFile As String = Schedule.GetField("ScheduleID", sScheduleID, "ScheduleFile", "")
         'Display that report file in Main -- this only works right now for crystal Reports
         frmExplorerMain.Show()
         frmExplorerMain.LoadReportFile(ReportFile)

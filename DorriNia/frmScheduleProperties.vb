@@ -130,16 +130,16 @@ Public Class frmScheduleProperties
     Private Sub LoadCombos()
         'Create and initialize the combo boxes with the workgroup and timezone lists
         Dim xTZ As New AlraTro.clsRecordDoc
-        Dim TZList As String()
-        Dim TimeZone As String
+        Dim WorkGroups As String()
+        Dim WorkGroup As String
         Dim TZNodes As System.Xml.XmlNodeList
         Dim TZNode As System.Xml.XmlNode
-        TZList = WorkGroupList()
+        WorkGroups = WorkGroupList()
         cmbWorkGroup.Items.Clear()
         ' The leading empty entry matches the "" default returned for records with no workgroup.
         cmbWorkGroup.Items.Add("")
-        For Each TimeZone In TZList
-            cmbWorkGroup.Items.Add(TimeZone)
+        For Each WorkGroup In WorkGroups
+            cmbWorkGroup.Items.Add(WorkGroup)
         Next
         ' Both time-zone controls start hidden and stay hidden unless timezones.xml is found
         ' below.

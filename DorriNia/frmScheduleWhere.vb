@@ -378,14 +378,14 @@ Public Class frmScheduleWhere
     End Sub
 
     Private Sub btnBrowse_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnBrowse.Click
-        Dim xOpenDialog As New SaveFileDialog
+        Dim xSaveDialog As New SaveFileDialog
         Dim sFilter As String = ""
         If txtOutput.Text <> "" Then
             ' For a bare file name, GetDirectoryName returns an empty string, so the dialog opens
             ' in its default folder.
-            xOpenDialog.InitialDirectory = System.IO.Path.GetDirectoryName(txtOutput.Text)
+            xSaveDialog.InitialDirectory = System.IO.Path.GetDirectoryName(txtOutput.Text)
         Else
-            xOpenDialog.InitialDirectory = LanmeLin.AlraTro.AlraTroShared.SharedFolder
+            xSaveDialog.InitialDirectory = LanmeLin.AlraTro.AlraTroShared.SharedFolder
         End If
         Select Case cmbFormat.Text
             Case "Crystal Report"
@@ -427,13 +427,13 @@ Public Class frmScheduleWhere
         ' Bursting always uses the .bst filter, whatever format is selected. An unlisted format
         ' leaves the filter empty.
         If cmbDestination.Text = "Bursting" Then
-            xOpenDialog.Filter = "Burst Files|*.bst|All Files|*.*"
+            xSaveDialog.Filter = "Burst Files|*.bst|All Files|*.*"
         Else
-            xOpenDialog.Filter = sFilter
+            xSaveDialog.Filter = sFilter
         End If
 
-        If xOpenDialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-            txtOutput.Text = xOpenDialog.FileName
+        If xSaveDialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            txtOutput.Text = xSaveDialog.FileName
         End If
     End Sub
 

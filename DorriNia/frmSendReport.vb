@@ -78,16 +78,13 @@ Public Class frmSendReport
         Dim xSD As New clsSettingDoc
         Dim val As String
         Dim fileName As String = AlraTroShared.SharedFolder & "SendMail.txt"
-        Dim xTop As Integer
         val = AlraTroShared.GetUserReg("Software\AlraTro\Explorer\Forms\SendReport", "Top")
         If val <> "" Then
-            xTop = CInt(val)
-            Me.Top = xTop
+            Me.Top = CInt(val)
         End If
         val = AlraTroShared.GetUserReg("Software\AlraTro\Explorer\Forms\SendReport", "Left")
         If val <> "" Then
-            xTop = CInt(val)
-            Me.Left = xTop
+            Me.Left = CInt(val)
         End If
         txtFrom.Text = AlraTroShared.GetUserReg("Software\AlraTro\Explorer\Forms\SendReport", "From")
         txtTo.Text = AlraTroShared.GetUserReg("Software\AlraTro\Explorer\Forms\SendReport", "To")

@@ -9,7 +9,7 @@ Public Class frmTools
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
         Me.Close()
     End Sub
-    Private Sub frmConfigureTools_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTools_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         lFolderStatus.Text = "Application Folder=" & LanmeLin.AlraTro.AlraTroShared.ApplicationFolder() & vbCrLf & _
             "Shared Folder=" & LanmeLin.AlraTro.AlraTroShared.SharedFolder() & vbCrLf & _
             "Data Folder=" & LanmeLin.AlraTro.AlraTroShared.DataFolder()
@@ -17,20 +17,20 @@ Public Class frmTools
     End Sub
 
     Private Sub LoadForm()
-        Dim cMe = New LanmeLin.AlraTro.clsSettingDoc
-        cMe.LoadDoc(LanmeLin.AlraTro.AlraTroShared.SharedFolder & "\config.xml", "ConfigDoc")
+        Dim xConfig = New LanmeLin.AlraTro.clsSettingDoc
+        xConfig.LoadDoc(LanmeLin.AlraTro.AlraTroShared.SharedFolder & "\config.xml", "ConfigDoc")
         ' Nothing is written back until Apply is clicked.
-        txtTagFile.Text = cMe.GetSettingNode("DefaultTagFile", "ShareBase.xml")
+        txtTagFile.Text = xConfig.GetSettingNode("DefaultTagFile", "ShareBase.xml")
     End Sub
 
     Private Sub btnApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnApply.Click
-        Dim cMe = New LanmeLin.AlraTro.clsSettingDoc
+        Dim xConfig = New LanmeLin.AlraTro.clsSettingDoc
         ' This reads config.xml again instead of reusing the copy from LoadForm, so only
         ' DefaultTagFile is written over what is on disk now. Keep this path the same as in
         ' LoadForm.
-        cMe.LoadDoc(LanmeLin.AlraTro.AlraTroShared.SharedFolder & "\config.xml", "ConfigDoc")
-        cMe.SaveSettingNode("DefaultTagFile", txtTagFile.Text)
-        cMe.SaveFile(cMe.xmlFile)
+        xConfig.LoadDoc(LanmeLin.AlraTro.AlraTroShared.SharedFolder & "\config.xml", "ConfigDoc")
+        xConfig.SaveSettingNode("DefaultTagFile", txtTagFile.Text)
+        xConfig.SaveFile(xConfig.xmlFile)
         Me.Close()
     End Sub
 
