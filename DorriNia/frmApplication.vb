@@ -87,7 +87,7 @@ Public Class frmApplication
         AlraTroShared.SetUserReg("Software\AlraTro\Explorer\Forms\ViewApp", "Top", Me.Top.ToString)
         AlraTroShared.SetUserReg("Software\AlraTro\Explorer\Forms\ViewApp", "Left", Me.Left.ToString)
         AlraTroShared.SetUserReg("Software\AlraTro\Explorer\Forms\ViewApp", "Format", cmbFormat.SelectedIndex.ToString)
-        AlraTroShared.SetUserReg("Software\AlraTro\Explorer\Forms\ViewApp", "Folder", cmbFolder.Text.ToString)
+        AlraTroShared.SetUserReg("Software\AlraTro\Explorer\Forms\ViewApp", "Folder", cmbFolder.Text)
         If cmbFolder.Text = "Custom" Then
             ' The trailing backslash lets LoadReport append a file name directly; for example
             ' "C:\Out\sales.pdf" is saved as "C:\Out\". A plain name such as "sales.pdf" has no

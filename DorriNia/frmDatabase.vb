@@ -114,11 +114,11 @@ Public Class frmDatabase
             End If
         End If
         If chkSetLocation.Checked = True Then
-            xDatabase.SaveField("DatabaseDoc", "DatabaseRecord", "RecID", RecID.ToString, "SetLocation", "Yes")
-            xDatabase.SaveField("DatabaseDoc", "DatabaseRecord", "RecID", RecID.ToString, "NewServer", txtNewServer.Text)
-            xDatabase.SaveField("DatabaseDoc", "DatabaseRecord", "RecID", RecID.ToString, "NewDatabase", txtNewDatabase.Text)
+            xDatabase.SaveField("DatabaseDoc", "DatabaseRecord", "RecID", RecID, "SetLocation", "Yes")
+            xDatabase.SaveField("DatabaseDoc", "DatabaseRecord", "RecID", RecID, "NewServer", txtNewServer.Text)
+            xDatabase.SaveField("DatabaseDoc", "DatabaseRecord", "RecID", RecID, "NewDatabase", txtNewDatabase.Text)
         Else
-            xDatabase.SaveField("DatabaseDoc", "DatabaseRecord", "RecID", RecID.ToString, "SetLocation", "No")
+            xDatabase.SaveField("DatabaseDoc", "DatabaseRecord", "RecID", RecID, "SetLocation", "No")
             'If we turn this off - should we remove the location fields? No
 
 

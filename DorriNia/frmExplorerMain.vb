@@ -1149,7 +1149,6 @@ Public Class frmExplorerMain
             ' This becomes the default for every viewer, and it also starts the timer on this
             ' form.
             SetUserReg("Software\AlraTro\Explorer\Forms\MainForm", "AutoTimer", sNum)
-            iFreq = CInt(sNum)
             AutoRefreshToolStripMenuItem.Checked = True
             AutoTimer.Interval = iFreq * 1000
             AutoTimer.Enabled = True

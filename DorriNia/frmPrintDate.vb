@@ -115,7 +115,7 @@ Public Class frmPrintDate
             AlraTroShared.SetUserReg("Software\AlraTro\Explorer\Forms\PrintDate", "SetDate", "Set")
             ' DateOption and DateValue keep their earlier values when the current date and time is
             ' chosen.
-            AlraTroShared.SetUserReg("Software\AlraTro\Explorer\Forms\PrintDate", "DateOption", cmbPrintDate.Text.ToString)
+            AlraTroShared.SetUserReg("Software\AlraTro\Explorer\Forms\PrintDate", "DateOption", cmbPrintDate.Text)
             If cmbPrintDate.Text = "Calendar" Then
                 AlraTroShared.SetUserReg("Software\AlraTro\Explorer\Forms\PrintDate", "DateValue", AlraTroShared.InternalDateFormat(dtPrintDate.Value))
             End If
