@@ -13,11 +13,8 @@ Module Main
     Public Sub Main()
         Dim sCommandLine As String = ""
         Dim xActivate As New clsActivate
-        Dim xSettingDoc As New clsSettingDoc
         Dim xReportFormulas As New clsReportFormulas
         Dim xTableMappings As New clsReMap
-        Dim xExportFolder As String = ""
-        Dim xExportFile As String = ""
         Dim xBatchFile As New clsBatchFile
         Dim ShowViewerSettings As Boolean
         Dim sFile As String = ""
@@ -135,8 +132,6 @@ Module Main
                             xParameterString = xBatch.xParameterFields.ParameterString
                             xReportFormulas = xBatch.GetFormula
                             xTableMappings = xBatch.GetTableMappings
-                            xExportFile = xBatch.ExportFile
-                            xExportFolder = xBatch.ExportFolder
                             ' Batch settings reach the viewer only when the batch file asks for
                             ' them.
                             If xBatch.ViewerSettings = True Then

@@ -172,9 +172,7 @@ Public Class frmApplication
     Private Function ProcessExportFile() As String
         Dim FullPath As String
         Dim sFolder As String
-        Dim SettingDoc As LanmeLin.AlraTro.clsSettingDoc
         Dim UserParameters As New LanmeLin.AlraTro.clsReportParameters
-        SettingDoc = New LanmeLin.AlraTro.clsSettingDoc
 
         Me.Cursor = Cursors.WaitCursor
 

@@ -792,7 +792,7 @@ Public Class frmBurst
   End Sub
 
   Private Sub BurstErrorEventHandler(ByVal sender As Object, ByVal e As System.EventArgs)
-    Dim myDoc As New LanmeLin.AlraTro.clsBurstDoc
+    Dim myDoc As LanmeLin.AlraTro.clsBurstDoc
     myDoc = sender
     MsgBox("Error during Processing: " & myDoc.ErrorMessage, , "Bursting Error")
     ' This pauses the burst document that raised the error.
@@ -800,7 +800,7 @@ Public Class frmBurst
   End Sub
 
   Private Sub BurstRecordProcessed(ByVal sender As Object, ByVal e As System.EventArgs)
-    Dim myDoc As New LanmeLin.AlraTro.clsBurstDoc
+    Dim myDoc As LanmeLin.AlraTro.clsBurstDoc
     myDoc = sender
     ' The run is synchronous on the UI thread. DoEvents lets the form repaint and take clicks
     ' between records.
@@ -809,8 +809,6 @@ Public Class frmBurst
   End Sub
 
   Private Sub BurstingPausedHandler(ByVal sender As Object, ByVal e As System.EventArgs)
-    Dim myDoc As New LanmeLin.AlraTro.clsBurstDoc
-    myDoc = sender
   End Sub
 
   Private Function ExtractParameterFromLine(ByVal LineNo As Integer) As String

@@ -178,7 +178,7 @@ Public Class frmBusinessCalendar
 
     Private Sub ShowMonthRange()
 
-        Dim MyCal As New LanmeLin.AlraTro.clsBusinessCalendar
+        Dim MyCal As LanmeLin.AlraTro.clsBusinessCalendar
         ' SaveForm writes the file, so changing the month start option or value saves the whole
         ' form at once, not only on Save.
         MyCal = SaveForm()
@@ -212,7 +212,7 @@ Public Class frmBusinessCalendar
 
     Private Sub cmbAccountingPeriod_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbAccountingPeriod.SelectedIndexChanged
 
-        Dim MyCal As New LanmeLin.AlraTro.clsBusinessCalendar
+        Dim MyCal As LanmeLin.AlraTro.clsBusinessCalendar
         If bFormLoading = True Then Exit Sub
 
         ' This also saves the form, so switching accounting period writes the file before the date

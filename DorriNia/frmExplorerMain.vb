@@ -724,9 +724,8 @@ Public Class frmExplorerMain
         '*NewViewerWindowToolStripMenuItem_Click - Fired when NewViewer Button is clicked on. Opens a new 
         '*AlraTro Viewer Instance.
         '****************************************************************************************************
-        Dim frmToRun As frmExplorerMain
         ' Opens a separate viewer instance, which keeps its own report, parameters and timer.
-        frmToRun = Main.ShowViewer(False)
+        Main.ShowViewer(False)
 
     End Sub
     ''' <summary>
@@ -1025,7 +1024,6 @@ Public Class frmExplorerMain
         '*****************************************************************************************************************
         '*LoadFormulas - Creates a clsReportFormulas Object
         '*****************************************************************************************************************
-        ReportFormulas = New clsReportFormulas
         ReportFormulas = FormulaRequest
     End Sub
     Private Sub btnDiskExport_Click(ByVal sender As Object, ByVal e As System.EventArgs)

@@ -11,8 +11,6 @@ Public Class frmItemHistory
         LoadDates()
     End Sub
     Private Sub LoadDates()
-        Dim dDate As Date
-        dDate = Today
         lMonth01.Text = DateLabel(1)
         lMonth02.Text = DateLabel(2)
         lMonth03.Text = DateLabel(3)
@@ -48,8 +46,6 @@ Public Class frmItemHistory
     ''' Row NN shows fields CountNN and TotalTimeNN, the same calendar month as lMonthNN.
     ''' </summary>
     Private Sub LoadValues()
-        Dim dDate As Date
-        dDate = Today
         lCount01.Text = xSchedule.GetField("ScheduleID", lScheduleID.Text, "Count01", "")
         LCount02.Text = xSchedule.GetField("ScheduleID", lScheduleID.Text, "Count02", "")
         lCount03.Text = xSchedule.GetField("ScheduleID", lScheduleID.Text, "Count03", "")

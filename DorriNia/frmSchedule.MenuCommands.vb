@@ -286,16 +286,14 @@ Partial Public Class frmSchedule
     ''' </summary>
     Private Sub InsertItem(ByVal FileFilter As String, ByVal ItemApplication As String)
         Dim dlgFile As New OpenFileDialog
-        Dim sFile, myscheduleID As String
         Dim myScheduleDoc As New clsScheduleDoc
 
         dlgFile.Filter = FileFilter
         If dlgFile.ShowDialog = Windows.Forms.DialogResult.OK Then
-            sFile = dlgFile.FileName
             Cursor = Cursors.WaitCursor
             myScheduleDoc.LoadDoc(ScheduleFileName, "ScheduleDoc")
             ' The chosen file is added as a schedule item of that application.
-            myscheduleID = myScheduleDoc.AddItem(dlgFile.FileName, ItemApplication)
+            myScheduleDoc.AddItem(dlgFile.FileName, ItemApplication)
 
             Cursor = Cursors.Default
         End If

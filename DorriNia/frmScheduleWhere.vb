@@ -266,8 +266,7 @@ Public Class frmScheduleWhere
             Dim I As Integer
             Dim xList() As String = xListFile.FullList()
             For I = 0 To xList.Length - 1
-                Dim xItem As String = xList(I)
-                cmbPrinters.Items.Add(xItem)
+                cmbPrinters.Items.Add(xList(I))
             Next
         End If
 

@@ -75,7 +75,6 @@ Public Class frmSendReport
         End Try
     End Sub
     Private Sub LoadSettings()
-        Dim xSD As New clsSettingDoc
         Dim val As String
         Dim fileName As String = AlraTroShared.SharedFolder & "SendMail.txt"
         val = AlraTroShared.GetUserReg("Software\AlraTro\Explorer\Forms\SendReport", "Top")
@@ -239,7 +238,6 @@ Public Class frmSendReport
 
     Private Sub btnSend_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSend.Click
         Dim xParameters As New clsReportParameters
-        Dim xSD As New clsSettingDoc
         Dim dt As DateTime = Now
         ' One history file per Windows user in the shared folder.
         Dim xHistoryFile As String = AlraTroShared.SharedFolder & "viewerhistory-" & Environment.UserName & ".xml"
@@ -321,11 +319,10 @@ Public Class frmSendReport
                 ' typed in.
                 xFileName = AlraTroShared.EncryptFile(txtFileName.Text, cmbEncryption.Text, "Send Report")
             End If
-            Dim attach As String = xFileName
             ' The typed message is the body and the file only an attachment, so the body is plain
             ' text whatever body option the last format chosen left ticked.
-            AlraTroShared.SendMessage(txtFrom.Text, txtTo.Text, txtCC.Text, txtBCC.Text, txtSubject.Text, AlraTroShared.ProcessFields(txtMessage.Text, "", xParameters, txtTagFile.Text, ""), attach, False)
-            AlraTroShared.SaveHistory(xHistoryFile, "AlraTro Explorer", "Viewer", "", CurrentReport, dt, Now, attach & " sent by Email to " & txtTo.Text, "", "")
+            AlraTroShared.SendMessage(txtFrom.Text, txtTo.Text, txtCC.Text, txtBCC.Text, txtSubject.Text, AlraTroShared.ProcessFields(txtMessage.Text, "", xParameters, txtTagFile.Text, ""), xFileName, False)
+            AlraTroShared.SaveHistory(xHistoryFile, "AlraTro Explorer", "Viewer", "", CurrentReport, dt, Now, xFileName & " sent by Email to " & txtTo.Text, "", "")
         End If
         Me.Cursor = Cursors.Default
         MsgBox("Email message sent to " & txtTo.Text)
