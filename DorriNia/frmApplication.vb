@@ -199,7 +199,7 @@ Public Class frmApplication
 
         If cmbFormat.Text = "HTML Document" Or cmbFormat.Text = "DHTML Document" Then
             ' Only the HTML formats prepare an images subfolder under the export folder.
-            LanmeLin.AlraTro.AlraTroShared.CreateEmptyFolder(sFolder + "images\", "*.*")
+            LanmeLin.AlraTro.AlraTroShared.EmptyFolder(sFolder + "images\", "*.*")
         End If
 
         ' An empty folder means the path came from the file name, so there is no folder to check.

@@ -268,7 +268,7 @@ Public Class frmSendReport
             Dim xFileName As String
             xFileName = AlraTroShared.SharedFolder & "Output\" & txtFileName.Text
             AlraTroShared.BuildFolder(xFileName)
-            AlraTroShared.CreateEmptyFolder(AlraTroShared.SharedFolder & "output\images\", "*.*")
+            AlraTroShared.EmptyFolder(AlraTroShared.SharedFolder & "output\images\", "*.*")
             ' Checked after BuildFolder, so a failed folder creation stops the send before the
             ' export.
             If Not Directory.Exists(AlraTroShared.SharedFolder & "Output") Then

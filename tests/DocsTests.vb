@@ -230,7 +230,7 @@ Public Class DocsTests
     End Sub
 
     <Fact>
-    Public Sub CreateEmptyFolderKeepsASubfolderWithFilesOfAnotherType()
+    Public Sub EmptyFolderKeepsASubfolderWithFilesOfAnotherType()
         Dim SharedDir As String = TestSetup.NewSharedFolder()
         Directory.CreateDirectory(SharedDir & "images/old")
         Directory.CreateDirectory(SharedDir & "images/empty")
@@ -238,7 +238,7 @@ Public Class DocsTests
         File.WriteAllText(SharedDir & "images/old/b.txt", "b")
         File.WriteAllText(SharedDir & "images/c.xml", "c")
 
-        Assert.Equal(2, AlraTroShared.CreateEmptyFolder(SharedDir & "images\", "*.xml"))
+        Assert.Equal(2, AlraTroShared.EmptyFolder(SharedDir & "images\", "*.xml"))
 
         Assert.Equal({"b.txt"}, Directory.GetFiles(SharedDir & "images/old").Select(Function(f) Path.GetFileName(f)))
         Assert.False(Directory.Exists(SharedDir & "images/empty"))

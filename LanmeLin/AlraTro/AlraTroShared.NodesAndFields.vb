@@ -124,8 +124,8 @@ Namespace AlraTro
             Next
             Return myReportNames
         End Function
-        Public Shared Sub ApplyWorkGroupField(ByVal WorgroupName As String, ByVal FieldName As String, ByVal FieldValue As String)
-            Dim GroupMembers() As String = GetWorkGroupMembers(WorgroupName)
+        Public Shared Sub ApplyWorkGroupField(ByVal WorkGroupName As String, ByVal FieldName As String, ByVal FieldValue As String)
+            Dim GroupMembers() As String = GetWorkGroupMembers(WorkGroupName)
             Dim myDoc As New clsRecordDoc
             ' An empty value leaves the file untouched, so a field cannot be cleared through this
             ' method.

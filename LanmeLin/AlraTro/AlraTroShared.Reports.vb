@@ -402,7 +402,7 @@ Partial Public Class AlraTroShared
     ''' Returns the zip path even when the check after Save finds no file; that case shows only in
     ''' the schedule history.
     ''' </summary>
-    Public Shared Function EncryptFile(ByRef SourceFile As String, ByVal EncryptionKey As String, ByVal ItemID As String) As String
+    Public Shared Function EncryptFile(ByRef SourceFile As String, ByVal EncryptionName As String, ByVal ItemID As String) As String
         'Elapsed Log
         Dim Start As Date = Now
         'Get Directory
@@ -421,7 +421,7 @@ Partial Public Class AlraTroShared
             EncryptionSettings = New clsEncryptionSetting
             EncryptionSettings.LoadDoc(SharedFolder() & "encryptionsettings.xml", "EncryptionSettingDoc")
             EncryptionSettings.ParseEncryption()
-            EncryptionPassword = EncryptionSettings.FindSettingValue(EncryptionKey)
+            EncryptionPassword = EncryptionSettings.FindSettingValue(EncryptionName)
             ' With no password found for the key, the file is only compressed, and history records
             ' "Compress" instead of "Encryption".
             If EncryptionPassword = "" Then
@@ -436,7 +436,7 @@ Partial Public Class AlraTroShared
                 zip.Encryption = EncryptionAlgorithm.WinZipAes256
                 SaveHistory(SharedFolder() & _
                             "schedulehistory.xml", "AlraTro Scheduler", "Encryption", ItemID, SourceFile, Start, Now, _
-                            "File Encryoted to " & ZipFileName, EncryptionKey, "")
+                            "File Encryoted to " & ZipFileName, EncryptionName, "")
             End If
             ' The empty directory name stores the file at the root of the archive without its folder
             ' path.
@@ -447,7 +447,7 @@ Partial Public Class AlraTroShared
         result = File.Exists(ZipFileName)
         If result = False Then SaveHistory(SharedFolder() & _
                                            "schedulehistory.xml", "AlraTro Scheduler", "Encryption", ItemID, SourceFile, Start, Now, _
-                                           "ERROR - Cannot Find " & ZipFileName, EncryptionKey, "")
+                                           "ERROR - Cannot Find " & ZipFileName, EncryptionName, "")
         Return ZipFileName
     End Function
 

@@ -105,7 +105,7 @@ Partial Public Class AlraTroShared
         Dim FetchReturn As Short, env As Integer, SourceName As String
         Dim Description As String
         Dim NewList As String = ""
-        Dim DataSources As Short, DataDescriptions As Short
+        Dim SourceNameLength As Short, DescriptionLength As Short
 
         FetchReturn = 0
         If SQLAllocEnv(env) <> -1 Then
@@ -115,13 +115,13 @@ Partial Public Class AlraTroShared
                 SourceName = Space(1024)
                 Description = Space(1024)
                 FetchReturn = SQLDataSources(env, SQL_FETCH_NEXT, SourceName, 1024, _
-                                            DataSources, Description, 1024, DataDescriptions)
+                                            SourceNameLength, Description, 1024, DescriptionLength)
 
-                SourceName = Left(SourceName, DataSources)
-                Description = Left(Description, DataDescriptions)
+                SourceName = Left(SourceName, SourceNameLength)
+                Description = Left(Description, DescriptionLength)
                 ' A call that returns nothing leaves the buffer as spaces, so this check keeps
                 ' blank names out of the list.
-                If SourceName <> Space(DataSources) Then
+                If SourceName <> Space(SourceNameLength) Then
                     NewList = NewList & "|" & SourceName
                 End If
             End While
@@ -389,7 +389,7 @@ Partial Public Class AlraTroShared
     ''' removes the subfolders left empty. Returns the number of files deleted, or 0 if the folder
     ''' does not exist.
     ''' </summary>
-    Public Shared Function CreateEmptyFolder(ByVal sFile As String, ByVal sPattern As String) As Integer
+    Public Shared Function EmptyFolder(ByVal sFile As String, ByVal sPattern As String) As Integer
         Dim Count As Integer, myFolder As String, mySubFolder As String, myFile As String, myFolderList() As String, myFileList() As String
         ' Remove file name
         myFolder = Path.GetDirectoryName(sFile)
@@ -404,7 +404,7 @@ Partial Public Class AlraTroShared
             For Each mySubFolder In myFolderList
                 ' The dummy "a.txt" is there because GetDirectoryName strips the last segment,
                 ' which leaves the subfolder itself as the folder to empty.
-                Count += CreateEmptyFolder(mySubFolder & "\a.txt", sPattern)
+                Count += EmptyFolder(mySubFolder & "\a.txt", sPattern)
                 ' The subfolder is deleted only when clearing it left it empty, since
                 ' Directory.Delete without the recursive flag needs an empty folder; files that
                 ' do not match sPattern keep it.

@@ -282,9 +282,9 @@ Namespace AlraTro
                                     End If
                                 End If
                             Case "Printer"
-                                Dim PrinterName As String = AlraTroShared.PrintReport(crdoc, AlraTroShared.StripQuotes(BurstFields(4)), "")
-                                BurstTrace.AppendLine("Report sent to Printer=" & PrinterName & "</br>")
-                                AlraTroShared.SaveHistory(DetailFile, "AlraTro Bursting", "Processing", BatchID, ReportName, ReportStartDate, Now, PrinterName & " Burst Print for {?" & BurstParameter & "}=" & AlraTroShared.StripQuotes(BurstFields(1)), crdoc.Rows.Count.ToString, "Records")
+                                Dim PrintResult As String = AlraTroShared.PrintReport(crdoc, AlraTroShared.StripQuotes(BurstFields(4)), "")
+                                BurstTrace.AppendLine("Report sent to Printer=" & PrintResult & "</br>")
+                                AlraTroShared.SaveHistory(DetailFile, "AlraTro Bursting", "Processing", BatchID, ReportName, ReportStartDate, Now, PrintResult & " Burst Print for {?" & BurstParameter & "}=" & AlraTroShared.StripQuotes(BurstFields(1)), crdoc.Rows.Count.ToString, "Records")
                                 Threading.Thread.Sleep(200)
                             Case Else
                                 AlraTroShared.SaveHistory(DetailFile, "AlraTro Bursting", "Processing", BatchID, ReportName, ReportStartDate, Now, "ERROR: Report Burst Invalid Destination=" & AlraTroShared.StripQuotes(BurstFields(2)), "", "")

@@ -79,10 +79,10 @@ Namespace AlraTro
         ''' An empty name or an empty list makes slot 0 a placeholder named "Setting" with an empty
         ''' key and selects it. An unknown name leaves the selection unchanged.
         ''' </summary>
-        Public Sub FindSetting(ByVal ZoneCode As String)
+        Public Sub FindSetting(ByVal SettingName As String)
             Dim I As Integer
 
-            If ZoneCode = "" Or EncryptionCount = 0 Then
+            If SettingName = "" Or EncryptionCount = 0 Then
 
                 CurrentEncryptionId = 0
                 EncryptionNames(0) = "Setting"
@@ -91,7 +91,7 @@ Namespace AlraTro
 
 
                 For I = 0 To EncryptionCount - 1
-                    If EncryptionNames(I) = ZoneCode Then
+                    If EncryptionNames(I) = SettingName Then
                         CurrentEncryptionId = I
                         Return
                     End If
@@ -103,13 +103,13 @@ Namespace AlraTro
         ''' Returns "" for an empty name, an empty list or an unknown name. A match also becomes the
         ''' current setting.
         ''' </summary>
-        Public Function FindSettingValue(ByVal ZoneCode As String) As String
+        Public Function FindSettingValue(ByVal SettingName As String) As String
             Dim I As Integer
-            If ZoneCode = "" Or EncryptionCount = 0 Then
+            If SettingName = "" Or EncryptionCount = 0 Then
                 Return ""
             Else
                 For I = 0 To EncryptionCount - 1
-                    If EncryptionNames(I) = ZoneCode Then
+                    If EncryptionNames(I) = SettingName Then
                         CurrentEncryptionId = I
                         Return EncryptionKeys(I)
                     End If
@@ -118,13 +118,13 @@ Namespace AlraTro
             End If
         End Function
 
-        Public Sub RemoveSetting(ByVal ZoneCode As String)
+        Public Sub RemoveSetting(ByVal SettingName As String)
             Dim I As Integer
 
-            If ZoneCode = "" Or EncryptionCount = 0 Then Return
-            FindSetting(ZoneCode)
+            If SettingName = "" Or EncryptionCount = 0 Then Return
+            FindSetting(SettingName)
             ' A name not in the list leaves the selection as it was, and nothing is removed.
-            If EncryptionNames(CurrentEncryptionId) <> ZoneCode Then Return
+            If EncryptionNames(CurrentEncryptionId) <> SettingName Then Return
             ' Later entries shift down one place so the order is kept, and a last entry is dropped
             ' just by lowering the count. The selection then resets to 0.
             If CurrentEncryptionId < EncryptionCount - 1 Then
