@@ -759,7 +759,7 @@ Namespace AlraTro
                         ReturnDate = DateSerial(Today.Year, todayDay * 3 + 1, 1).AddDays(dateOffset)
 
                     Case "quarter end", "quarter end thisyear"
-                        todayDay = CInt((Today.Month - 1) \ 3) + 1
+                        todayDay = (Today.Month - 1) \ 3 + 1
                         ReturnDate = DateSerial(Today.Year, todayDay * 3 + 1, 1).AddDays(dateOffset - 1)
 
                     Case "quarter start lastyear"
@@ -767,7 +767,7 @@ Namespace AlraTro
                         ReturnDate = DateSerial(Today.Year - 1, todayDay * 3 + 1, 1).AddDays(dateOffset)
 
                     Case "quarter end lastyear"
-                        todayDay = CInt((Today.Month - 1) \ 3) + 1
+                        todayDay = (Today.Month - 1) \ 3 + 1
                         ReturnDate = DateSerial(Today.Year - 1, todayDay * 3 + 1, 1).AddDays(dateOffset - 1)
 
                     Case "quarter start nextyear"
@@ -775,7 +775,7 @@ Namespace AlraTro
                         ReturnDate = DateSerial(Today.Year + 1, todayDay * 3 + 1, 1).AddDays(dateOffset)
 
                     Case "quarter end nextyear"
-                        todayDay = CInt((Today.Month - 1) \ 3) + 1
+                        todayDay = (Today.Month - 1) \ 3 + 1
                         ReturnDate = DateSerial(Today.Year + 1, todayDay * 3 + 1, 1).AddDays(dateOffset - 1)
 
                     Case "previousquarter start", "previousquarter start thisyear"
@@ -973,10 +973,10 @@ Namespace AlraTro
             ' The offset is read for sTimeZone.CurrentTimeZone after FindTimeZoneValues has been
             ' given the passed zone. Hours and minutes are added separately so minute offsets such
             ' as 30 are kept. A nonzero shift leaves the result off midnight.
-            sTimeZone.FindTimeZoneValues((TimeZone))
+            sTimeZone.FindTimeZoneValues(TimeZone)
             'need to add or subtract the difference between the app time zone and the passed time zone
-            hourOffset = sTimeZone.TimeZoneHour((sTimeZone.CurrentTimeZone))
-            minuteOffset = sTimeZone.TimeZoneMinutes((sTimeZone.CurrentTimeZone))
+            hourOffset = sTimeZone.TimeZoneHour(sTimeZone.CurrentTimeZone)
+            minuteOffset = sTimeZone.TimeZoneMinutes(sTimeZone.CurrentTimeZone)
             'Have to add or subtract hours and minutes and seconds to get exact time difference
             Return ReturnDate.AddHours(hourOffset).AddMinutes(minuteOffset)
         End Function

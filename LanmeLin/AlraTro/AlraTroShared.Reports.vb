@@ -376,9 +376,7 @@ Partial Public Class AlraTroShared
     Public Shared Function AttributeString(ByVal myInfo As CrystalDecisions.Shared.ConnectionInfo) As String
         Dim myCount As Integer
         Dim BuildString As New System.Text.StringBuilder
-        Dim myAttribute As NameValuePairs2
         For myCount = 0 To myInfo.Attributes.Collection.Count - 1
-            myAttribute = CType(myInfo.Attributes.Collection.Item(myCount), NameValuePairs2)
             BuildString.AppendLine("<Item>")
             BuildString.AppendLine("</Item>")
         Next

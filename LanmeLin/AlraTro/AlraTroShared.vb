@@ -379,7 +379,7 @@ Partial Public Class AlraTroShared
                     ' A failed create is written to Diagnostics\CallStack.txt and the loop carries
                     ' on, so the folders below it will also fail.
                     myException = ex
-                    IO.File.WriteAllText(SharedFolder() & "Diagnostics\CallStack.txt", myException.StackTrace.ToString)
+                    IO.File.WriteAllText(SharedFolder() & "Diagnostics\CallStack.txt", myException.StackTrace)
                 End Try
             End If
         Next

@@ -199,7 +199,7 @@ Namespace AlraTro
                                                 MailAttachBurst = FileBurstSave & ";" & BurstedAdd
                                             End If
                                         Catch ex As Exception
-                                            File.WriteAllText(AlraTroShared.SharedFolder & "Diagnostics\Burst Attachment.txt", ex.StackTrace.ToString)
+                                            File.WriteAllText(AlraTroShared.SharedFolder & "Diagnostics\Burst Attachment.txt", ex.StackTrace)
                                             HasError = True
                                             BurstErrorMessage = "Error during burst attachment processing: " & ex.Message
                                         End Try
@@ -303,7 +303,7 @@ Namespace AlraTro
                 Next
                 AlraTroShared.SaveHistory(LogFile, "AlraTro Bursting", "Completed", ItemID, ReportName, RunStartDate, Now, "Report Bursting Run Completed", LineCounter.ToString, "Items")
             Catch ex As Exception
-                File.WriteAllText(AlraTroShared.SharedFolder & "Diagnostics\CallStack.txt", ex.StackTrace.ToString)
+                File.WriteAllText(AlraTroShared.SharedFolder & "Diagnostics\CallStack.txt", ex.StackTrace)
                 ErrorMessage = "Error during burst processing: " & ex.Message
                 BurstTrace.AppendLine("Error in Report " & ex.Message & "</br>")
                 AlraTroShared.SaveWebPage("Bursting.html", "Bursting Trace Run", BurstTrace.ToString)
