@@ -12,8 +12,6 @@ Partial Public Class AlraTroShared
         Dim sScheduleCopy As String = BackupFolder & "schedule" & Today.ToString("dd") & ".xml"
         Dim sParamCopy As String = BackupFolder & "parameters" & Today.ToString("dd") & ".xml"
         If TraceCommon = "Service" Then TraceSave("Processing Backup")
-        Dim dtTomm As DateTime = Today.AddDays(1)
-        Dim dtRun As DateTime = Now
         If Directory.Exists(BackupFolder) = False Then
             Directory.CreateDirectory(BackupFolder)
             SaveHistory(SharedFolder() & "history.xml", "AlraTro Engine", "Backup", "Directory", BackupFolder, Now, Now, "Backup Folder Created", "", "")
@@ -741,10 +739,8 @@ Partial Public Class AlraTroShared
             End If
 
             Dim sFile As String = AlraTroShared.SharedFolder & "Current." & Id
-            Dim dtStamp As DateTime
-            dtStamp = Now
 
-            File.WriteAllText(sFile, dtStamp.ToString("dd-MMM-yyyy HH:mm") & " Currently Processing " & Id)
+            File.WriteAllText(sFile, Now.ToString("dd-MMM-yyyy HH:mm") & " Currently Processing " & Id)
         Catch ex As Exception
             ' Errors are logged, not thrown.
             WriteEventError("AlraTro Common", "Error durring Processing of item " & Id & "; " & ex.Message)

@@ -98,7 +98,7 @@ Namespace AlraTro
         End Function
         Public Shared Function GetWorkGroupMembers(ByVal GroupName As String) As String()
             Dim FilePath As String = SharedFolder() & "schedule.xml"
-            Dim ScheduleXDoc As New XDocument
+            Dim ScheduleXDoc As XDocument
             ' A blank name, a missing file and no match all return a one-element array holding "",
             ' never an empty array.
             If GroupName = "" Then

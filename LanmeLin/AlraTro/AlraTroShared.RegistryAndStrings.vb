@@ -30,13 +30,10 @@ Namespace AlraTro
                     Return
                 End If
 
-                Dim myStatus() As String = _
-                    New String() {Now.ToString("dd-MMM-yyyy HH:mm") & " Currently Processing Burst  " & Id & " item " & myItem}
-
                 ' One file is kept per batch, named "CurrentBurst <Id>.<item>", and its text
                 ' records the time and item. The name is appended directly to what SharedFolder()
                 ' returns.
-                File.WriteAllText(SharedFolder() & "CurrentBurst " & Id & "." & myItem, String.Concat(myStatus))
+                File.WriteAllText(SharedFolder() & "CurrentBurst " & Id & "." & myItem, Now.ToString("dd-MMM-yyyy HH:mm") & " Currently Processing Burst  " & Id & " item " & myItem)
             Catch ex As Exception
                 ' Failures are written to the event log and not raised, so a status-file problem
                 ' does not stop the batch.
@@ -316,8 +313,7 @@ Namespace AlraTro
         End Function
 
         Public Shared Function InternalDateTimeFormat(ByVal dtVal As Date) As String
-            Dim sVal As String = dtVal.ToString("yyyy/MM/dd HH:mm:ss")
-            Return sVal
+            Return dtVal.ToString("yyyy/MM/dd HH:mm:ss")
         End Function
 
         Public Shared Function DateTimeExtract(ByVal sVal As String) As Date
@@ -336,8 +332,7 @@ Namespace AlraTro
             ' A string without seconds reads them as 0, because ExtractDigits returns 0 past the
             ' end of the string.
             mySecond = ExtractDigits(sVal, 17, 2)
-            Dim dtTryIt As Date = DateSerial(myYear, myMonth, myDay).AddHours(myHour).AddMinutes(myMinute).AddSeconds(mySecond)
-            Return dtTryIt
+            Return DateSerial(myYear, myMonth, myDay).AddHours(myHour).AddMinutes(myMinute).AddSeconds(mySecond)
         End Function
 
         Public Shared Function PresentDateTime(ByVal DateString As String) As String
@@ -687,7 +682,6 @@ Namespace AlraTro
         End Function
 
         Public Shared Function GetDateField(ByVal DateField As String) As String
-            Dim DayAdj As Integer = 0
             ' Returns the text before the first "-" or "+", the reverse of what BuildDateField
             ' appends.
             Dim myIndex As Integer = DateField.IndexOf("-")
@@ -751,8 +745,7 @@ Namespace AlraTro
 
         Public Shared Function SortDateOnly(ByVal DateString As String) As Date
             Dim dtValue As Date = SortDateField(DateString)
-            Dim dtDate As Date = DateSerial(dtValue.Year, dtValue.Month, dtValue.Day)
-            Return dtDate
+            Return DateSerial(dtValue.Year, dtValue.Month, dtValue.Day)
         End Function
 
 #Region "prompt functions"

@@ -227,8 +227,7 @@ Partial Public Class AlraTroShared
             myList.Append("<a href=""" & Path.GetFileName(myFile) & """>" & Path.GetFileNameWithoutExtension(myFile) & "</a> ")
         Next
         myList.Append("</p>")
-        Dim PageSize As Integer = myList.Length
-        Debug.Print(PageSize.ToString)
+        Debug.Print(myList.Length.ToString)
         WebHeading = myList.ToString
     End Function
     Public Shared Function StyleSheet() As String
@@ -348,7 +347,6 @@ Partial Public Class AlraTroShared
     ''' </summary>
     Public Shared Sub BuildFolder(ByVal sName As String)
         Dim ServerStart As Integer, ServerSlash As Integer, sRoute() As String, sScope As Integer, sBuildFolder As String
-        Dim myException As System.Exception
 
         If sName = "" Then Exit Sub
         ' A name containing "|" is ignored and nothing is created.
@@ -378,8 +376,7 @@ Partial Public Class AlraTroShared
                 Catch ex As Exception
                     ' A failed create is written to Diagnostics\CallStack.txt and the loop carries
                     ' on, so the folders below it will also fail.
-                    myException = ex
-                    IO.File.WriteAllText(SharedFolder() & "Diagnostics\CallStack.txt", myException.StackTrace)
+                    IO.File.WriteAllText(SharedFolder() & "Diagnostics\CallStack.txt", ex.StackTrace)
                 End Try
             End If
         Next
@@ -397,7 +394,7 @@ Partial Public Class AlraTroShared
         ' Delete folder but not the file
         Count = 0
         If sPattern = "" Then sPattern = "*.*"
-        If Not Directory.Exists(myFolder) Then Exit Function
+        If Not Directory.Exists(myFolder) Then Return 0
 
         myFolderList = Directory.GetDirectories(myFolder)
         If Not (myFolderList Is Nothing) Then

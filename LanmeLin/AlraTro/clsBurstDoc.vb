@@ -42,27 +42,21 @@ Namespace AlraTro
         ''' Completed".
         ''' </summary>
         Public Function ProcessBursting(ByVal crdoc As CrystalDecisions.CrystalReports.Engine.ReportDocument, ByVal xmlScheduleFile As String, ByVal ItemID As String) As String
-            Dim xSettings As New clsSettingDoc
             Dim HTMLText As String = ""
             Dim HTMLAttach As String = ""
             Dim xSched As New clsScheduleDoc
             Dim NoRecordsEmailTo As String = ""
             Dim NoRecordsMessage As String = ""
-            Dim ReportType As String = "One Page"
             Dim InBody As String = ""
             Dim HasError As Boolean = False
             Dim BurstErrorMessage As String = ""
             Dim HasRecords As Boolean
 
-            ' With no schedule file, the defaults above remain, e.g. ReportType "One Page" and no
-            ' notify address.
+            ' With no schedule file, the defaults above remain, e.g. no notify address.
             If xmlScheduleFile <> "" Then
                 xSched.LoadDoc(xmlScheduleFile, "Schedule")
-                Dim Encrypted As String
-                Encrypted = xSched.GetField("SCheduleID", ItemID, "Encryption", "")
                 NoRecordsEmailTo = xSched.GetField("ScheduleID", ItemID, "NoRecordsNotifyTo", "")
                 NoRecordsMessage = xSched.GetField("ScheduleID", ItemID, "NoRecordsNotifyMessage", "")
-                ReportType = xSched.GetField("ScheduleID", ItemID, "HTMLOptions", "One Page")
                 InBody = xSched.GetField("ScheduleID", ItemID, "InBody", "")
             End If
             LineCounter = 0
@@ -108,7 +102,7 @@ Namespace AlraTro
                     ' line's burst value is set on top of them.
                     xReportParameters.LoadValuesFromXML(xmlScheduleFile, "Schedule", ItemID)
                     BurstTrace.AppendLine("Parameters Loaded from XML</br>")
-                    Dim ScheduleParameters As String = AlraTroShared.LoadParameter(crdoc, ItemID, xReportParameters)
+                    AlraTroShared.LoadParameter(crdoc, ItemID, xReportParameters)
                     AlraTroShared.LoginToDatabase(crdoc, AlraTroShared.SharedFolder & "database.xml")
                     BurstTrace.AppendLine("LoginToDatabase</br>")
                     LineCounter = LineCounter + 1
@@ -135,10 +129,10 @@ Namespace AlraTro
                         ' LoadValuesFromBurstString.
                         If BurstParameterName = "*ALL*" Then
                             xReportParameters.LoadValuesFromBurstString(BurstParameterValue)
-                            ScheduleParameters = AlraTroShared.LoadParameter(crdoc, ItemID, xReportParameters)
+                            AlraTroShared.LoadParameter(crdoc, ItemID, xReportParameters)
                         Else
                             xReportParameters.LoadValueByName(BurstParameterName, BurstParameterValue)
-                            ScheduleParameters = AlraTroShared.LoadParameter(crdoc, ItemID, xReportParameters)
+                            AlraTroShared.LoadParameter(crdoc, ItemID, xReportParameters)
                         End If
                         BurstTrace.AppendLine("Burst Parameters Loaded into Report</br>")
                         DestRes = AlraTroShared.StripQuotes(BurstFields(2))

@@ -203,7 +203,6 @@ Namespace AlraTro
 
         '---------------- Return Custom Calendar as String for Debugging
         Public Function CustomCalendarValueList(ByVal StartValue As Date, ByVal sCustomFile As String) As String
-            Dim dtNow As Date
             Dim sResult As New StringBuilder()
             Dim iItem As Integer
             If sCustomFile = "" Then
@@ -211,7 +210,6 @@ Namespace AlraTro
             End If
 
             LoadCustomCalendarfile(sCustomFile)
-            dtNow = StartValue
             ' Shows at most the first seven entries, and the Year > 2000 test hides markers.
             ' Because the markers sort first, fewer than seven dates may appear.
             For iItem = 0 To Math.Min(6, UBound(dtList))
