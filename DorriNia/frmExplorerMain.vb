@@ -1022,7 +1022,7 @@ Public Class frmExplorerMain
     ''' </summary>
     Public Sub LoadFormulas(ByVal FormulaRequest As clsReportFormulas)
         '*****************************************************************************************************************
-        '*LoadFormulas - Creates a clsReportFormulas Object
+        '*LoadFormulas - Takes the caller's clsReportFormulas Object
         '*****************************************************************************************************************
         ReportFormulas = FormulaRequest
     End Sub
